@@ -1,0 +1,127 @@
+Imports System.Drawing.Printing
+
+Partial Public Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' WithEvents lets these controls take Handles clauses in this class.
+    ''' </summary>
+    Friend WithEvents TreeView1 As System.Windows.Forms.TreeView
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox9 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox10 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox11 As System.Windows.Forms.GroupBox
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents GroupBox12 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox13 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox14 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button51 As System.Windows.Forms.Button
+    Friend WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents Button50 As System.Windows.Forms.Button
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents Button49 As System.Windows.Forms.Button
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+    Friend WithEvents Button52 As System.Windows.Forms.Button
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents Button54 As System.Windows.Forms.Button
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents Button53 As System.Windows.Forms.Button
+    Friend WithEvents Label57 As System.Windows.Forms.Label
+    Friend WithEvents Button57 As System.Windows.Forms.Button
+    Friend WithEvents Label56 As System.Windows.Forms.Label
+    Friend WithEvents Button56 As System.Windows.Forms.Button
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents Button55 As System.Windows.Forms.Button
+    Friend WithEvents GroupBox20 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label62 As System.Windows.Forms.Label
+    Friend WithEvents Button62 As System.Windows.Forms.Button
+    Friend WithEvents Label63 As System.Windows.Forms.Label
+    Friend WithEvents Button63 As System.Windows.Forms.Button
+    Friend WithEvents Label58 As System.Windows.Forms.Label
+    Friend WithEvents Button58 As System.Windows.Forms.Button
+    Friend WithEvents GroupBox21 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label61 As System.Windows.Forms.Label
+    Friend WithEvents Button61 As System.Windows.Forms.Button
+    Friend WithEvents Label59 As System.Windows.Forms.Label
+    Friend WithEvents Button59 As System.Windows.Forms.Button
+    Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
+
+    ''' <summary>
+    ''' The End statement stops the process at once, so FormClosing handlers, Finally blocks and
+    ''' Dispose calls do not run on this path.
+    ''' </summary>
+    Private Sub IesireToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IesireToolStripMenuItem.Click
+        End
+    End Sub
+
+
+    ''' <summary>
+    ''' This method has no Handles clause, so it runs only if an AddHandler attaches it to the
+    ''' Resize event.
+    ''' </summary>
+    Private Sub frmMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        ' Me.Height and Me.Width are the outer form size including border and title bar, so the
+        ' offsets cover the frame as well as the fixed areas. For a 1024 by 768 form this gives a
+        ' tree height of 687 and panels of 738 by 687.
+        TreeView1.Height = Me.Height - 81
+        ' Every content panel gets the same size, so whichever one is visible fills the same area;
+        ' a new panel must also be added here or it keeps its designer size.
+        GroupBox1.Width = Me.Width - 286
+        GroupBox1.Height = Me.Height - 81
+        GroupBox2.Width = Me.Width - 286
+        GroupBox2.Height = Me.Height - 81
+        GroupBox3.Width = Me.Width - 286
+        GroupBox3.Height = Me.Height - 81
+        GroupBox4.Width = Me.Width - 286
+        GroupBox4.Height = Me.Height - 81
+        GroupBox6.Width = Me.Width - 286
+        GroupBox6.Height = Me.Height - 81
+        GroupBox7.Width = Me.Width - 286
+        GroupBox7.Height = Me.Height - 81
+        GroupBox8.Width = Me.Width - 286
+        GroupBox8.Height = Me.Height - 81
+        GroupBox9.Width = Me.Width - 286
+        GroupBox9.Height = Me.Height - 81
+        GroupBox10.Width = Me.Width - 286
+        GroupBox10.Height = Me.Height - 81
+        GroupBox11.Width = Me.Width - 286
+        GroupBox11.Height = Me.Height - 81
+        GroupBox12.Width = Me.Width - 286
+        GroupBox12.Height = Me.Height - 81
+        GroupBox13.Width = Me.Width - 286
+        GroupBox13.Height = Me.Height - 81
+        GroupBox14.Width = Me.Width - 286
+        GroupBox14.Height = Me.Height - 81
+        GroupBox15.Width = Me.Width - 286
+        GroupBox15.Height = Me.Height - 81
+        GroupBox16.Width = Me.Width - 286
+        GroupBox16.Height = Me.Height - 81
+        GroupBox17.Width = Me.Width - 286
+        GroupBox17.Height = Me.Height - 81
+        GroupBox18.Width = Me.Width - 286
+        GroupBox18.Height = Me.Height - 81
+        GroupBox19.Width = Me.Width - 286
+        GroupBox19.Height = Me.Height - 81
+        GroupBox20.Width = Me.Width - 286
+        GroupBox20.Height = Me.Height - 81
+        GroupBox21.Width = Me.Width - 286
+        GroupBox21.Height = Me.Height - 81
+        ' The picture box takes the same bounds as the panels so it covers the same area.
+        PictureBox1.Width = Me.Width - 286
+        PictureBox1.Height = Me.Height - 81
+
+    End Sub
+
+    Private Sub DespreIsoAssistToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DespreIsoAssistToolStripMenuItem.Click
+        ' ShowDialog blocks until the About form closes and uses the default form instance, so
+        ' each menu click reopens that same instance.
+        frmDespre.ShowDialog()
+    End Sub
+End Class
