@@ -137,6 +137,50 @@ Module Grafice
         Next
     End Sub
 
+    ''' <summary>
+    ''' Deseneazã barele histogramei prin g, între DrawVerticalAxis si WriteTheNames: latimea lor
+    ''' (LatimeBara) vine din lungimea liniei de bazã, iar înãltimea din maximul rotunjit al axei.
+    ''' </summary>
+    Public Sub Draw3DBars(ByVal PBBarChart As PictureBox, ByVal BarColor As Color)
+        Dim ZeroY As Integer = PBBarChart.Height - MargineJos
+        LungimeLinieBaza = PBBarChart.Width - MargineStanga - MargineDreapta
+        g.DrawLine(New Pen(Color.Black, 2.0F), MargineStanga, ZeroY, MargineStanga + LungimeLinieBaza, ZeroY)
+        Dim n As Integer = ContracteHistData.Count
+        If n = 0 Then Exit Sub
+        LatimeBara = (LungimeLinieBaza - (n + 1) * DistIntreBare) \ n
+        ' Aceeasi rotunjire ca în DrawVerticalAxis, ca barele sã se potriveascã cu gradatiile.
+        Dim MaxRounded As Integer = CInt(NrMaxContracte)
+        If NrMaxContracte >= 10 And NrMaxContracte < 100 Then
+            Do While MaxRounded Mod 5 <> 0
+                MaxRounded += 1
+            Loop
+        ElseIf NrMaxContracte > 100 Then
+            Do While MaxRounded Mod 100 <> 0
+                MaxRounded += 1
+            Loop
+        End If
+        If MaxRounded = 0 Then ScaraVerticala = 0 Else ScaraVerticala = LungimeLinieVert / MaxRounded
+        Dim Adancime As Integer = Math.Min(8, LatimeBara \ 3)
+        Dim x As Integer = MargineStanga + DistIntreBare
+        Dim objHist As HistGraphData
+        For Each objHist In ContracteHistData
+            Dim h As Integer = CInt(objHist.Contracte * ScaraVerticala)
+            If h > 0 Then
+                Dim top As Integer = ZeroY - h
+                Dim fata As New SolidBrush(BarColor)
+                Dim sus As New SolidBrush(ControlPaint.Light(BarColor))
+                Dim lateral As New SolidBrush(ControlPaint.Dark(BarColor))
+                g.FillPolygon(sus, New Point() {New Point(x, top), New Point(x + Adancime, top - Adancime), New Point(x + LatimeBara + Adancime, top - Adancime), New Point(x + LatimeBara, top)})
+                g.FillPolygon(lateral, New Point() {New Point(x + LatimeBara, top), New Point(x + LatimeBara + Adancime, top - Adancime), New Point(x + LatimeBara + Adancime, ZeroY - Adancime), New Point(x + LatimeBara, ZeroY)})
+                g.FillRectangle(fata, x, top, LatimeBara, h)
+                fata.Dispose()
+                sus.Dispose()
+                lateral.Dispose()
+            End If
+            x = x + LatimeBara + DistIntreBare
+        Next
+    End Sub
+
     Public Function GetGraphics(ByVal PBBarChart As PictureBox) As System.Drawing.Graphics
         ' The bitmap matches the box size and takes its resolution from the box's Graphics. It is
         ' kept in bmap, and the returned Graphics draws into it.

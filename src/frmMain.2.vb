@@ -61,11 +61,7 @@ Partial Public Class frmMain
     End Sub
 
 
-    ''' <summary>
-    ''' This method has no Handles clause, so it runs only if an AddHandler attaches it to the
-    ''' Resize event.
-    ''' </summary>
-    Private Sub frmMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
 
         ' Me.Height and Me.Width are the outer form size including border and title bar, so the
         ' offsets cover the frame as well as the fixed areas. For a 1024 by 768 form this gives a
@@ -117,6 +113,37 @@ Partial Public Class frmMain
         PictureBox1.Width = Me.Width - 286
         PictureBox1.Height = Me.Height - 81
 
+    End Sub
+
+    ''' <summary>
+    ''' Shows the panel whose caption is the selected node's text; a parent node shows the logo.
+    ''' Nodes are matched by text, because two of them share the name Node822.
+    ''' </summary>
+    Private Sub TreeView1_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView1.AfterSelect
+        Dim bGasit As Boolean = False
+        For Each ctl As Control In Me.Controls
+            If TypeOf ctl Is GroupBox Then
+                ctl.Visible = (ctl.Text = e.Node.Text)
+                If ctl.Visible Then bGasit = True
+            End If
+        Next
+        PictureBox1.Visible = Not bGasit
+    End Sub
+
+    Private Sub OptiuniToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OptiuniToolStripMenuItem.Click
+        frmOptiuni.ShowDialog()
+    End Sub
+
+    Private Sub AjutorToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AjutorToolStripMenuItem1.Click
+        Help.ShowHelp(Me, HelpProvider1.HelpNamespace)
+    End Sub
+
+    Private Sub CalculatorToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CalculatorToolStripMenuItem.Click
+        Process.Start("calc.exe")
+    End Sub
+
+    Private Sub NotepadToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NotepadToolStripMenuItem.Click
+        Process.Start("notepad.exe")
     End Sub
 
     Private Sub DespreIsoAssistToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DespreIsoAssistToolStripMenuItem.Click

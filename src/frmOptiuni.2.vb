@@ -86,8 +86,30 @@ Partial Public Class frmOptiuni
         CreatePiePreview()
     End Sub
 
+    Private Sub Button18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button18.Click
+        AlegeCuloareaPie(PictureBox10)
+    End Sub
+    Private Sub Button17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button17.Click
+        AlegeCuloareaPie(PictureBox9)
+    End Sub
+    Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
+        AlegeCuloareaPie(PictureBox8)
+    End Sub
+
 #End Region
-    Private Sub frmOptiuni_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+
+    ''' <summary>
+    ''' Shows the form-code panel of the chapter chosen in ComboBox1, by its index: the captions of
+    ''' GroupBox25 and GroupBox31 name other chapters.
+    ''' </summary>
+    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
+        Dim panouri() As GroupBox = {GroupBox2, GroupBox9, GroupBox11, GroupBox19, GroupBox12, GroupBox13, GroupBox20, GroupBox21, GroupBox25, GroupBox22, _
+                                     GroupBox23, GroupBox24, GroupBox32, GroupBox26, GroupBox27, GroupBox28, GroupBox33, GroupBox29, GroupBox30, GroupBox31}
+        For i As Integer = 0 To panouri.Length - 1
+            panouri(i).Visible = (i = ComboBox1.SelectedIndex)
+        Next
+    End Sub
+    Private Sub frmOptiuni_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Me.Dispose()
     End Sub
     ''' <summary>
@@ -95,7 +117,7 @@ Partial Public Class frmOptiuni
     ''' value shows the default code, and a stored value is shown as it is. This method only
     ''' displays the defaults and does not write them back.
     ''' </summary>
-    Private Sub frmOptiuni_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmOptiuni_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim tmpAppSettings As New AppSettings(AppSettings.Config.PrivateFile)
         ' The key is read twice, once to test and once to show, so both reads must use the same
         ' key name. Otherwise the code is tested under one key and shown from another. Defaults
@@ -543,9 +565,10 @@ Partial Public Class frmOptiuni
         ' histogram preview.
         CreatePiePreview()
 
-        ' Unset grid and exclusion options load as unchecked.
+        ' Unset exclusion options load as unchecked; unset grid and numbering options load as
+        ' InitVar takes them.
         If tmpAppSettings.GetSetting("AutoSizeCol") = "" Then
-            CheckBox6.Checked = False
+            CheckBox6.Checked = True
         Else
             ' The saved text is turned into a Boolean at run time because Option Strict is Off.
             ' "True", "False" or a number loads. Any other non-empty text throws and leaves the
@@ -560,9 +583,15 @@ Partial Public Class frmOptiuni
         End If
 
         If tmpAppSettings.GetSetting("NrCrtUnice") = "" Then
-            CheckBox10.Checked = False
+            CheckBox10.Checked = True
         Else
             CheckBox10.Checked = tmpAppSettings.GetSetting("NrCrtUnice")
+        End If
+
+        If tmpAppSettings.GetSetting("AutoNumeroteaza") = "" Then
+            CheckBox12.Checked = True
+        Else
+            CheckBox12.Checked = tmpAppSettings.GetSetting("AutoNumeroteaza")
         End If
 
         If tmpAppSettings.GetSetting("Excludere73") = "" Then
