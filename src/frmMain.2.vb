@@ -146,6 +146,16 @@ Partial Public Class frmMain
         Process.Start("notepad.exe")
     End Sub
 
+#Region "Registre"
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        frmRegCon.ShowDialog()
+    End Sub
+
+    Private Sub Button42_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button42.Click
+        frmRapA.ShowDialog()
+    End Sub
+#End Region
+
     Private Sub DespreIsoAssistToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DespreIsoAssistToolStripMenuItem.Click
         ' ShowDialog blocks until the About form closes and uses the default form instance, so
         ' each menu click reopens that same instance.

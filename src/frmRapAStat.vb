@@ -305,15 +305,15 @@ Public Class frmRapAStat
     End Sub
 
     ''' <summary>
-    ''' Tab 3 of the options window holds the histogram colours, tab 4 the pie colours. ShowDialog
+    ''' Tab 2 of the options window holds the histogram colours, tab 3 the pie colours. ShowDialog
     ''' blocks, so the redraw below runs after the options window closes, however it was closed.
     ''' </summary>
     Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         If bGraphType = True Then
-            frmOptiuni.TabControl1.SelectTab(3)
+            frmOptiuni.TabControl1.SelectTab(2)
             frmOptiuni.ShowDialog()
         Else
-            frmOptiuni.TabControl1.SelectTab(4)
+            frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog()
         End If
         ' The old TabControl is removed before the redraw adds a new one with the same name.

@@ -323,16 +323,16 @@ Public Class frmRegConStat
 
     ''' <summary>
     ''' Chart options are read from the settings only in DeseneazaTaburile, so the tabs are rebuilt
-    ''' after the options window closes for changes to show. Page 3 of the options window is used
-    ''' for the histogram, page 4 for the pie.
+    ''' after the options window closes for changes to show. Page 2 of the options window is used
+    ''' for the histogram, page 3 for the pie.
     ''' </summary>
     Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         'afisam fereastra de optiuni grafice
         If bGraphType Then
-            frmOptiuni.TabControl1.SelectTab(3)
+            frmOptiuni.TabControl1.SelectTab(2)
             frmOptiuni.ShowDialog()
         Else
-            frmOptiuni.TabControl1.SelectTab(4)
+            frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog()
         End If
         ' The old TabControl is removed before DeseneazaTaburile adds one with the same name.

@@ -112,9 +112,9 @@ Public Class frmRegConTip
         If pageTotal = 0 Then
             ' se calculeaza numarul de pagini
             linesPerPage = 30
-            ' Math.Ceiling rounds a partial page up, so 65 items give 3. The Double result is
-            ' stored in an Integer.
-            pageTotal = Math.Ceiling(frmRegCon.ListView1.Items.Count / linesPerPage)
+            ' Each page holds linesPerPage + 1 rows; Math.Ceiling rounds a partial page up, so 65
+            ' items give 3. The Double result is stored in an Integer.
+            pageTotal = Math.Ceiling(frmRegCon.ListView1.Items.Count / (linesPerPage + 1))
             nNrOfPages = pageTotal
             ToolStripStatusLabel2.Text = "Numãr de pagini: " + CStr(pageTotal)
         End If
