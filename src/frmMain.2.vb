@@ -154,6 +154,19 @@ Partial Public Class frmMain
     Private Sub Button42_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button42.Click
         frmRapA.ShowDialog()
     End Sub
+
+    ' Registrele fãrã formular în primul commit: fiecare buton îsi deschide registrul din frmRegSimplu.Definitii.
+    Private Sub RegSimplu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click, Button31.Click, Button15.Click, _
+            Button8.Click, Button10.Click, Button11.Click, Button40.Click, Button46.Click, Button59.Click, Button20.Click, Button29.Click, _
+            Button25.Click, Button33.Click, Button34.Click, Button45.Click, Button47.Click, Button51.Click, Button54.Click, Button55.Click, _
+            Button30.Click, Button12.Click, Button43.Click, Button38.Click
+        Dim frm As New frmRegSimplu(CType(sender, Button).Name)
+        frm.ShowDialog()
+    End Sub
+
+    Private Sub Button19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button19.Click
+        frmPlanAudit.ShowDialog()
+    End Sub
 #End Region
 
     Private Sub DespreIsoAssistToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DespreIsoAssistToolStripMenuItem.Click
