@@ -155,7 +155,7 @@ Partial Public Class frmMain
         frmRapA.ShowDialog()
     End Sub
 
-    ' Registrele fãrã formular în primul commit: fiecare buton îsi deschide registrul din frmRegSimplu.Definitii.
+    ' The registers with no form in the first commit: each button opens its own from frmRegSimplu.Definitii.
     Private Sub RegSimplu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click, Button31.Click, Button15.Click, _
             Button8.Click, Button10.Click, Button11.Click, Button40.Click, Button46.Click, Button59.Click, Button20.Click, Button29.Click, _
             Button25.Click, Button33.Click, Button34.Click, Button45.Click, Button47.Click, Button51.Click, Button54.Click, Button55.Click, _
