@@ -330,16 +330,16 @@ Public Class frmNIStat
     End Sub
 
     ''' <summary>
-    ''' Opens the options at tab index 3 for histograms or 4 for pies. After the dialog closes,
+    ''' Opens the options at tab index 2 for histograms or 3 for pies. After the dialog closes,
     ''' whatever its result, the charts are rebuilt so changed colors apply.
     ''' </summary>
     Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         'Optiuni
         If bGraphType = True Then
-            frmOptiuni.TabControl1.SelectTab(3)
+            frmOptiuni.TabControl1.SelectTab(2)
             frmOptiuni.ShowDialog()
         Else
-            frmOptiuni.TabControl1.SelectTab(4)
+            frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog()
         End If
 

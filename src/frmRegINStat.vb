@@ -550,15 +550,15 @@ Public Class frmRegINStat
     End Sub
 
     ''' <summary>
-    ''' Tab 3 of frmOptiuni is opened for histograms and tab 4 for pies. The charts are rebuilt
+    ''' Tab 2 of frmOptiuni is opened for histograms and tab 3 for pies. The charts are rebuilt
     ''' after the dialog closes, whatever its result, so any saved colour is picked up.
     ''' </summary>
     Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         If bGraphType = True Then
-            frmOptiuni.TabControl1.SelectTab(3)
+            frmOptiuni.TabControl1.SelectTab(2)
             frmOptiuni.ShowDialog()
         Else
-            frmOptiuni.TabControl1.SelectTab(4)
+            frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog()
         End If
         Me.Controls.Remove(Me.Controls("TabControl1"))

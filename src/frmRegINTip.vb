@@ -158,11 +158,11 @@ Public Class frmRegINTip
         Dim padHeaderFont As New Font("Arial", 10, FontStyle.Regular, GraphicsUnit.Point)
         Dim padBodyFont As New Font("Arial", 9, FontStyle.Regular, GraphicsUnit.Point)
 
-        ' A pageTotal of zero marks the start of a run, so the total is computed once per run. For
-        ' example, 61 items give Ceiling(61 / 30) = 3.
+        ' A pageTotal of zero marks the start of a run, so the total is computed once per run. Each
+        ' page holds linesPerPage + 1 items: for example, 62 items give Ceiling(62 / 31) = 2.
         If pageTotal = 0 Then
             linesPerPage = 30
-            pageTotal = Math.Ceiling(frmRegIN.ListView1.Items.Count / linesPerPage)
+            pageTotal = Math.Ceiling(frmRegIN.ListView1.Items.Count / (linesPerPage + 1))
             nNrOfPages = pageTotal
             ToolStripStatusLabel2.Text = "Numãr de pagini: " & pageTotal
         End If

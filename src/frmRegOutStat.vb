@@ -423,12 +423,12 @@ Public Class frmRegOUTStat
     End Sub
 
     Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
-        ' The options dialog opens on page 3 for the bar chart settings and page 4 for the pie
+        ' The options dialog opens on page 2 for the bar chart settings and page 3 for the pie
         ' settings.
         If Grafice.bGraphType Then
-            frmOptiuni.TabControl1.SelectTab(3)
+            frmOptiuni.TabControl1.SelectTab(2)
             frmOptiuni.ShowDialog()
-        Else : frmOptiuni.TabControl1.SelectTab(4)
+        Else : frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog()
         End If
 
