@@ -166,6 +166,8 @@ Partial Public Class frmMain
 
     Private Sub Button19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button19.Click
         frmPlanAudit.ShowDialog()
+    End Sub
+
     Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button14.Click
         frmRegIN.ShowDialog()
     End Sub
