@@ -256,7 +256,7 @@ Public Class frmMMP
                 End If
                 ' Each row must have at least three subitems. The prompt shows subitems 1 and 2,
                 ' and deleting the last one is refused by the empty-matrix check above.
-                yesno = MsgBox("Sunteti sigur cã doriti sã stergeti procesul " & ListView1.SelectedItems(0).SubItems(1).Text & ", cod: " & ListView1.SelectedItems(0).SubItems(2).Text & " ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Sterge")
+                yesno = MsgBox("Sunteti sigur cã doriti sã stergeti procesul " & ListView1.SelectedItems(0).SubItems(1).Text & ", tip proces: " & ListView1.SelectedItems(0).SubItems(2).Text & " ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Sterge")
                 If yesno = MsgBoxResult.Yes Then
                     ' MultiSelect is off, so SelectedItems(0) is the only selection.
                     ListView1.Items.Remove(ListView1.SelectedItems(0))
@@ -291,7 +291,7 @@ Public Class frmMMP
         End If
         ' This path has no empty-matrix check. The selection check alone guards it, since an empty
         ' list has no selection.
-        yesno = MsgBox("Sunteti sigur cã doriti sã stergeti procesul " & ListView1.SelectedItems(0).SubItems(1).Text & ", cod: " & ListView1.SelectedItems(0).SubItems(2).Text & " ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Sterge")
+        yesno = MsgBox("Sunteti sigur cã doriti sã stergeti procesul " & ListView1.SelectedItems(0).SubItems(1).Text & ", tip proces: " & ListView1.SelectedItems(0).SubItems(2).Text & " ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Sterge")
         If yesno = MsgBoxResult.Yes Then
             ListView1.Items.Remove(ListView1.SelectedItems(0))
         End If
@@ -490,7 +490,7 @@ Public Class frmMMP
             MsgBox("Selectati un proces mai întâi!", MsgBoxStyle.Exclamation, "Atentie!")
             Exit Sub
         End If
-        yesno = MsgBox("Sunteti sigur cã doriti sã stergeti procesul " & ListView1.SelectedItems(0).SubItems(1).Text & ", cod: " & ListView1.SelectedItems(0).SubItems(2).Text & " ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Sterge")
+        yesno = MsgBox("Sunteti sigur cã doriti sã stergeti procesul " & ListView1.SelectedItems(0).SubItems(1).Text & ", tip proces: " & ListView1.SelectedItems(0).SubItems(2).Text & " ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Sterge")
         If yesno = MsgBoxResult.Yes Then
             ListView1.Items.Remove(ListView1.SelectedItems(0))
         End If

@@ -174,8 +174,8 @@ Public Class frmMMPTip
         If pageTotal = 0 Then
             ' determine how many lines per page the report will require
             linesPerPage = 5
-            ' set total pages
-            pageTotal = Math.Ceiling(frmMMP.ListView1.Items.Count / linesPerPage)
+            ' set total pages: each page holds linesPerPage + 1 rows
+            pageTotal = Math.Ceiling(frmMMP.ListView1.Items.Count / (linesPerPage + 1))
             ' pageTotal = 0 is the signal for this block to run, so every run that ends must reset
             ' it to 0.
             nNrOfPages = pageTotal

@@ -154,6 +154,26 @@ Partial Public Class frmMain
     Private Sub Button42_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button42.Click
         frmRapA.ShowDialog()
     End Sub
+
+    Private Sub Button39_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button39.Click
+        frmRegRNC.ShowDialog()
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        frmRNC.ShowDialog()
+    End Sub
+
+    Private Sub Button32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button32.Click
+        frmRER.ShowDialog()
+    End Sub
+
+    Private Sub Button24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button24.Click
+        frmAEM.ShowDialog()
+    End Sub
+
+    Private Sub Button61_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button61.Click
+        frmMMP.ShowDialog()
+    End Sub
 #End Region
 
     Private Sub DespreIsoAssistToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DespreIsoAssistToolStripMenuItem.Click

@@ -320,11 +320,11 @@ Public Class frmRERStat
 
     Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         If bGraphType = True Then
-            ' Tab 3 of the options form holds the histogram settings and tab 4 the pie settings.
-            frmOptiuni.TabControl1.SelectTab(3)
+            ' Tab 2 of the options form holds the histogram settings and tab 3 the pie settings.
+            frmOptiuni.TabControl1.SelectTab(2)
             frmOptiuni.ShowDialog()
         Else
-            frmOptiuni.TabControl1.SelectTab(4)
+            frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog()
         End If
 

@@ -367,15 +367,15 @@ Public Class frmRNCStat
     End Sub
 
     ''' <summary>
-    ''' Opens the options on tab 3 for histograms or tab 4 for pies, then always rebuilds the tabs
+    ''' Opens the options on tab 2 for histograms or tab 3 for pies, then always rebuilds the tabs
     ''' so changed colours show. This rebuild also happens when the dialog is cancelled.
     ''' </summary>
     Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         If Grafice.bGraphType = True Then
-            frmOptiuni.TabControl1.SelectTab(3)
+            frmOptiuni.TabControl1.SelectTab(2)
             frmOptiuni.ShowDialog()
         Else
-            frmOptiuni.TabControl1.SelectTab(4)
+            frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog()
         End If
 

@@ -4,7 +4,7 @@ Public Class frmRegRNC
 
     Private Sub frmRegRNC_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim msg As MsgBoxResult
-        msg = MsgBox("Sunteti sigur cã doriti sã închideti registru de intrãri?", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton1, "isoAssist")
+        msg = MsgBox("Sunteti sigur cã doriti sã închideti registru evidentã rapoarte de neconformitate?", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton1, "isoAssist")
 
         If msg = MsgBoxResult.Yes Then
 
