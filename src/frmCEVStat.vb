@@ -315,15 +315,15 @@ Public Class frmCEVStat
     End Sub
 
     ''' <summary>
-    ''' Opens the options dialog on tab 3 for histogram settings or tab 4 for pie settings. The tabs
+    ''' Opens the options dialog on tab 2 for histogram settings or tab 3 for pie settings. The tabs
     ''' are then rebuilt whatever the dialog returned, so changed colours show at once.
     ''' </summary>
     Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         If bGraphType Then
-            frmOptiuni.TabControl1.SelectTab(3)
+            frmOptiuni.TabControl1.SelectTab(2)
             frmOptiuni.ShowDialog()
         Else
-            frmOptiuni.TabControl1.SelectTab(4)
+            frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog()
         End If
         Me.Controls.Remove(Me.Controls("TabControl1"))

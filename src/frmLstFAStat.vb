@@ -312,16 +312,16 @@ Public Class frmLstFAStat
     End Sub
 
     ''' <summary>
-    ''' Opens the options on the colour tab for the current chart type: 3 for histogram, 4 for pie.
+    ''' Opens the options on the colour tab for the current chart type: 2 for histogram, 3 for pie.
     ''' The tabs are rebuilt afterwards whatever the dialog result, so newly saved colours show at
     ''' once.
     ''' </summary>
     Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         If bGraphType = True Then
-            frmOptiuni.TabControl1.SelectTab(3) 'deplasam tabul curaent pe culori
+            frmOptiuni.TabControl1.SelectTab(2) 'deplasam tabul curaent pe culori
             frmOptiuni.ShowDialog()
         Else
-            frmOptiuni.TabControl1.SelectTab(4) 'deplasam tabul curaent pe culori
+            frmOptiuni.TabControl1.SelectTab(3) 'deplasam tabul curaent pe culori
             frmOptiuni.ShowDialog()
         End If
 

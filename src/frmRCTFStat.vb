@@ -323,15 +323,15 @@ Public Class frmRCTFStat
     End Sub
 
     ''' <summary>
-    ''' Opens the options on the histogram page (3) or the pie page (4). It then rebuilds the tabs
+    ''' Opens the options on the histogram page (2) or the pie page (3). It then rebuilds the tabs
     ''' so any colour settings changed there are read again from AppSettings.
     ''' </summary>
     Private Sub ToolStripButton5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         If bGraphType = True Then
-            frmOptiuni.TabControl1.SelectTab(3)
+            frmOptiuni.TabControl1.SelectTab(2)
             frmOptiuni.ShowDialog()
         Else
-            frmOptiuni.TabControl1.SelectTab(4)
+            frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog()
         End If
         Me.Controls.Remove(Me.Controls("TabControl1"))

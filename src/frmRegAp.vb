@@ -268,7 +268,7 @@ Public Class frmRegAp
             Exit Sub
         Else
             If ListView1.SelectedItems.Count = 0 Then
-                MsgBox("Selectati o comandã mai întâi!", MsgBoxStyle.Exclamation, "Atentie!")
+                MsgBox("Selectati o aprovizionare mai întâi!", MsgBoxStyle.Exclamation, "Atentie!")
                 Exit Sub
             Else
                 frmModRegAp.ShowDialog()

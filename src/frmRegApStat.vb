@@ -502,12 +502,12 @@ Public Class frmRegApStat
         If bGraphType Then
             ' Histogram 
             ' Deschid tabul corespunzator
-            frmOptiuni.TabControl1.SelectTab(3)
+            frmOptiuni.TabControl1.SelectTab(2)
             frmOptiuni.ShowDialog()
         Else
             ' Pie Graph
             ' Deschid tabul corespunzator
-            frmOptiuni.TabControl1.SelectTab(4)
+            frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog()
         End If
         ' The options dialog can change colours. Each build creates a new AppSettings and reads
