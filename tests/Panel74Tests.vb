@@ -24,6 +24,7 @@ Public Class Panel74Tests
         Return f.Controls.OfType(Of ToolStrip)().First().Items(nume)
     End Function
 
+    ''' <summary>A protected method or field of the print shape (CodFormular, sTitlu).</summary>
     Private Shared Function Protejat(ByVal p As isoAssist.frmTiparire, ByVal nume As String) As Object
         Dim m = GetType(isoAssist.frmTiparire).GetMethod(nume, BindingFlags.NonPublic Or BindingFlags.Instance)
         If m IsNot Nothing Then Return m.Invoke(p, Nothing)
@@ -59,6 +60,7 @@ Public Class Panel74Tests
                               End Sub)
         Next
     End Sub
+
 #Region "Registru aprovizionare"
     Private Shared Sub DeschideRegAp(ByVal body As Action(Of frmRegAp))
         Deschide(Of frmRegAp)(Function(m) m.Button57, Sub(f)
@@ -285,7 +287,7 @@ Public Class Panel74Tests
                                     ' its own number kept: no uniqueness complaint
                                     UI.Open(Of frmModRCTF)(Sub() f.ToolStripButton7.PerformClick(), Sub(d) d.Button2.PerformClick())
                                     Assert.Equal("1,5", UI.Texts(f.ListView1))
-                               End Sub)
+                                End Sub)
                End Sub)
     End Sub
 
