@@ -34,8 +34,8 @@ Public Class frmRand
         For i As Integer = 0 To lv.Columns.Count - 1
             Dim lbl As New Label
             lbl.Text = lv.Columns(i).Text & ":"
-            lbl.Location = New Point(12, y + 3)
-            lbl.Size = New Size(150, 20)
+            lbl.Location = New Point(12, y)
+            lbl.Size = New Size(155, 27)
             Panel1.Controls.Add(lbl)
             Dim ctl As Control
             If Array.IndexOf(coloaneData, i) >= 0 Then
