@@ -782,7 +782,7 @@ Public Class frmFPTip
         ' With no CFFisPers value in the private settings file, the built-in form code is printed
         ' instead.
         If oSettings.GetSetting("CFFisPers") = "" Then
-            e.Graphics.DrawString("Formular Cod: F-6.2.2-04", FontTextBold, System.Drawing.Brushes.Black, Rect1, sf)
+            e.Graphics.DrawString("Formular Cod: F-6.2.2-04/1.1", FontTextBold, System.Drawing.Brushes.Black, Rect1, sf)
         Else
             e.Graphics.DrawString("Formular Cod: " & oSettings.GetSetting("CFFisPers"), FontTextBold, System.Drawing.Brushes.Black, Rect1, sf)
         End If

@@ -345,15 +345,15 @@ Public Class frmPropStat
     End Sub
 
     ''' <summary>
-    ''' Opens the options dialog on tab 3 for histogram colours or tab 4 for pie colours. Afterwards
+    ''' Opens the options dialog on tab 2 for histogram colours or tab 3 for pie colours. Afterwards
     ''' the charts are rebuilt so any changed settings take effect.
     ''' </summary>
     Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         If bGraphType Then
-            frmOptiuni.TabControl1.SelectTab(3)
+            frmOptiuni.TabControl1.SelectTab(2)
             frmOptiuni.ShowDialog()
         Else
-            frmOptiuni.TabControl1.SelectTab(4)
+            frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog()
         End If
         ' Rebuilt whether or not anything was changed in the options dialog.
