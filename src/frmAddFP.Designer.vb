@@ -143,7 +143,7 @@ Partial Class frmAddFP
         Me.TabPage2.Padding = New System.Windows.Forms.Padding(3)
         Me.TabPage2.Name = "TabPage2"
         Me.TabPage2.TabIndex = 1
-        Me.TabPage2.Text = "Studii si stagii"
+        Me.TabPage2.Text = "Studii"
         Me.TabPage2.UseVisualStyleBackColor = True
         '
         'TabPage3
@@ -152,7 +152,7 @@ Partial Class frmAddFP
         Me.TabPage3.Padding = New System.Windows.Forms.Padding(3)
         Me.TabPage3.Name = "TabPage3"
         Me.TabPage3.TabIndex = 2
-        Me.TabPage3.Text = "Experientã profesionalã"
+        Me.TabPage3.Text = "Experientã"
         Me.TabPage3.UseVisualStyleBackColor = True
         '
         'TabPage4
@@ -184,8 +184,8 @@ Partial Class frmAddFP
         '
         'Label1
         '
-        Me.Label1.Location = New System.Drawing.Point(10, 15)
-        Me.Label1.Size = New System.Drawing.Size(115, 13)
+        Me.Label1.Location = New System.Drawing.Point(10, 14)
+        Me.Label1.Size = New System.Drawing.Size(115, 18)
         Me.Label1.Name = "Label1"
         Me.Label1.Text = "Numele:"
         '
@@ -198,8 +198,8 @@ Partial Class frmAddFP
         '
         'Label2
         '
-        Me.Label2.Location = New System.Drawing.Point(10, 41)
-        Me.Label2.Size = New System.Drawing.Size(115, 13)
+        Me.Label2.Location = New System.Drawing.Point(10, 40)
+        Me.Label2.Size = New System.Drawing.Size(115, 18)
         Me.Label2.Name = "Label2"
         Me.Label2.Text = "Prenumele:"
         '
@@ -212,8 +212,8 @@ Partial Class frmAddFP
         '
         'Label3
         '
-        Me.Label3.Location = New System.Drawing.Point(10, 67)
-        Me.Label3.Size = New System.Drawing.Size(115, 13)
+        Me.Label3.Location = New System.Drawing.Point(10, 66)
+        Me.Label3.Size = New System.Drawing.Size(115, 18)
         Me.Label3.Name = "Label3"
         Me.Label3.Text = "Data nasterii:"
         '
@@ -228,8 +228,8 @@ Partial Class frmAddFP
         '
         'Label4
         '
-        Me.Label4.Location = New System.Drawing.Point(10, 93)
-        Me.Label4.Size = New System.Drawing.Size(115, 13)
+        Me.Label4.Location = New System.Drawing.Point(10, 92)
+        Me.Label4.Size = New System.Drawing.Size(115, 18)
         Me.Label4.Name = "Label4"
         Me.Label4.Text = "Locul nasterii:"
         '
@@ -268,8 +268,8 @@ Partial Class frmAddFP
         '
         'Label5
         '
-        Me.Label5.Location = New System.Drawing.Point(10, 21)
-        Me.Label5.Size = New System.Drawing.Size(40, 13)
+        Me.Label5.Location = New System.Drawing.Point(10, 20)
+        Me.Label5.Size = New System.Drawing.Size(40, 18)
         Me.Label5.Name = "Label5"
         Me.Label5.Text = "Seria:"
         '
@@ -282,8 +282,8 @@ Partial Class frmAddFP
         '
         'Label6
         '
-        Me.Label6.Location = New System.Drawing.Point(110, 21)
-        Me.Label6.Size = New System.Drawing.Size(55, 13)
+        Me.Label6.Location = New System.Drawing.Point(110, 20)
+        Me.Label6.Size = New System.Drawing.Size(55, 18)
         Me.Label6.Name = "Label6"
         Me.Label6.Text = "Numãrul:"
         '
@@ -296,8 +296,8 @@ Partial Class frmAddFP
         '
         'Label7
         '
-        Me.Label7.Location = New System.Drawing.Point(255, 21)
-        Me.Label7.Size = New System.Drawing.Size(55, 13)
+        Me.Label7.Location = New System.Drawing.Point(255, 20)
+        Me.Label7.Size = New System.Drawing.Size(55, 18)
         Me.Label7.Name = "Label7"
         Me.Label7.Text = "Eliberat:"
         '
@@ -310,8 +310,8 @@ Partial Class frmAddFP
         '
         'Label8
         '
-        Me.Label8.Location = New System.Drawing.Point(10, 47)
-        Me.Label8.Size = New System.Drawing.Size(95, 13)
+        Me.Label8.Location = New System.Drawing.Point(10, 46)
+        Me.Label8.Size = New System.Drawing.Size(95, 18)
         Me.Label8.Name = "Label8"
         Me.Label8.Text = "Data eliberãrii:"
         '
@@ -354,8 +354,8 @@ Partial Class frmAddFP
         '
         'Label9
         '
-        Me.Label9.Location = New System.Drawing.Point(10, 47)
-        Me.Label9.Size = New System.Drawing.Size(60, 13)
+        Me.Label9.Location = New System.Drawing.Point(10, 46)
+        Me.Label9.Size = New System.Drawing.Size(60, 18)
         Me.Label9.Name = "Label9"
         Me.Label9.Text = "Categoria:"
         '
@@ -368,8 +368,8 @@ Partial Class frmAddFP
         '
         'Label10
         '
-        Me.Label10.Location = New System.Drawing.Point(122, 47)
-        Me.Label10.Size = New System.Drawing.Size(35, 13)
+        Me.Label10.Location = New System.Drawing.Point(122, 46)
+        Me.Label10.Size = New System.Drawing.Size(35, 18)
         Me.Label10.Name = "Label10"
         Me.Label10.Text = "Anul:"
         '
@@ -406,8 +406,8 @@ Partial Class frmAddFP
         '
         'Label11
         '
-        Me.Label11.Location = New System.Drawing.Point(10, 15)
-        Me.Label11.Size = New System.Drawing.Size(115, 13)
+        Me.Label11.Location = New System.Drawing.Point(10, 14)
+        Me.Label11.Size = New System.Drawing.Size(115, 18)
         Me.Label11.Name = "Label11"
         Me.Label11.Text = "Diverse:"
         '
@@ -422,8 +422,8 @@ Partial Class frmAddFP
         '
         'Label12
         '
-        Me.Label12.Location = New System.Drawing.Point(10, 175)
-        Me.Label12.Size = New System.Drawing.Size(115, 13)
+        Me.Label12.Location = New System.Drawing.Point(10, 174)
+        Me.Label12.Size = New System.Drawing.Size(115, 18)
         Me.Label12.Name = "Label12"
         Me.Label12.Text = "Întocmit:"
         '
@@ -436,8 +436,8 @@ Partial Class frmAddFP
         '
         'Label13
         '
-        Me.Label13.Location = New System.Drawing.Point(10, 201)
-        Me.Label13.Size = New System.Drawing.Size(115, 13)
+        Me.Label13.Location = New System.Drawing.Point(10, 200)
+        Me.Label13.Size = New System.Drawing.Size(115, 18)
         Me.Label13.Name = "Label13"
         Me.Label13.Text = "Data:"
         '
