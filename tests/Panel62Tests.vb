@@ -57,6 +57,14 @@ Public Class Panel62Tests
         Assert.Contains(text, File.ReadAllText(txt))
     End Sub
 
+    ''' <summary>Closing asks first; answering No keeps the register open.</summary>
+    Private Shared Sub IntreabaLaInchidere(ByVal f As Form, ByVal text As String)
+        Dim r = UI.Answer("No")
+        f.Close()
+        Assert.Contains(text, r.Mesaj)
+        Assert.False(f.IsDisposed)
+    End Sub
+
     Private Shared Function Taburi(ByVal s As Form) As String()
         Return CType(s.Controls("TabControl1"), TabControl).TabPages.Cast(Of TabPage).Select(Function(p) p.Text).ToArray()
     End Function
@@ -103,6 +111,7 @@ Public Class Panel62Tests
                                             f.ToolStripButton8.PerformClick()
                                             Assert.Contains("propunerea nr. 2", r.Mesaj)
                                             Assert.Equal("1", UI.Texts(f.ListView1))
+                                            IntreabaLaInchidere(f, "închideti tabelul centralizator cu propuneri")
                                         End Sub)
                End Sub)
     End Sub
@@ -186,6 +195,7 @@ Public Class Panel62Tests
                                              f.ToolStripButton8.PerformClick()
                                              Assert.Contains("contractul de service 3/2008", r.Mesaj)
                                              Assert.Equal("1,1,2", UI.Texts(f.ListView1))
+                                             IntreabaLaInchidere(f, "închideti lista contractelor de service")
                                          End Sub)
                End Sub)
     End Sub
@@ -315,6 +325,7 @@ Public Class Panel62Tests
                                           f.ToolStripButton8.PerformClick()
                                           Assert.Contains("fisa personalã a lui Popescu Ion", r2.Mesaj)
                                           Assert.Equal("Avram", UI.Texts(f.ListView1))
+                                          IntreabaLaInchidere(f, "închideti fisele personale")
                                       End Sub)
                End Sub)
     End Sub
@@ -400,6 +411,7 @@ Public Class Panel62Tests
                                             UI.Answer("Yes")
                                             f.ToolStripButton8.PerformClick()
                                             Assert.Equal("2", UI.Texts(f.ListView1))
+                                            IntreabaLaInchidere(f, "închideti fereastra ""Fisele instruirii""")
                                         End Sub)
                End Sub)
     End Sub
@@ -521,6 +533,7 @@ Public Class Panel62Tests
                                               UI.Answer("Yes")
                                               f.ToolStripButton8.PerformClick()
                                               Assert.Equal("2", UI.Texts(f.ListView1))
+                                              IntreabaLaInchidere(f, "închideti fereastra ""Fisele de evidentã")
                                           End Sub)
                End Sub)
     End Sub
