@@ -398,7 +398,7 @@ Public Class frmCA
         frmExpHTMLCA.ShowDialog()
     End Sub
 
-    Private Sub HistogramaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HistogramaToolStripMenuItem.Click
+    Private Sub HistogramaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HistogramaToolStripMenuItem.Click, PieToolStripMenuItem.Click
         If ListView1.Items.Count = 0 Then
             MsgBox("Chestionarul este gol!", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Atentie!")
             Exit Sub
@@ -407,7 +407,7 @@ Public Class frmCA
         Dim k As Integer = 0
         For i = 0 To ListView1.Items.Count - 1
             ' Columns 2 to 5 hold the Î, PÎ, NÎ and NA marks. Any non-empty text counts as a mark,
-            ' and the histogram is shown only when at least one mark exists.
+            ' and the histogram or the pie is shown only when at least one mark exists.
             If ListView1.Items(i).SubItems.Item(2).Text <> "" Then
                 k = k + 1
             End If
@@ -428,16 +428,7 @@ Public Class frmCA
 
         ' The flag selects the chart kind for frmCAStat: True for the histogram, False for the
         ' pie.
-        bGraphType = True
-        frmCAStat.ShowDialog()
-    End Sub
-
-    Private Sub PieToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PieToolStripMenuItem.Click
-        If ListView1.Items.Count = 0 Then
-            MsgBox("Chestionarul este gol!", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Atentie!")
-            Exit Sub
-        End If
-        bGraphType = False
+        bGraphType = sender Is HistogramaToolStripMenuItem
         frmCAStat.ShowDialog()
     End Sub
 

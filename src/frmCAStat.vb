@@ -241,11 +241,11 @@ Public Class frmCAStat
 
     Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         If bGraphType = True Then
-            ' Options tab 3 holds the histogram colours and tab 4 the pie colours.
-            frmOptiuni.TabControl1.SelectTab(3)
+            ' Options tab 2 holds the histogram colours and tab 3 the pie colours.
+            frmOptiuni.TabControl1.SelectTab(2)
             frmOptiuni.ShowDialog()
         Else
-            frmOptiuni.TabControl1.SelectTab(4)
+            frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog()
         End If
 

@@ -399,15 +399,15 @@ Public Class frmNPStat
     End Sub
 
     ''' <summary>
-    ''' Opens the options on tab index 3 for histogram settings or 4 for pie settings. The tabs are
+    ''' Opens the options on tab index 2 for histogram settings or 3 for pie settings. The tabs are
     ''' rebuilt after the dialog closes so that saved colours take effect.
     ''' </summary>
     Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         If bGraphType Then
-            frmOptiuni.TabControl1.SelectTab(3)
+            frmOptiuni.TabControl1.SelectTab(2)
             frmOptiuni.ShowDialog()
         Else
-            frmOptiuni.TabControl1.SelectTab(4)
+            frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog()
         End If
 

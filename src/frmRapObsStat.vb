@@ -291,16 +291,16 @@ Public Class frmRapObsStat
 
 
     ''' <summary>
-    ''' Options opens on page 3 for histogram settings and page 4 for pie settings. Because the
+    ''' Options opens on page 2 for histogram settings and page 3 for pie settings. Because the
     ''' dialog is modal, the redraw below runs after it closes and reads the new saved colours. It
     ''' redraws even if nothing was changed.
     ''' </summary>
     Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         If bGraphType = True Then
-            frmOptiuni.TabControl1.SelectTab(3)
+            frmOptiuni.TabControl1.SelectTab(2)
             frmOptiuni.ShowDialog()
         Else
-            frmOptiuni.TabControl1.SelectTab(4)
+            frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog()
         End If
 
