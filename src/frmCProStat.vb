@@ -331,12 +331,12 @@ Public Class frmCProStat
 
     Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
 
-        ' Opens the options dialog on tab 3 for histogram colours and on tab 4 for pie colours.
+        ' Opens the options dialog on tab 2 for histogram colours and on tab 3 for pie colours.
         If bGraphType = True Then
-            frmOptiuni.TabControl1.SelectTab(3)
+            frmOptiuni.TabControl1.SelectTab(2)
             frmOptiuni.ShowDialog()
         Else
-            frmOptiuni.TabControl1.SelectTab(4)
+            frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog()
         End If
 

@@ -156,7 +156,7 @@ Partial Class frmDConfStat
         '
         'HelpProvider1
         '
-        Me.HelpProvider1.HelpNamespace = "C:\Program Files\Softany\WinCHM\Projects\isoAssist\isoAssist.chm"
+        Me.HelpProvider1.HelpNamespace = "isoassist.chm"
         '
         'frmDConfStat
         '

@@ -307,17 +307,17 @@ Public Class frmDConfStat
     End Sub
 
     ''' <summary>
-    ''' Opens the options on the colour tab that matches the current chart: 3 for the histogram, 4
+    ''' Opens the options on the colour tab that matches the current chart: 2 for the histogram, 3
     ''' for the pie. After that dialog closes, the tabs are rebuilt so that newly saved colours take
     ''' effect.
     ''' </summary>
     Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         'Pune sa se selecteaza culoarea axei
         If bGraphType Then
-            frmOptiuni.TabControl1.SelectTab(3)
+            frmOptiuni.TabControl1.SelectTab(2)
             frmOptiuni.ShowDialog()
         Else
-            frmOptiuni.TabControl1.SelectTab(4)
+            frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog()
         End If
         Me.Controls.Remove(Me.Controls("TabControl1"))

@@ -617,7 +617,7 @@ Public Class frmFLUP
     Private Sub ToolStripButton12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton12.Click
 
         If ListView1.Items.Count = 0 Then
-            MsgBox("Centralizatorul este gol!", MsgBoxStyle.Exclamation, "Atentie!")
+            MsgBox("Lista este goalã!", MsgBoxStyle.Exclamation, "Atentie!")
             Exit Sub
         End If
 

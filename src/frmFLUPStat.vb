@@ -327,15 +327,15 @@ Public Class frmFLUPStat
     End Sub
 
     ''' <summary>
-    ''' This opens frmOptiuni on tab 3 for histograms and tab 4 for pies. After the dialog closes,
+    ''' This opens frmOptiuni on tab 2 for histograms and tab 3 for pies. After the dialog closes,
     ''' the charts are rebuilt so changed colours show at once.
     ''' </summary>
     Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         If bGraphType = True Then
-            frmOptiuni.TabControl1.SelectTab(3)
+            frmOptiuni.TabControl1.SelectTab(2)
             frmOptiuni.ShowDialog()
         Else
-            frmOptiuni.TabControl1.SelectTab(4)
+            frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog()
         End If
         'sterg tabcontrol-ul

@@ -284,7 +284,7 @@ Public Class frmFLUPTip
             oCustomRect = New RectangleF(x, y + 978, 375, 30)
 
             If sKeySettings.GetSetting("CFFLUP") = "" Then
-                e.Graphics.DrawString("Formular Cod: F-7.3-02", sFont, Brushes.Black, oCustomRect, oStringFormat)
+                e.Graphics.DrawString("Formular Cod: F-7.3-02/1.1", sFont, Brushes.Black, oCustomRect, oStringFormat)
             Else
                 e.Graphics.DrawString("Formular Cod: " & sKeySettings.GetSetting("CFFLUP"), sFont, Brushes.Black, oCustomRect, oStringFormat)
             End If
@@ -396,7 +396,7 @@ Public Class frmFLUPTip
             oCustomRect = New RectangleF(x, y + 978, 375, 30)
 
             If sKeySettings.GetSetting("CFFLUP") = "" Then
-                e.Graphics.DrawString("Formular Cod: F-7.3-02", sFont, Brushes.Black, oCustomRect, oStringFormat)
+                e.Graphics.DrawString("Formular Cod: F-7.3-02/1.1", sFont, Brushes.Black, oCustomRect, oStringFormat)
             Else
                 e.Graphics.DrawString("Formular Cod: " & sKeySettings.GetSetting("CFFLUP"), sFont, Brushes.Black, oCustomRect, oStringFormat)
             End If
@@ -441,7 +441,7 @@ Public Class frmFLUPTip
             oCustomRect = New RectangleF(x, y + 978, 375, 30)
 
             If sKeySettings.GetSetting("CFFLUP") = "" Then
-                e.Graphics.DrawString("Formular Cod: F-7.3-02", sFont, Brushes.Black, oCustomRect, oStringFormat)
+                e.Graphics.DrawString("Formular Cod: F-7.3-02/1.1", sFont, Brushes.Black, oCustomRect, oStringFormat)
             Else
                 e.Graphics.DrawString("Formular Cod: " & sKeySettings.GetSetting("CFFLUP"), sFont, Brushes.Black, oCustomRect, oStringFormat)
             End If

@@ -314,11 +314,11 @@ Public Class frmFisULStat
 
     Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         If bGraphType = True Then
-            ' Tab 3 of the options dialog holds histogram colours and tab 4 pie colours.
-            frmOptiuni.TabControl1.SelectTab(3)
+            ' Tab 2 of the options dialog holds histogram colours and tab 3 pie colours.
+            frmOptiuni.TabControl1.SelectTab(2)
             frmOptiuni.ShowDialog()
         Else
-            frmOptiuni.TabControl1.SelectTab(4)
+            frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog()
         End If
 

@@ -313,11 +313,11 @@ Public Class frmPVAStat
 
     Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         If bGraphType Then
-            ' Indexes 3 and 4 must follow the tab order of frmOptiuni.
-            frmOptiuni.TabControl1.SelectTab(3) 'pti. Statitici generale Histograme
+            ' Indexes 2 and 3 must follow the tab order of frmOptiuni.
+            frmOptiuni.TabControl1.SelectTab(2) 'pti. Statitici generale Histograme
             frmOptiuni.ShowDialog()
         Else
-            frmOptiuni.TabControl1.SelectTab(4) 'pentru statistici generale Pie
+            frmOptiuni.TabControl1.SelectTab(3) 'pentru statistici generale Pie
             frmOptiuni.ShowDialog()
         End If
 

@@ -433,15 +433,15 @@ Public Class frmRegDCStat
     End Sub
 
     ''' <summary>
-    ''' Opens the options dialog on the page for the current chart type: page 3 for the histogram,
-    ''' page 4 for the pie. The tabs are then rebuilt so the new colours are read from the settings.
+    ''' Opens the options dialog on the page for the current chart type: page 2 for the histogram,
+    ''' page 3 for the pie. The tabs are then rebuilt so the new colours are read from the settings.
     ''' </summary>
     Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         If bGraphType = True Then 'Daca este histogramã
-            frmOptiuni.TabControl1.SelectTab(3)
+            frmOptiuni.TabControl1.SelectTab(2)
             frmOptiuni.ShowDialog()
         Else
-            frmOptiuni.TabControl1.SelectTab(4)
+            frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog()
         End If
 
