@@ -297,13 +297,13 @@ Public Class frmFisACCStat
     End Sub
 
     Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
-        ' The options dialog opens on the page that fits the current chart type: 3 for histogram,
-        ' 4 for pie.
+        ' The options dialog opens on the page that fits the current chart type: 2 for histogram,
+        ' 3 for pie.
         If bGraphType Then
-            frmOptiuni.TabControl1.SelectTab(3)
+            frmOptiuni.TabControl1.SelectTab(2)
             frmOptiuni.ShowDialog()
         Else
-            frmOptiuni.TabControl1.SelectTab(4)
+            frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog()
         End If
 

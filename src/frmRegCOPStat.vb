@@ -355,11 +355,11 @@ Public Class frmRegCOPStat
 
     Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         If bGraphType Then
-            ' Tab index 3 holds the histogram colours and index 4 the pie colours.
-            frmOptiuni.TabControl1.SelectTab(3)
+            ' Tab index 2 holds the histogram colours and index 3 the pie colours.
+            frmOptiuni.TabControl1.SelectTab(2)
             frmOptiuni.ShowDialog() ' Color pentru Grafic Histograma
         Else
-            frmOptiuni.TabControl1.SelectTab(4)
+            frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog() ' Color pentru Grafic Pie
         End If
 

@@ -168,7 +168,8 @@ Public Class frmRegCOPTip
         ' first.
         If pageTotal = 0 Then
             linesPerPage = 30
-            pageTotal = Math.Ceiling(frmRegCOP.ListView1.Items.Count / linesPerPage)
+            ' Each page holds linesPerPage + 1 rows.
+            pageTotal = Math.Ceiling(frmRegCOP.ListView1.Items.Count / (linesPerPage + 1))
             ' nNrOfPages is set only here, so page navigation and the dialog's page range depend
             ' on the document having been rendered at least once.
             nNrOfPages = pageTotal

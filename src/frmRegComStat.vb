@@ -376,15 +376,15 @@ Public Class frmRegComStat
     End Sub
 
     ''' <summary>
-    ''' Opens the options dialog on tab index 3 for histograms and 4 for pies. After it closes, the
+    ''' Opens the options dialog on tab index 2 for histograms and 3 for pies. After it closes, the
     ''' charts are rebuilt, because the colours are read from the settings only while drawing.
     ''' </summary>
     Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         If bGraphType Then
-            frmOptiuni.TabControl1.SelectTab(3)
+            frmOptiuni.TabControl1.SelectTab(2)
             frmOptiuni.ShowDialog()
         Else
-            frmOptiuni.TabControl1.SelectTab(4)
+            frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog()
         End If
         ' Must run before DeseneazaTaburile adds a new control with the same name.

@@ -154,10 +154,10 @@ Public Class frmRegComTip
 
         If pageTotal = 0 Then
             linesPerPage = 30
-            ' The page total divides by 30, while pages advance by 31 items. For example, 61 items
-            ' give 3 pages. This runs only while pageTotal is 0, and every finished run resets it
-            ' to 0, so each preview or print run recounts from the list.
-            pageTotal = Math.Ceiling(frmRegCom.ListView1.Items.Count / linesPerPage)
+            ' Pages advance by linesPerPage + 1 (31) items. For example, 62 items give 2 pages.
+            ' This runs only while pageTotal is 0, and every finished run resets it to 0, so each
+            ' preview or print run recounts from the list.
+            pageTotal = Math.Ceiling(frmRegCom.ListView1.Items.Count / (linesPerPage + 1))
             nNrOfPages = pageTotal
             ToolStripStatusLabel2.Text = "Numãr de pagini: " & pageTotal
         End If

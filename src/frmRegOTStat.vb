@@ -290,15 +290,15 @@ Public Class frmRegOTStat
     End Sub
 
     ''' <summary>
-    ''' Opens frmOptiuni on tab 3 for the histogram or tab 4 for the pie. After the dialog closes,
+    ''' Opens frmOptiuni on tab 2 for the histogram or tab 3 for the pie. After the dialog closes,
     ''' the tabs are rebuilt so changed colours show.
     ''' </summary>
     Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         If Grafice.bGraphType = True Then
-            frmOptiuni.TabControl1.SelectTab(3)
+            frmOptiuni.TabControl1.SelectTab(2)
             frmOptiuni.ShowDialog()
         Else
-            frmOptiuni.TabControl1.SelectTab(4)
+            frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog()
         End If
         ' Every redraw must remove the current "TabControl1" first. DeseneazaTaburile adds a new
