@@ -35,6 +35,28 @@ Public Class ListViewItemSorterClass
         End Set
     End Property
 
+    ''' <summary>
+    ''' Sorteazã lista dupã coloana col, cum o fac formularele registrelor la clic pe antet: primul
+    ''' clic crescãtor, urmãtorul invers. Sortatorul este chiar cel al listei.
+    ''' </summary>
+    Public Shared Sub SorteazaDupaColoana(ByVal lv As ListView, ByVal col As Integer)
+        Dim s As ListViewItemSorterClass = TryCast(lv.ListViewItemSorter, ListViewItemSorterClass)
+        Dim bNou As Boolean = s Is Nothing
+        If bNou Then s = New ListViewItemSorterClass()
+        s.CultureInfoName = "iv"
+        s.Column = col
+        s.ColumnType = s.DetectColumnType(lv, col)
+        s.CompareMethod = CompareMethod.Binary
+        s.CompareFromLeftToDiff = False
+        s.InvertSortOrder()
+        If bNou Then
+            lv.ListViewItemSorter = s
+        Else
+            lv.Sort()
+        End If
+        lv.Columns(col).ImageKey = CStr(s.SortOrder)
+    End Sub
+
     Public Sub InvertSortOrder()
         If SortOrder = SortOrder.Ascending Then SortOrder = SortOrder.Descending Else SortOrder = SortOrder.Ascending
     End Sub

@@ -39,13 +39,7 @@ Public Class frmAddFisUL
         fisa.SubItems.Add(TextBox4.Text)
         fisa.SubItems.Add(TextBox5.Text)
         ' Fiecare celulã a fiecãrei operatii, urmatã de "|", cum o citesc frmModFisUL si frmFisULTip.
-        Dim operatii As String = ""
-        For i As Integer = 0 To ListView1.Items.Count - 1
-            For j As Integer = 0 To ListView1.Columns.Count - 1
-                operatii = operatii & ListView1.Items(i).SubItems(j).Text & "|"
-            Next
-        Next
-        fisa.SubItems.Add(operatii)
+        fisa.SubItems.Add(Impacheteaza(ListView1))
         frmFisUL.ListView1.Items.Add(fisa)
         Me.Close()
     End Sub

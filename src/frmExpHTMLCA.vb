@@ -18,11 +18,8 @@ Public Class frmExpHTMLCA
         SaveFileDialog1.RestoreDirectory = True
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
-                Dim mySettings As New AppSettings(AppSettings.Config.PrivateFile)
-                Dim sCod As String = mySettings.GetSetting("CFChestAudit")
-                If sCod = "" Then sCod = "F-8.2.2-04/1.1"
                 ExportaChestAuditHTML(SaveFileDialog1.FileName, frmCA.ListView1, TextBox1.Text, sDenumireaOrganizatiei, TextBox2.Text, _
-                                      TextBox3.Text, DateTimePicker1.Text, TextBox4.Text, sCod)
+                                      TextBox3.Text, DateTimePicker1.Text, TextBox4.Text, frmTiparire.CodFormular("CFChestAudit", "F-8.2.2-04/1.1"))
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã export fisierul.", "Eroare la export", _
                 MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)

@@ -21,11 +21,9 @@ Public Class frmExpHTMLPA
         SaveFileDialog1.FilterIndex = 1
         SaveFileDialog1.RestoreDirectory = True
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Dim mygSettings As New AppSettings(AppSettings.Config.PrivateFile)
-            Dim sCodFormular As String = mygSettings.GetSetting("CFPlanAudit")
-            If sCodFormular = "" Then sCodFormular = "F-8.2.2-03/1.1"
             Try
-                ExportaPlandAuditHTML(SaveFileDialog1.FileName, frmPlanAudit.ListView1, TextBox1.Text, DateTimePicker1.Text, sDenumireaOrganizatiei, sCodFormular, _
+                ExportaPlandAuditHTML(SaveFileDialog1.FileName, frmPlanAudit.ListView1, TextBox1.Text, DateTimePicker1.Text, sDenumireaOrganizatiei, _
+                                      frmTiparire.CodFormular("CFPlanAudit", "F-8.2.2-03/1.1"), _
                                       TextBox2.Text, TextBox3.Text, TextBox4.Text, TextBox5.Text, TextBox6.Text, TextBox7.Text)
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã export fisierul.", "Eroare la export", _

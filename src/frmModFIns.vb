@@ -4,8 +4,6 @@
 ''' </summary>
 Public Class frmModFIns
 
-    Private k As ListViewItemSorterClass
-
     Private Sub frmModFIns_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Dispose()
     End Sub
@@ -129,22 +127,7 @@ Public Class frmModFIns
     End Sub
 
     Private Sub ListView1_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles ListView1.ColumnClick
-        If k Is Nothing Then
-            k = New ListViewItemSorterClass
-            ListView1.ListViewItemSorter = Nothing
-        End If
-        k.CultureInfoName = "iv"
-        k.Column = e.Column
-        k.ColumnType = k.DetectColumnType(ListView1, e.Column)
-        k.CompareMethod = CompareMethod.Binary
-        k.CompareFromLeftToDiff = False
-        k.InvertSortOrder()
-        If ListView1.ListViewItemSorter Is Nothing Then
-            ListView1.ListViewItemSorter = k
-        Else
-            ListView1.Sort()
-        End If
-        ListView1.Columns(e.Column).ImageKey = CStr(k.SortOrder)
+        ListViewItemSorterClass.SorteazaDupaColoana(ListView1, e.Column)
     End Sub
 #End Region
 End Class

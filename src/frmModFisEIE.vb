@@ -4,8 +4,6 @@
 ''' </summary>
 Public Class frmModFisEIE
 
-    Private l As ListViewItemSorterClass
-
     Private Sub frmModFisEIE_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Me.Dispose()
     End Sub
@@ -118,22 +116,7 @@ Public Class frmModFisEIE
     End Sub
 
     Private Sub ListView1_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles ListView1.ColumnClick
-        If l Is Nothing Then
-            l = New ListViewItemSorterClass
-            ListView1.ListViewItemSorter = Nothing
-        End If
-        l.CultureInfoName = "iv"
-        l.Column = e.Column
-        l.ColumnType = l.DetectColumnType(ListView1, e.Column)
-        l.CompareMethod = CompareMethod.Binary
-        l.CompareFromLeftToDiff = False
-        l.InvertSortOrder()
-        If ListView1.ListViewItemSorter Is Nothing Then
-            ListView1.ListViewItemSorter = l
-        Else
-            ListView1.Sort()
-        End If
-        ListView1.Columns(e.Column).ImageKey = CStr(l.SortOrder)
+        ListViewItemSorterClass.SorteazaDupaColoana(ListView1, e.Column)
     End Sub
 #End Region
 End Class

@@ -9,8 +9,13 @@ Public Class frmProgAITipOpt
     Friend WithEvents SaveFileDialog1 As New SaveFileDialog
 
     Protected Overrides Function FormTiparire() As Form
+        Return CuOptiuni(New frmTiparire(frmProgAI.ListView1, "PROGRAM DE AUDITURI INTERNE", "CFProgAudInt", "F-8.2.2-02/1.1"))
+    End Function
+
+    Protected Overrides Sub Accepta()
         If Not bExportHTML Then
-            Return CuOptiuni(New frmTiparire(frmProgAI.ListView1, "PROGRAM DE AUDITURI INTERNE", "CFProgAudInt", "F-8.2.2-02/1.1"))
+            MyBase.Accepta()
+            Exit Sub
         End If
         SaveFileDialog1.FileName = "program"
         SaveFileDialog1.Title = "Exportã program de audituri interne"
@@ -20,16 +25,13 @@ Public Class frmProgAITipOpt
         SaveFileDialog1.RestoreDirectory = True
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
-                Dim mySettings As New AppSettings(AppSettings.Config.PrivateFile)
-                Dim sCod As String = mySettings.GetSetting("CFProgAudInt")
-                If sCod = "" Then sCod = "F-8.2.2-02/1.1"
-                ExportaProgAuditHTML(SaveFileDialog1.FileName, frmProgAI.ListView1, TextBox2.Text, sDenumireaOrganizatiei, Label4.Text, TextBox3.Text, TextBox4.Text, sCod)
+                ExportaProgAuditHTML(SaveFileDialog1.FileName, frmProgAI.ListView1, TextBox2.Text, sDenumireaOrganizatiei, Label4.Text, TextBox3.Text, TextBox4.Text, _
+                                     frmTiparire.CodFormular("CFProgAudInt", "F-8.2.2-02/1.1"))
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã export fisierul.", "Eroare la export", _
                 MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
             Me.Close()
         End If
-        Return Nothing
-    End Function
+    End Sub
 End Class

@@ -86,9 +86,7 @@ Public Class frmRand
 
     Private Sub SeteazaCamp(ByVal i As Integer, ByVal s As String)
         If TypeOf Campuri(i) Is DateTimePicker Then
-            Dim d As Date
-            If Not Date.TryParseExact(s, "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, d) Then d = Today
-            CType(Campuri(i), DateTimePicker).Value = d
+            CType(Campuri(i), DateTimePicker).Value = CitesteData(s)
         Else
             Campuri(i).Text = s
         End If

@@ -20,7 +20,6 @@ Public Class frmRegistru
     ''' <summary>Coloana de datã din care se iau anii pentru statistici (-1: fãrã statistici).</summary>
     Protected iColStat As Integer = -1
     Private latimi() As Integer = {}
-    Private ck As ListViewItemSorterClass
 
     ''' <param name="titlu">titlul ferestrei si al tipãririi</param>
     ''' <param name="cheie">prefixul cheilor pentru lãtimea coloanelor, de ex. "RegIN"</param>
@@ -195,24 +194,7 @@ Public Class frmRegistru
     End Sub
 
     Private Sub ListView1_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles ListView1.ColumnClick
-        If ck Is Nothing Then
-            ck = New ListViewItemSorterClass()
-            ListView1.ListViewItemSorter = Nothing
-        End If
-        With ck
-            .CultureInfoName = "iv"
-            .Column = e.Column
-            .ColumnType = .DetectColumnType(ListView1, e.Column)
-            .CompareMethod = CompareMethod.Binary
-            .CompareFromLeftToDiff = False
-            .InvertSortOrder()
-        End With
-        If ListView1.ListViewItemSorter Is Nothing Then
-            ListView1.ListViewItemSorter = ck
-        Else
-            ListView1.Sort()
-        End If
-        ListView1.Columns(e.Column).ImageKey = CType(ck.SortOrder, String)
+        ListViewItemSorterClass.SorteazaDupaColoana(ListView1, e.Column)
     End Sub
 #End Region
 

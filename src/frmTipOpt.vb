@@ -34,6 +34,11 @@ Public Class frmTipOpt
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        Accepta()
+    End Sub
+
+    ''' <summary>Ce face OK: deschide formularul de tipãrire.</summary>
+    Protected Overridable Sub Accepta()
         Dim frm As Form = FormTiparire()
         If frm Is Nothing Then Exit Sub
         frm.ShowDialog()

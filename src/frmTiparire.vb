@@ -187,9 +187,15 @@ Public Class frmTiparire
     End Sub
 
     Protected Function CodFormular() As String
+        Return CodFormular(sCheieCod, sCodImplicit)
+    End Function
+
+    ''' <summary>Codul formularului din Optiuni (cheia cheieCod), sau codul implicit când lipseste.</summary>
+    Friend Shared Function CodFormular(ByVal cheieCod As String, ByVal codImplicit As String) As String
         Dim sConfigKey As New AppSettings(AppSettings.Config.PrivateFile)
-        If sCheieCod = "" OrElse sConfigKey.GetSetting(sCheieCod) = "" Then Return sCodImplicit
-        Return sConfigKey.GetSetting(sCheieCod)
+        Dim sCod As String = If(cheieCod = "", "", sConfigKey.GetSetting(cheieCod))
+        If sCod = "" Then Return codImplicit
+        Return sCod
     End Function
 
     ''' <summary>Lãtimile coloanelor registrului, aduse la lãtimea paginii.</summary>
