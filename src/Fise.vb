@@ -12,6 +12,11 @@ Module Fise
         Return Today
     End Function
 
+    ''' <summary>Data ca text "dd/MM/yyyy", cum o scriu registrele.</summary>
+    Friend Function ScrieData(ByVal d As Date) As String
+        Return d.ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
+    End Function
+
     ''' <summary>Textul coloanei pentru rândurile listei lv.</summary>
     Friend Function Impacheteaza(ByVal lv As ListView) As String
         Dim s As String = ""

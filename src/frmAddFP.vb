@@ -62,10 +62,6 @@ Public Class frmAddFP
         DateTimePicker3.Value = CitesteData(v(14))
     End Sub
 
-    Private Function Data(ByVal d As DateTimePicker) As String
-        Return d.Value.ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
-    End Function
-
     ' Adaugã / Modificã
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         If TextBox1.Text.Trim() = "" Then
@@ -74,14 +70,14 @@ Public Class frmAddFP
             MsgBox("Vã rog introduceti numele!", MsgBoxStyle.Exclamation, "Eroare")
             Exit Sub
         End If
-        Dim v() As String = {TextBox1.Text, TextBox2.Text, Data(DateTimePicker1), TextBox3.Text, _
+        Dim v() As String = {TextBox1.Text, TextBox2.Text, ScrieData(DateTimePicker1.Value), TextBox3.Text, _
                              If(RadioButton1.Checked, "Stabil: ", "Flotant: ") & TextBox4.Text, _
-                             TextBox5.Text & "|" & TextBox6.Text & "|" & TextBox7.Text & "|" & Data(DateTimePicker2), _
+                             TextBox5.Text & "|" & TextBox6.Text & "|" & TextBox7.Text & "|" & ScrieData(DateTimePicker2.Value), _
                              If(RadioButton3.Checked, "Cãsãtorit(ã)", "Necãsãtorit(ã)"), _
                              If(CheckBox1.Checked, "Da|" & TextBox8.Text & "|" & TextBox9.Text, "Nu"), _
                              Impacheteaza(DataGridView1, True), Impacheteaza(DataGridView2, True), _
                              Impacheteaza(DataGridView3, False), Impacheteaza(DataGridView4, True), _
-                             TextBox10.Text, TextBox11.Text, Data(DateTimePicker3)}
+                             TextBox10.Text, TextBox11.Text, ScrieData(DateTimePicker3.Value)}
         If bModifica Then
             Dim itm As ListViewItem = frmFP.ListView1.SelectedItems(0)
             While itm.SubItems.Count < v.Length

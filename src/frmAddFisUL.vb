@@ -34,7 +34,7 @@ Public Class frmAddFisUL
         End If
 
         Dim fisa As New ListViewItem(TextBox1.Text)
-        fisa.SubItems.Add(DateTimePicker1.Value.ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture))
+        fisa.SubItems.Add(ScrieData(DateTimePicker1.Value))
         fisa.SubItems.Add(TextBox3.Text)
         fisa.SubItems.Add(TextBox4.Text)
         fisa.SubItems.Add(TextBox5.Text)

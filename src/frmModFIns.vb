@@ -40,7 +40,7 @@ Public Class frmModFIns
                 End If
             Next
         End If
-        Dim v() As String = {TextBox1.Text, DateTimePicker1.Value.ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture), _
+        Dim v() As String = {TextBox1.Text, ScrieData(DateTimePicker1.Value), _
                              TextBox3.Text, TextBox4.Text, TextBox5.Text, TextBox6.Text, TextBox7.Text, Impacheteaza(ListView1), TextBox9.Text, TextBox10.Text}
         For i As Integer = 0 To v.Length - 1
             frmFIns.ListView1.SelectedItems(0).SubItems(i).Text = v(i)

@@ -97,7 +97,7 @@ Public Class frmRand
         Dim v(Campuri.Count - 1) As String
         For i As Integer = 0 To Campuri.Count - 1
             If TypeOf Campuri(i) Is DateTimePicker Then
-                v(i) = CType(Campuri(i), DateTimePicker).Value.ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
+                v(i) = ScrieData(CType(Campuri(i), DateTimePicker).Value)
             Else
                 v(i) = Campuri(i).Text
             End If
