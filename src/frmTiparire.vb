@@ -186,7 +186,7 @@ Public Class frmTiparire
         g.DrawString("Formular Cod: " & CodFormular(), fontText, Brushes.Black, rect, strFormat)
     End Sub
 
-    Protected Function CodFormular() As String
+    Protected Friend Function CodFormular() As String
         Return CodFormular(sCheieCod, sCodImplicit)
     End Function
 

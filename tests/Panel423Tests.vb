@@ -7,10 +7,6 @@ Imports System.Reflection
 ''' </summary>
 Public Class Panel423Tests
 
-    Private Shared Sub Deschide(Of T As frmRegistru)(ByVal buton As Func(Of frmMain, Button), ByVal body As Action(Of T))
-        UI.Open(Of T)(Sub() UI.ClickMain(buton), body)
-    End Sub
-
     ''' <summary>A row of n columns: the number, the date in column colData, "Text j nr N" elsewhere.</summary>
     Private Shared Function Rand(ByVal nr As String, ByVal data As String, ByVal n As Integer, ByVal colData As Integer) As String()
         Return Enumerable.Range(0, n).Select(Function(j) If(j = 0, nr, If(j = colData, data, "Text " & j & " nr " & nr))).ToArray()
@@ -122,7 +118,7 @@ Public Class Panel423Tests
                                 Sub(p)
                                     Assert.Equal(pagini, UI.Pages(p.PrintDocument1).Length)
                                     Assert.Equal(titlu, GetType(frmTiparire).GetField("sTitlu", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(p))
-                                    Assert.Equal(cod, GetType(frmTiparire).GetMethod("CodFormular", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(p, Nothing))
+                                    Assert.Equal(cod, p.CodFormular())
                                 End Sub)
     End Sub
 
@@ -160,7 +156,7 @@ Public Class Panel423Tests
 
 #Region "Registru de intrãri"
     Private Shared Sub RegIN(ByVal body As Action(Of frmRegIN))
-        Deschide(Of frmRegIN)(Function(m) m.Button14, body)
+        UI.OpenFromMain(Of frmRegIN)(Function(m) m.Button14, body)
     End Sub
 
     <Fact>
@@ -200,7 +196,7 @@ Public Class Panel423Tests
 
 #Region "Registru de iesiri"
     Private Shared Sub RegOUT(ByVal body As Action(Of frmRegOUT))
-        Deschide(Of frmRegOUT)(Function(m) m.Button35, body)
+        UI.OpenFromMain(Of frmRegOUT)(Function(m) m.Button35, body)
     End Sub
 
     <Fact>
@@ -240,7 +236,7 @@ Public Class Panel423Tests
 
 #Region "Centralizatorul procedurilor SMC"
     Private Shared Sub CPSMC(ByVal body As Action(Of frmCPSMC))
-        Deschide(Of frmCPSMC)(Function(m) m.Button37, body)
+        UI.OpenFromMain(Of frmCPSMC)(Function(m) m.Button37, body)
     End Sub
 
     <Fact>
@@ -304,7 +300,7 @@ Public Class Panel423Tests
 
 #Region "Registru de evidentã a deciziilor interne"
     Private Shared Sub RegDI(ByVal body As Action(Of frmRegDI))
-        Deschide(Of frmRegDI)(Function(m) m.Button9, body)
+        UI.OpenFromMain(Of frmRegDI)(Function(m) m.Button9, body)
     End Sub
 
     <Fact>
@@ -342,7 +338,7 @@ Public Class Panel423Tests
 
 #Region "Note interne"
     Private Shared Sub NI(ByVal body As Action(Of frmNI))
-        Deschide(Of frmNI)(Function(m) m.Button52, body)
+        UI.OpenFromMain(Of frmNI)(Function(m) m.Button52, body)
     End Sub
 
     <Fact>

@@ -5,10 +5,6 @@
 ''' </summary>
 Public Class Panel62Tests
 
-    Private Shared Sub Deschide(Of T As Form)(ByVal buton As Func(Of frmMain, Button), ByVal body As Action(Of T))
-        UI.Open(Of T)(Sub() UI.ClickMain(buton), body)
-    End Sub
-
     ''' <summary>Fills a frmRand dialog opened by a button and adds (or modifies) its row.</summary>
     Private Shared Sub Rand(Of T As Form)(ByVal buton As Button, ByVal ParamArray rand As String())
         UI.Open(Of T)(Sub() buton.PerformClick(), Sub(d)
@@ -88,7 +84,7 @@ Public Class Panel62Tests
     <Fact>
     Public Sub PropRecords()
         UI.Run(Sub()
-                   Deschide(Of frmProp)(Function(m) m.Button28,
+                   UI.OpenFromMain(Of frmProp)(Function(m) m.Button28,
                                         Sub(f)
                                             Propuneri(f)
                                             Assert.Equal("05/03/2007,10/01/2008", UI.Texts(f.ListView1, 1))
@@ -119,7 +115,7 @@ Public Class Panel62Tests
     <Fact>
     Public Sub PropFileStatisticsPrintSearch()
         UI.Run(Sub()
-                   Deschide(Of frmProp)(Function(m) m.Button28,
+                   UI.OpenFromMain(Of frmProp)(Function(m) m.Button28,
                                         Sub(f)
                                             Propuneri(f)
                                             FisierSiExport(f, "tcp", "Tabel centralizator cu propuneri", "Instruire Excel")
@@ -169,7 +165,7 @@ Public Class Panel62Tests
     <Fact>
     Public Sub LstCSRecordsAndFile()
         UI.Run(Sub()
-                   Deschide(Of frmLstCS)(Function(m) m.Button48,
+                   UI.OpenFromMain(Of frmLstCS)(Function(m) m.Button48,
                                          Sub(f)
                                              Contracte(f)
                                              Assert.Equal("31/12/2008,30/06/2009", UI.Texts(f.ListView1, 4))
@@ -203,7 +199,7 @@ Public Class Panel62Tests
     <Fact>
     Public Sub LstCSPrintAndSearch()
         UI.Run(Sub()
-                   Deschide(Of frmLstCS)(Function(m) m.Button48,
+                   UI.OpenFromMain(Of frmLstCS)(Function(m) m.Button48,
                                          Sub(f)
                                              Contracte(f)
                                              Dim pagini = 0
@@ -277,7 +273,7 @@ Public Class Panel62Tests
     <Fact>
     Public Sub FPRecordsPackTheFieldsThatThePrintReads()
         UI.Run(Sub()
-                   Deschide(Of frmFP)(Function(m) m.Button27,
+                   UI.OpenFromMain(Of frmFP)(Function(m) m.Button27,
                                       Sub(f)
                                           UI.Open(Of frmAddFP)(Sub() f.ToolStripButton6.PerformClick(),
                                                                Sub(d)
@@ -333,7 +329,7 @@ Public Class Panel62Tests
     <Fact>
     Public Sub FPFilePrintAndSearch()
         UI.Run(Sub()
-                   Deschide(Of frmFP)(Function(m) m.Button27,
+                   UI.OpenFromMain(Of frmFP)(Function(m) m.Button27,
                                       Sub(f)
                                           AdaugaFisa(f, "Popescu", "07/09/1975", False)
                                           AdaugaFisa(f, "Avram", "01/02/1980", True)
@@ -378,7 +374,7 @@ Public Class Panel62Tests
     <Fact>
     Public Sub FInsRecordsWithTheirParticipants()
         UI.Run(Sub()
-                   Deschide(Of frmFIns)(Function(m) m.Button26,
+                   UI.OpenFromMain(Of frmFIns)(Function(m) m.Button26,
                                         Sub(f)
                                             Assert.Equal("Fisele instruirii", f.Text)
                                             Assert.Equal(10, f.ListView1.Columns.Count)
@@ -419,7 +415,7 @@ Public Class Panel62Tests
     <Fact>
     Public Sub FInsParticipantListChecksItsLimitAndSelection()
         UI.Run(Sub()
-                   Deschide(Of frmFIns)(Function(m) m.Button26,
+                   UI.OpenFromMain(Of frmFIns)(Function(m) m.Button26,
                                         Sub(f)
                                             UI.Open(Of frmAddFIns)(Sub() f.ToolStripButton6.PerformClick(),
                                                                    Sub(d)
@@ -450,7 +446,7 @@ Public Class Panel62Tests
     <Fact>
     Public Sub FInsFileStatisticsPrintSearch()
         UI.Run(Sub()
-                   Deschide(Of frmFIns)(Function(m) m.Button26,
+                   UI.OpenFromMain(Of frmFIns)(Function(m) m.Button26,
                                         Sub(f)
                                             AdaugaInstruire(f, "1", "05/03/2007", {Nothing, "Dan Popa", "Inginer", "Admis"})
                                             AdaugaInstruire(f, "2", "10/01/2008", {Nothing, "Ana Ionescu", "Tehnician", "Admis"})
@@ -501,7 +497,7 @@ Public Class Panel62Tests
     <Fact>
     Public Sub FisEIERecordsWithTheirInterventions()
         UI.Run(Sub()
-                   Deschide(Of frmFisEIE)(Function(m) m.Button44,
+                   UI.OpenFromMain(Of frmFisEIE)(Function(m) m.Button44,
                                           Sub(f)
                                               Assert.Equal(7, f.ListView1.Columns.Count)
                                               Assert.False(f.ToolStripDropDownButton3.Available)
@@ -541,7 +537,7 @@ Public Class Panel62Tests
     <Fact>
     Public Sub FisEIEInterventionListChecksItsLimit()
         UI.Run(Sub()
-                   Deschide(Of frmFisEIE)(Function(m) m.Button44,
+                   UI.OpenFromMain(Of frmFisEIE)(Function(m) m.Button44,
                                           Sub(f)
                                               AdaugaFisaEIE(f, "Strung", Reparatie)
                                               f.ListView1.Items(0).Selected = True
@@ -567,7 +563,7 @@ Public Class Panel62Tests
     <Fact>
     Public Sub FisEIEFilePrintSearch()
         UI.Run(Sub()
-                   Deschide(Of frmFisEIE)(Function(m) m.Button44,
+                   UI.OpenFromMain(Of frmFisEIE)(Function(m) m.Button44,
                                           Sub(f)
                                               AdaugaFisaEIE(f, "Strung", Reparatie)
                                               AdaugaFisaEIE(f, "Freza")

@@ -89,9 +89,6 @@ Public Class Panel72Tests
         Next
     End Sub
 
-    Private Shared Function CodFormular(ByVal p As frmTiparire) As String
-        Return CStr(GetType(frmTiparire).GetMethod("CodFormular", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(p, Nothing))
-    End Function
 #End Region
 
 #Region "Registru cereri de ofertã primite"
@@ -259,7 +256,7 @@ Public Class Panel72Tests
                                        UI.Open(Of frmRegOTTip)(Sub() f.ToolStripButton11.PerformClick(),
                                                                Sub(p)
                                                                    Assert.Equal(1, UI.Pages(p.PrintDocument1).Length)
-                                                                   Assert.Equal("F-7.2-03/1.1", CodFormular(p))
+                                                                   Assert.Equal("F-7.2-03/1.1", p.CodFormular())
                                                                End Sub)
                                        UI.Open(Of frmRegOTCauta)(Sub() f.ToolStripButton12.PerformClick(),
                                                                  Sub(c)
@@ -337,7 +334,7 @@ Public Class Panel72Tests
                                             UI.Open(Of frmTiparire)(Sub() f.ToolStripButton11.PerformClick(),
                                                                     Sub(p)
                                                                         Assert.Equal(If(sel, 1, 2), UI.Pages(p.PrintDocument1).Length)
-                                                                        Assert.Equal("F-7.2-05/1.1", CodFormular(p))
+                                                                        Assert.Equal("F-7.2-05/1.1", p.CodFormular())
                                                                     End Sub)
                                         Next
                                         UI.Open(Of frmCauta)(Sub() f.ToolStripButton12.PerformClick(),

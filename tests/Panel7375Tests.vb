@@ -27,10 +27,6 @@ Public Class Panel7375Tests
         C(Of ToolStripItem)(f, nume).PerformClick()
     End Sub
 
-    Private Shared Sub Deschide(Of T As Form)(ByVal buton As Func(Of frmMain, Button), ByVal body As Action(Of T))
-        UI.Open(Of T)(Sub() UI.ClickMain(buton), body)
-    End Sub
-
     ''' <summary>Fills one shared row dialog per row (dates as dd/MM/yyyy) and presses its Adaugã/Modificã.</summary>
     Private Shared Sub Completeaza(Of T As isoAssist.frmRand)(ByVal deschide As Action, ByVal ParamArray randuri As String()())
         For Each r In randuri
@@ -114,7 +110,7 @@ Public Class Panel7375Tests
     Private Shared Function Tipareste(ByVal opener As Action) As String
         Dim rez As String = ""
         UI.Open(Of isoAssist.frmTiparire)(opener, Sub(p) rez = String.Join(" ", UI.Pages(p.PrintDocument1).Length,
-                                          GetType(isoAssist.frmTiparire).GetMethod("CodFormular", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(p, Nothing),
+                                          p.CodFormular(),
                                           p.sAnul, p.sElaborat, p.sData, p.sAprobat).TrimEnd())
         Return rez
     End Function
@@ -136,7 +132,7 @@ Public Class Panel7375Tests
 
 #Region "Centralizator proiecte"
     Private Shared Sub DeschideCPro(ByVal body As Action(Of frmCPro))
-        Deschide(Of frmCPro)(Function(m) m.Button41, Sub(f)
+        UI.OpenFromMain(Of frmCPro)(Function(m) m.Button41, Sub(f)
                                                           UI.AddRows(Of frmAddPro)(f.ToolStripButton6, Proiect1, Proiect2)
                                                           body(f)
                                                       End Sub)
@@ -181,7 +177,7 @@ Public Class Panel7375Tests
     End Sub
 
     Private Shared Sub DeschideFLUP(ByVal body As Action(Of frmFLUP))
-        Deschide(Of frmFLUP)(Function(m) m.Button49, Sub(f)
+        UI.OpenFromMain(Of frmFLUP)(Function(m) m.Button49, Sub(f)
                                                           AdaugaFLUP(f, #3/5/2007#, "Hala", {"1", "Tema", "10/03/2007", "Pop", "realizat"}, {"2", "Calcule", "20/03/2007", "Ion", ""})
                                                           AdaugaFLUP(f, #1/10/2008#, "Pod", {"1", "Verificare", "15/01/2008", "Pop", ""})
                                                           body(f)
@@ -233,7 +229,7 @@ Public Class Panel7375Tests
 
 #Region "Registru declaratii de conformitate"
     Private Shared Sub DeschideRegDC(ByVal body As Action(Of frmRegDC))
-        Deschide(Of frmRegDC)(Function(m) m.Button62, Sub(f)
+        UI.OpenFromMain(Of frmRegDC)(Function(m) m.Button62, Sub(f)
                                                            UI.AddRows(Of frmAddRegDC)(f.ToolStripButton6, Declaratie1, Declaratie2)
                                                            body(f)
                                                        End Sub)
@@ -286,7 +282,7 @@ Public Class Panel7375Tests
     <Fact>
     Public Sub PvaColumnsFileStatisticsPrintSearch()
         UI.Run(Sub()
-                   Deschide(Of frmPVA)(Function(m) m.Button50,
+                   UI.OpenFromMain(Of frmPVA)(Function(m) m.Button50,
                                        Sub(f)
                                            Assert.Equal("Procese verbale de analizã CTA", f.Text)
                                            Assert.Equal("Nr. crt.,Data,Proiect,Participanti,Subiecte analizate,Concluzii / decizii,Observatii", String.Join(",", f.ListView1.Columns.Cast(Of ColumnHeader).Select(Function(c) c.Text)))
@@ -303,7 +299,7 @@ Public Class Panel7375Tests
     <Fact>
     Public Sub DConfColumnsFileStatisticsPrintSearch()
         UI.Run(Sub()
-                   Deschide(Of frmDConf)(Function(m) m.Button63,
+                   UI.OpenFromMain(Of frmDConf)(Function(m) m.Button63,
                                          Sub(f)
                                              Assert.Equal("Declaratii de conformitate", f.Text)
                                              Assert.Equal("Nr. crt.,Data,Client,Produs / serviciu,Documente normative,Semnat de (nume, functie),Observatii", String.Join(",", f.ListView1.Columns.Cast(Of ColumnHeader).Select(Function(c) c.Text)))
@@ -333,7 +329,7 @@ Public Class Panel7375Tests
     End Sub
 
     Private Shared Sub DeschideFisUL(ByVal body As Action(Of frmFisUL))
-        Deschide(Of frmFisUL)(Function(m) m.Button58, Sub(f)
+        UI.OpenFromMain(Of frmFisUL)(Function(m) m.Button58, Sub(f)
                                                            AdaugaFisa(f, #3/5/2007#, "Hala", {"1", "Debitare", "Ion", "06/03/2007", "-"}, {"2", "Sudurã", "Pop", "07/03/2007", ""})
                                                            AdaugaFisa(f, #1/10/2008#, "Pod", {"1", "Vopsire", "Ion", "11/01/2008", ""})
                                                            body(f)
@@ -383,7 +379,7 @@ Public Class Panel7375Tests
     <Fact>
     Public Sub FisULFileStatisticsPrintSearch()
         UI.Run(Sub()
-                   Deschide(Of frmFisUL)(Function(m) m.Button58,
+                   UI.OpenFromMain(Of frmFisUL)(Function(m) m.Button58,
                                          Sub(f)
                                              Dim r = UI.Answer("OK")
                                              f.ToolStripButton11.PerformClick()

@@ -16,18 +16,12 @@ Public Class Panel74Tests
     Private Shared ReadOnly Lfa1 As String() = {"1", "SC Alfa", "Str. Unirii 1", "Hârtie", "05/03/2006", "-"}
     Private Shared ReadOnly Lfa2 As String() = {"2", "SC Beta", "Str. Mare 2", "Toner", "10/01/2009", "-"}
 
-    Private Shared Sub Deschide(Of T As Form)(ByVal buton As Func(Of frmMain, Button), ByVal body As Action(Of T))
-        UI.Open(Of T)(Sub() UI.ClickMain(buton), body)
-    End Sub
-
     Private Shared Function Buton(ByVal f As Form, ByVal nume As String) As ToolStripItem
         Return f.Controls.OfType(Of ToolStrip)().First().Items(nume)
     End Function
 
-    ''' <summary>A protected method or field of the print shape (CodFormular, sTitlu).</summary>
+    ''' <summary>A protected field of the print shape (sTitlu).</summary>
     Private Shared Function Protejat(ByVal p As isoAssist.frmTiparire, ByVal nume As String) As Object
-        Dim m = GetType(isoAssist.frmTiparire).GetMethod(nume, BindingFlags.NonPublic Or BindingFlags.Instance)
-        If m IsNot Nothing Then Return m.Invoke(p, Nothing)
         Return GetType(isoAssist.frmTiparire).GetField(nume, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(p)
     End Function
 
@@ -37,7 +31,7 @@ Public Class Panel74Tests
         UI.Open(Of TTip)(Sub() buton.PerformClick(),
                          Sub(p)
                              Assert.Equal(titlu, Protejat(p, "sTitlu"))
-                             Assert.Equal(cod, Protejat(p, "CodFormular"))
+                             Assert.Equal(cod, p.CodFormular())
                              n = UI.Pages(p.PrintDocument1).Length
                          End Sub)
         Assert.Equal(pagini, n)
@@ -63,7 +57,7 @@ Public Class Panel74Tests
 
 #Region "Registru aprovizionare"
     Private Shared Sub DeschideRegAp(ByVal body As Action(Of frmRegAp))
-        Deschide(Of frmRegAp)(Function(m) m.Button57, Sub(f)
+        UI.OpenFromMain(Of frmRegAp)(Function(m) m.Button57, Sub(f)
                                                           UI.AddRows(Of frmAddRegAp)(f.ToolStripButton6, Ap1, Ap2)
                                                           body(f)
                                                       End Sub)
@@ -151,7 +145,7 @@ Public Class Panel74Tests
 
 #Region "Chestionare de autoevaluare a furnizorilor"
     Private Shared Sub DeschideCEV(ByVal body As Action(Of frmCEV))
-        Deschide(Of frmCEV)(Function(m) m.Button53, Sub(f)
+        UI.OpenFromMain(Of frmCEV)(Function(m) m.Button53, Sub(f)
                                                         UI.AddRows(Of frmAddCEV)(f.ToolStripButton6, Cev1, Cev2)
                                                         body(f)
                                                     End Sub)
@@ -249,7 +243,7 @@ Public Class Panel74Tests
 
 #Region "Registru comenzi transmise cãtre furnizori"
     Private Shared Sub DeschideRCTF(ByVal body As Action(Of frmRCTF))
-        Deschide(Of frmRCTF)(Function(m) m.Button56, Sub(f)
+        UI.OpenFromMain(Of frmRCTF)(Function(m) m.Button56, Sub(f)
                                                          UI.AddRows(Of isoAssist.frmRand)(f.ToolStripButton6, Ctf1, Ctf2)
                                                          body(f)
                                                      End Sub)
@@ -326,7 +320,7 @@ Public Class Panel74Tests
     Public Sub LstFARecordsFileStatisticsPrintAndSearch()
         UI.Run(Sub()
                    Dim fisier = UI.TempFile("lfa")
-                   Deschide(Of frmLstFA)(Function(m) m.Button13,
+                   UI.OpenFromMain(Of frmLstFA)(Function(m) m.Button13,
                                          Sub(f)
                                              Assert.Equal("Lista furnizorilor acceptati", f.Text)
                                              UI.AddRows(Of isoAssist.frmRand)(f.ToolStripButton6, Lfa1, Lfa2)

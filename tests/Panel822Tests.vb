@@ -28,10 +28,6 @@ Public Class Panel822Tests
         Return Enumerable.Range(0, nCol).Select(Function(i) If(i = 0, nr, If(i = 1 AndAlso data IsNot Nothing, data, "Text" & i & "-" & nr))).ToArray()
     End Function
 
-    Private Shared Function CodulFormularului(ByVal p As frmTiparire) As String
-        Return CStr(GetType(frmTiparire).GetMethod("CodFormular", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(p, Nothing))
-    End Function
-
     ''' <summary>Its own file type: Save, New, Open and Append give back the rows.</summary>
     Private Shared Sub FisierulPropriu(ByVal f As frmRegistru, ByVal ext As String)
         Dim fisier = UI.TempFile(ext)
@@ -84,7 +80,7 @@ Public Class Panel822Tests
                           UI.Open(Of frmTiparire)(Sub() f.ToolStripButton11.PerformClick(),
                                                   Sub(p)
                                                       pagini = UI.Pages(p.PrintDocument1).Length
-                                                      codul = CodulFormularului(p)
+                                                      codul = p.CodFormular()
                                                   End Sub)
                           Assert.Equal(1, pagini)
                           Assert.Equal(cod, codul)
@@ -304,7 +300,7 @@ Public Class Panel822Tests
                                                                                               Sub(t)
                                                                                                   p = t
                                                                                                   pagini = UI.Pages(t.PrintDocument1).Length
-                                                                                                  codul = CodulFormularului(t)
+                                                                                                  codul = t.CodFormular()
                                                                                               End Sub)
                                                                       Assert.True(o.IsDisposed)
                                                                   End Sub)

@@ -19,14 +19,6 @@ Public Class Panel83Tests
     Private Shared ReadOnly MMP1 As String() = {"1", "Vânzãri", "Principal", "PS-01", "7.2", "Director comercial", "Marketing", "Client extern", "Nr. reclamatii"}
     Private Shared ReadOnly MMP2 As String() = {"2", "Aprovizionare", "Suport", "PS-02", "7.4", "Sef aprovizionare", "Depozit", "Client intern", "Termen livrare"}
 
-    Private Shared Sub Deschide(Of T As Form)(ByVal buton As Func(Of frmMain, Button), ByVal body As Action(Of T))
-        UI.Open(Of T)(Sub() UI.ClickMain(buton), body)
-    End Sub
-
-    Private Shared Function CodFormular(ByVal p As isoAssist.frmTiparire) As String
-        Return CStr(GetType(isoAssist.frmTiparire).GetMethod("CodFormular", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(p, Nothing))
-    End Function
-
     ''' <summary>Saves, exports, clears, opens and appends a register's file; returns the html and txt texts.</summary>
     Private Shared Function Fisier(ByVal lv As ListView, ByVal ext As String, ByVal salveaza As ToolStripItem, ByVal exporta As ToolStripItem,
                                    ByVal nou As ToolStripItem, ByVal deschide As ToolStripItem, ByVal adauga As ToolStripItem) As String
@@ -82,7 +74,7 @@ Public Class Panel83Tests
     <Fact>
     Public Sub RegRNCRecordsAndCloseQuestion()
         UI.Run(Sub()
-                   Deschide(Of frmRegRNC)(Function(m) m.Button39,
+                   UI.OpenFromMain(Of frmRegRNC)(Function(m) m.Button39,
                        Sub(f)
                            UI.AddRows(Of frmAddRegRNC)(f.ToolStripButton6, RNC1, RNC2)
                            Assert.Equal("05/03/2007,10/01/2008", UI.Texts(f.ListView1, 1))
@@ -114,7 +106,7 @@ Public Class Panel83Tests
     Public Sub RegRNCFileStatisticsPrintAndSearch()
         UI.Run(Sub()
                    Dim rezultate = UI.TempFile("ern")
-                   Deschide(Of frmRegRNC)(Function(m) m.Button39,
+                   UI.OpenFromMain(Of frmRegRNC)(Function(m) m.Button39,
                        Sub(f)
                            UI.AddRows(Of frmAddRegRNC)(f.ToolStripButton6, RNC1, RNC2)
                            Dim export = Fisier(f.ListView1, "ern", f.SalveazãToolStripMenuItem, f.SalveazãCaToolStripMenuItem, f.ToolStripButton2, f.DeschideToolStripMenuItem, f.AdaugaToolStripMenuItem)
@@ -126,7 +118,7 @@ Public Class Panel83Tests
                            UI.Open(Of frmRegRNCTip)(Sub() f.ToolStripButton11.PerformClick(),
                                                     Sub(p)
                                                         pagini = UI.Pages(p.PrintDocument1).Length
-                                                        cod = CodFormular(p)
+                                                        cod = p.CodFormular()
                                                     End Sub)
                            Assert.Equal(1, pagini)
                            Assert.Equal("F-8.3-02/1.1", cod)
@@ -151,7 +143,7 @@ Public Class Panel83Tests
     <Fact>
     Public Sub RNCRegisterOnTheSharedShape()
         UI.Run(Sub()
-                   Deschide(Of frmRNC)(Function(m) m.Button1,
+                   UI.OpenFromMain(Of frmRNC)(Function(m) m.Button1,
                        Sub(f)
                            Assert.Equal("Rapoarte de neconformitate pentru produse/servicii", f.Text)
                            Assert.Equal(8, f.ListView1.Columns.Count)
@@ -165,7 +157,7 @@ Public Class Panel83Tests
                            UI.Open(Of isoAssist.frmTiparire)(Sub() f.ToolStripButton11.PerformClick(),
                                                              Sub(p)
                                                                  pagini = UI.Pages(p.PrintDocument1).Length
-                                                                 cod = CodFormular(p)
+                                                                 cod = p.CodFormular()
                                                              End Sub)
                            Assert.Equal(4, pagini)
                            Assert.Equal("F-8.3-01/1.1", cod)
@@ -180,7 +172,7 @@ Public Class Panel83Tests
     <Fact>
     Public Sub RERRecordsWithTwoDates()
         UI.Run(Sub()
-                   Deschide(Of frmRER)(Function(m) m.Button32,
+                   UI.OpenFromMain(Of frmRER)(Function(m) m.Button32,
                        Sub(f)
                            UI.AddRows(Of frmAddRER)(f.ToolStripButton6, Rec1, Rec2)
                            Assert.Equal("20/03/2007,25/01/2008", UI.Texts(f.ListView1, 5))
@@ -208,7 +200,7 @@ Public Class Panel83Tests
     <Fact>
     Public Sub RERFileStatisticsPrintOptionsAndSearch()
         UI.Run(Sub()
-                   Deschide(Of frmRER)(Function(m) m.Button32,
+                   UI.OpenFromMain(Of frmRER)(Function(m) m.Button32,
                        Sub(f)
                            UI.AddRows(Of frmAddRER)(f.ToolStripButton6, Rec1, Rec2)
                            Dim export = Fisier(f.ListView1, "rer", f.SalveazãToolStripMenuItem, f.SalveazãCaToolStripMenuItem, f.ToolStripButton2, f.DeschideToolStripMenuItem, f.AdaugaToolStripMenuItem)
@@ -224,7 +216,7 @@ Public Class Panel83Tests
                                                         UI.Open(Of isoAssist.frmTiparire)(Sub() o.Button2.PerformClick(),
                                                                                           Sub(p)
                                                                                               pagini = UI.Pages(p.PrintDocument1).Length
-                                                                                              cod = CodFormular(p)
+                                                                                              cod = p.CodFormular()
                                                                                               antet = p.sAnul & "|" & p.sElaborat & "|" & p.sAprobat & "|" & p.sData
                                                                                           End Sub)
                                                     End Sub)
@@ -245,7 +237,7 @@ Public Class Panel83Tests
     <Fact>
     Public Sub AEMRecordsAndCount()
         UI.Run(Sub()
-                   Deschide(Of frmAEM)(Function(m) m.Button24,
+                   UI.OpenFromMain(Of frmAEM)(Function(m) m.Button24,
                        Sub(f)
                            UI.AddRows(Of frmAddAEM)(f.ToolStripButton6, AEM1, AEM2)
                            Assert.Equal("Ion Pop,Dan Ene", UI.Texts(f.ListView1, 7))
@@ -276,7 +268,7 @@ Public Class Panel83Tests
     <Fact>
     Public Sub AEMFilePrintOfTheSelectedAnalysisAndSearch()
         UI.Run(Sub()
-                   Deschide(Of frmAEM)(Function(m) m.Button24,
+                   UI.OpenFromMain(Of frmAEM)(Function(m) m.Button24,
                        Sub(f)
                            UI.AddRows(Of frmAddAEM)(f.ToolStripButton6, AEM1, AEM2)
                            Dim export = Fisier(f.ListView1, "aem", f.SalveazãToolStripMenuItem, f.SalveazãCaToolStripMenuItem, f.ToolStripButton2, f.DeschideToolStripMenuItem, f.AdaugaToolStripMenuItem)
@@ -303,7 +295,7 @@ Public Class Panel83Tests
     <Fact>
     Public Sub MMPRecordsWithoutDates()
         UI.Run(Sub()
-                   Deschide(Of frmMMP)(Function(m) m.Button61,
+                   UI.OpenFromMain(Of frmMMP)(Function(m) m.Button61,
                        Sub(f)
                            UI.AddRows(Of frmAddMMP)(f.ToolStripButton6, MMP1, MMP2)
                            Assert.Equal("Vânzãri,Aprovizionare", UI.Texts(f.ListView1, 1))
@@ -336,7 +328,7 @@ Public Class Panel83Tests
     <Fact>
     Public Sub MMPFilePagesOfSixAndSearch()
         UI.Run(Sub()
-                   Deschide(Of frmMMP)(Function(m) m.Button61,
+                   UI.OpenFromMain(Of frmMMP)(Function(m) m.Button61,
                        Sub(f)
                            UI.AddRows(Of frmAddMMP)(f.ToolStripButton6, MMP1, MMP2)
                            Dim export = Fisier(f.ListView1, "mmp", f.SalveazãToolStripMenuItem, f.SalveazãCaToolStripMenuItem, f.ToolStripButton2, f.DeschideToolStripMenuItem, f.AdaugaToolStripMenuItem)

@@ -157,6 +157,11 @@ Public Module UI
         b.PerformClick()
     End Sub
 
+    ''' <summary>Opens a register through its main-window button (see ClickMain) and runs body on it, as Open does.</summary>
+    Public Sub OpenFromMain(Of T As Form)(ByVal buton As Func(Of frmMain, Button), ByVal body As Action(Of T))
+        Open(Of T)(Sub() ClickMain(buton), body)
+    End Sub
+
     ''' <summary>Renders a print document as the preview does and returns its pages.</summary>
     Public Function Pages(ByVal doc As PrintDocument) As PreviewPageInfo()
         Dim pc As New PreviewPrintController()
