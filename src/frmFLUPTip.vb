@@ -67,6 +67,7 @@ Public Class frmFLUPTip
             ' Copies back the chosen printer and the FromPage/ToPage range that BeginPrint and
             ' PrintPage read.
             PrintDocument1.PrinterSettings = PrintDialog1.PrinterSettings
+            PrintDocument1.PrintController = New ControlerTiparire
             PrintDocument1.Print()
         End If
     End Sub

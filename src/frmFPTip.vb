@@ -82,6 +82,7 @@ Public Class frmFPTip
             ' The chosen FromPage/ToPage must end up in PrintDocument1.PrinterSettings, because
             ' BeginPrint and PrintPage read them there.
             PrintDocument1.PrinterSettings = PrintDialog1.PrinterSettings
+            PrintDocument1.PrintController = New ControlerTiparire
             PrintDocument1.Print()
         End If
     End Sub

@@ -16,7 +16,7 @@ Public Class frmFisULTip
         PrintPreviewControl1.Zoom = 1
         ToolStripStatusLabel3.Text = "Zoom: 100%"
         ToolStripStatusLabel1.Text = "Pagina curentã: 1"
-        PrintDocument1.DefaultPageSettings.Landscape = True
+        PrintDocument1.DefaultPageSettings.PaperSize = New Printing.PaperSize("A4", 1169, 827)
         ' The document name becomes the record count as text and replaces the name set in the
         ' designer.
         PrintDocument1.DocumentName = frmFisUL.ListView1.Items.Count
@@ -60,6 +60,7 @@ Public Class frmFisULTip
             ' Copies the printer and page range chosen in the dialog onto the document before
             ' printing.
             PrintDocument1.PrinterSettings = PrintDialog1.PrinterSettings
+            PrintDocument1.PrintController = New ControlerTiparire
             PrintDocument1.Print()
         End If
         Exit Sub

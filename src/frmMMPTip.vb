@@ -16,8 +16,9 @@ Public Class frmMMPTip
         ToolStripStatusLabel3.Text = "Zoom: 100%"
         ToolStripStatusLabel1.Text = "Pagina curentã: 1"
         ' The layout is drawn up to 1035 across and 815 down in hundredths of an inch, which fits
-        ' only a landscape page. It must be set before the preview first renders.
-        PrintDocument1.DefaultPageSettings.Landscape = True
+        ' only a landscape page: a sheet wider than it is tall, which Mono's preview follows as its
+        ' print does (the preview ignores Landscape). It must be set before the preview first renders.
+        PrintDocument1.DefaultPageSettings.PaperSize = New Printing.PaperSize("A4", 1169, 827)
         ' Page count shown as the document name, computed as the item count over 5, rounded up.
         ' For example, 12 items give "3".
         PrintDocument1.DocumentName = CStr(CInt(Math.Ceiling(frmMMP.ListView1.Items.Count / 5)))
@@ -50,6 +51,7 @@ Public Class frmMMPTip
         If PrintDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             ' Copy the dialog's settings back so the chosen FromPage and ToPage reach BeginPrint.
             PrintDocument1.PrinterSettings = PrintDialog1.PrinterSettings
+            PrintDocument1.PrintController = New ControlerTiparire
             PrintDocument1.Print()
         End If
     End Sub

@@ -62,6 +62,7 @@ Public Class frmRegCOPTip
             ' Copying back the dialog settings lets the chosen printer and range drive BeginPrint
             ' and PrintPage.
             PrintDocument1.PrinterSettings = PrintDialog1.PrinterSettings
+            PrintDocument1.PrintController = New ControlerTiparire
             PrintDocument1.Print()
 
         End If

@@ -49,6 +49,7 @@ Public Class frmRegComTip
 
         If PrintDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             PrintDocument1.PrinterSettings = PrintDialog1.PrinterSettings
+            PrintDocument1.PrintController = New ControlerTiparire
             PrintDocument1.Print()
         End If
     End Sub

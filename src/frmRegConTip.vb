@@ -342,6 +342,7 @@ Public Class frmRegConTip
             ' The printer settings from the dialog, including the chosen page range, are taken
             ' before printing.
             PrintDocument1.PrinterSettings = PrintDialog1.PrinterSettings
+            PrintDocument1.PrintController = New ControlerTiparire
             PrintDocument1.Print()
         End If
 

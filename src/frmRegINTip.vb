@@ -54,6 +54,7 @@ Public Class frmRegINTip
             ' Copying the dialog settings back carries the chosen FromPage and ToPage into
             ' BeginPrint and into the check at the end of PrintPage.
             PrintDocument1.PrinterSettings = PrintDialog1.PrinterSettings
+            PrintDocument1.PrintController = New ControlerTiparire
             PrintDocument1.Print()
         End If
     End Sub

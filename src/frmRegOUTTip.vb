@@ -64,6 +64,7 @@ Public Class frmRegOUTTip
                 ' The user's printer and range choices go back onto the document before Print
                 ' runs.
                 PrintDocument1.PrinterSettings = .PrinterSettings
+                PrintDocument1.PrintController = New ControlerTiparire
                 PrintDocument1.Print()
             End If
         End With

@@ -109,6 +109,7 @@ Public Class frmTiparire
         If PrintDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             bStartPrinting = True
             PrintDocument1.PrinterSettings = PrintDialog1.PrinterSettings
+            PrintDocument1.PrintController = New ControlerTiparire
             PrintDocument1.Print()
         End If
     End Sub
@@ -177,6 +178,10 @@ Public Class frmTiparire
         g.FillRectangle(Brushes.LightGray, Rectangle.Truncate(rect))
         g.DrawRectangle(Pens.Black, Rectangle.Truncate(rect))
         If sAnul <> "" Then titlu = titlu & vbCrLf & "Anul: " & sAnul
+        ' Un titlu lung se scrie mai mic, pânã încape în chenarul lui.
+        While fontTitle.Size > 7 AndAlso g.MeasureString(titlu, fontTitle, CInt(rect.Width)).Height >= rect.Height
+            fontTitle = New Font("Arial", fontTitle.Size - 1, FontStyle.Bold, GraphicsUnit.Point)
+        End While
         g.DrawString(titlu, fontTitle, Brushes.Black, rect, strFormat)
         rect = New RectangleF(nLeftMargin + 550, nTopMargin, 200, 30)
         g.DrawRectangle(Pens.Black, Rectangle.Truncate(rect))
@@ -253,7 +258,7 @@ Public Class frmTiparire
         Dim yMax As Single = hPagina - nTopMargin - InaltimeSubsol()
         For j As Integer = 0 To lvSursa.Columns.Count - 1
             Dim s As String = If(j < itm.SubItems.Count, itm.SubItems(j).Text, "")
-            Dim h As Single = Math.Max(25, g.MeasureString(s, fontValoare, 540).Height + 8)
+            Dim h As Single = Math.Max(25, Math.Max(g.MeasureString(s, fontValoare, 540).Height, g.MeasureString(lvSursa.Columns(j).Text, fontText, 192).Height) + 8)
             h = Math.Min(h, yMax - y)
             If h <= 0 Then Exit For
             Dim rect As New RectangleF(nLeftMargin, y, 200, h)

@@ -172,6 +172,30 @@ Public Module UI
         Return pc.GetPreviewPageInfo()
     End Function
 
+    ''' <summary>
+    ''' Prints a preview through its print button, answering OK in the print dialog (the default
+    ''' printer is .ci/printer's "PDF"), and returns the text of the PDF that cups-pdf writes.
+    ''' </summary>
+    Public Function PrintToPdf(ByVal buton As ToolStripItem) As String
+        Dim dosar = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
+        Dim vechi = If(Directory.Exists(dosar), Directory.GetFiles(dosar), {})
+        WhenShown(Of Form)(Sub(d) d.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick(), Nothing, "DialogForm")
+        buton.PerformClick()
+        For i = 1 To 300
+            Dim noi = If(Directory.Exists(dosar), Directory.GetFiles(dosar).Except(vechi).ToArray(), {})
+            If noi.Length > 0 AndAlso Ruleaza("lpstat", "-o") = "" Then Return Ruleaza("pdftotext", noi(0) & " -")
+            Threading.Thread.Sleep(100)
+        Next
+        Throw New Exception("no PDF was printed")
+    End Function
+
+    Private Function Ruleaza(ByVal program As String, ByVal args As String) As String
+        Dim ps = Process.Start(New ProcessStartInfo(program, args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim text = ps.StandardOutput.ReadToEnd()
+        ps.WaitForExit()
+        Return text
+    End Function
+
     ''' <summary>Adds rows to a register through its own Add button and dialog (of type TDialog).</summary>
     Public Sub AddRows(Of TDialog As Form)(ByVal buton As ToolStripItem, ByVal ParamArray randuri As String()())
         For Each r In randuri
