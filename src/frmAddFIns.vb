@@ -239,7 +239,7 @@ Public Class frmAddFIns
 
     Private Sub butAzi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butAzi.Click
         ' Sets the date to today without a time part.
-        Me.DateTimePicker1.Text = Today
+        Me.DateTimePicker1.Value = Today
     End Sub
 
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
@@ -248,7 +248,7 @@ Public Class frmAddFIns
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         Me.TextBox1.Text = ""
-        Me.DateTimePicker1.Text = Today
+        Me.DateTimePicker1.Value = Today
         Me.TextBox3.Text = ""
         Me.TextBox4.Text = ""
         Me.TextBox5.Text = ""

@@ -86,23 +86,23 @@ Public Class frmAddFLUP
     End Sub
 
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
-        DateTimePicker1.Text = Today
+        DateTimePicker1.Value = Today
     End Sub
 
     Private Sub butAzi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butAzi.Click
-        DateTimePicker3.Text = Today
+        DateTimePicker3.Value = Today
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
-        DateTimePicker4.Text = Today
+        DateTimePicker4.Value = Today
     End Sub
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
-        DateTimePicker5.Text = Today
+        DateTimePicker5.Value = Today
     End Sub
 
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
-        DateTimePicker6.Text = Today
+        DateTimePicker6.Value = Today
     End Sub
 
     Private Sub Button23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button23.Click
@@ -112,24 +112,24 @@ Public Class frmAddFLUP
     Private Sub Button21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button21.Click
         TextBox13.Text = ""
         ' Every date picker goes back to today, not to its value when the form opened.
-        DateTimePicker1.Text = Today
+        DateTimePicker1.Value = Today
         TextBox1.Text = ""
         TextBox2.Text = ""
         TextBox11.Text = ""
         TextBox3.Text = ""
         TextBox4.Text = ""
         TextBox8.Text = ""
-        DateTimePicker2.Text = Today
+        DateTimePicker2.Value = Today
         TextBox5.Text = ""
         TextBox7.Text = ""
         TextBox9.Text = ""
-        DateTimePicker3.Text = Today
+        DateTimePicker3.Value = Today
         TextBox6.Text = ""
-        DateTimePicker4.Text = Today
+        DateTimePicker4.Value = Today
         TextBox10.Text = ""
-        DateTimePicker5.Text = Today
+        DateTimePicker5.Value = Today
         TextBox12.Text = ""
-        DateTimePicker6.Text = Today
+        DateTimePicker6.Value = Today
 
         ' The fields above are already cleared by now. Answering No keeps only the activity list.
         Dim MsgB As MsgBoxResult = MsgBox("Sunteti sigur cã doriti sã goliti si lista cu activitãti de proiectare?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Sterge")

@@ -61,11 +61,11 @@ am:     frmCPSMC.ListView1.SelectedItems.Item(0).Text = TextBox1.Text
         TextBox2.Text = ""
         TextBox3.Text = ""
         TextBox4.Text = ""
-        DateTimePicker1.Text = CStr(Today)
+        DateTimePicker1.Value = Today
         TextBox6.Text = ""
     End Sub
 
     Private Sub butAzi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butAzi.Click
-        DateTimePicker1.Text = CStr(Today)
+        DateTimePicker1.Value = Today
     End Sub
 End Class

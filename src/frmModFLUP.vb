@@ -142,23 +142,23 @@ Public Class frmModFLUP
     End Sub
 
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
-        Me.DateTimePicker1.Text = Today()
+        Me.DateTimePicker1.Value = Today
     End Sub
 
     Private Sub butAzi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butAzi.Click
-        Me.DateTimePicker3.Text = Today()
+        Me.DateTimePicker3.Value = Today
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
-        Me.DateTimePicker4.Text = Today()
+        Me.DateTimePicker4.Value = Today
     End Sub
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
-        Me.DateTimePicker5.Text = Today()
+        Me.DateTimePicker5.Value = Today
     End Sub
 
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
-        Me.DateTimePicker6.Text = Today()
+        Me.DateTimePicker6.Value = Today
     End Sub
 
     Private Sub Button23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button23.Click
@@ -171,24 +171,24 @@ Public Class frmModFLUP
     ''' </summary>
     Private Sub Button21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button21.Click
         Me.TextBox13.Text = ""
-        Me.DateTimePicker1.Text = Today()
+        Me.DateTimePicker1.Value = Today
         Me.TextBox1.Text = ""
         Me.TextBox2.Text = ""
         Me.TextBox11.Text = ""
         Me.TextBox3.Text = ""
         Me.TextBox4.Text = ""
         Me.TextBox8.Text = ""
-        Me.DateTimePicker2.Text = Today()
+        Me.DateTimePicker2.Value = Today
         Me.TextBox5.Text = ""
         Me.TextBox7.Text = ""
         Me.TextBox9.Text = ""
-        Me.DateTimePicker3.Text = Today()
+        Me.DateTimePicker3.Value = Today
         Me.TextBox6.Text = ""
-        Me.DateTimePicker4.Text = Today()
+        Me.DateTimePicker4.Value = Today
         Me.TextBox10.Text = ""
-        Me.DateTimePicker5.Text = Today()
+        Me.DateTimePicker5.Value = Today
         Me.TextBox12.Text = ""
-        Me.DateTimePicker6.Text = Today()
+        Me.DateTimePicker6.Value = Today
         ' The list is emptied only on Yes.
         Dim i As MsgBoxResult = MsgBox("Sunteti sigur cã doriti sã goliti si lista cu activitãti de proiectare?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Sterge")
         If i = MsgBoxResult.Yes Then Me.ListView1.Items.Clear()

@@ -104,7 +104,7 @@ Public Class frmModFisUL
     End Sub
 
     Private Sub butAzi_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles butAzi.Click
-        DateTimePicker1.Text = Today
+        DateTimePicker1.Value = Today
     End Sub
 
     Private Sub Button8_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button8.Click
@@ -114,7 +114,7 @@ Public Class frmModFisUL
     Private Sub Button6_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button6.Click
         Dim raspuns As MsgBoxResult
         TextBox1.Text = ""
-        DateTimePicker1.Text = Today
+        DateTimePicker1.Value = Today
         TextBox3.Text = ""
         TextBox4.Text = ""
         TextBox5.Text = ""

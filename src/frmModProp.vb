@@ -46,11 +46,11 @@ Public Class frmModProp
     End Sub
 
     Private Sub butAzi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butAzi.Click
-        DateTimePicker1.Text = Today
+        DateTimePicker1.Value = Today
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        DateTimePicker2.Text = Today
+        DateTimePicker2.Value = Today
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
@@ -60,10 +60,10 @@ Public Class frmModProp
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         ' After a reset, Modify refuses to save until a number is entered.
         TextBox1.Text = ""
-        DateTimePicker1.Text = Today
+        DateTimePicker1.Value = Today
         TextBox3.Text = ""
         TextBox4.Text = ""
         TextBox5.Text = ""
-        DateTimePicker2.Text = Today
+        DateTimePicker2.Value = Today
     End Sub
 End Class

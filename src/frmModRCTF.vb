@@ -63,7 +63,7 @@ Public Class frmModRCTF
 
     Private Sub Button3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button3.Click
         TextBox1.Text = ""
-        DateTimePicker1.Text = Today
+        DateTimePicker1.Value = Today
         TextBox3.Text = ""
         TextBox2.Text = ""
         TextBox4.Text = ""
@@ -71,6 +71,6 @@ Public Class frmModRCTF
     End Sub
 
     Private Sub butAzi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butAzi.Click
-        DateTimePicker1.Text = Today
+        DateTimePicker1.Value = Today
     End Sub
 End Class

@@ -58,13 +58,13 @@ Public Class frmModRegDC
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         TextBox1.Text = ""
-        DateTimePicker1.Text = CStr(Today)
+        DateTimePicker1.Value = Today
         TextBox3.Text = ""
         TextBox4.Text = ""
         TextBox5.Text = ""
     End Sub
 
     Private Sub butAzi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butAzi.Click
-        DateTimePicker1.Text = CStr(Today)
+        DateTimePicker1.Value = Today
     End Sub
 End Class

@@ -35,7 +35,8 @@ Public Class frmRand
             Dim lbl As New Label
             lbl.Text = lv.Columns(i).Text & ":"
             lbl.Location = New Point(12, y)
-            lbl.Size = New Size(155, 27)
+            ' Eticheta are înãltimea numelui coloanei, pe câte rânduri îi trebuie.
+            lbl.Size = New Size(155, Math.Max(27, TextRenderer.MeasureText(lbl.Text, lbl.Font, New Size(155, 0), TextFormatFlags.WordBreak).Height + 4))
             Panel1.Controls.Add(lbl)
             Dim ctl As Control
             If Array.IndexOf(coloaneData, i) >= 0 Then
@@ -57,7 +58,7 @@ Public Class frmRand
             ctl.TabIndex = i
             Panel1.Controls.Add(ctl)
             Campuri.Add(ctl)
-            y += 28
+            y += Math.Max(28, lbl.Height + 1)
         Next
         Dim h As Integer = Math.Min(y + 10, 560)
         Me.ClientSize = New Size(Me.ClientSize.Width, h + 45)

@@ -44,6 +44,8 @@ Public Class frmRegistru
             latimi(i) = If(i = 0, 45, If(Array.IndexOf(coloaneData, i) >= 0, 70, 100))
             ListView1.Columns.Add(coloane(i), latimi(i))
         Next
+        ' Coloanele umplu lista de la deschidere, ca la registrele care îsi au coloanele din designer.
+        frmRegistru_Resize(Me, EventArgs.Empty)
     End Sub
 
 #Region "Ce poate schimba fiecare registru"

@@ -266,6 +266,8 @@ Public Class Panel423Tests
                                                          Assert.Contains("Numãrul curent existã", r.Mesaj)
                                                          d.TextBox1.Text = "5"
                                                          d.TextBox3.Text = "PS-01"
+                                                         d.butAzi.PerformClick()
+                                                         Assert.Equal(Today, d.DateTimePicker1.Value.Date)
                                                          d.DateTimePicker1.Value = New Date(2009, 2, 3)
                                                          d.Button2.PerformClick()
                                                      End Sub)

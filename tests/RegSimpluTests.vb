@@ -29,6 +29,8 @@ Public Class RegSimpluTests
                        UI.Open(Of frmRegistru)(Sub() UI.ClickMain(Function(m) Buton(m, t.Key)),
                                                Sub(f)
                                                    Assert.Equal(t.Value, f.Text)
+                                                   ' the columns fill the list as it opens
+                                                   Assert.True(f.ListView1.Columns.Cast(Of ColumnHeader).Sum(Function(c) c.Width) > 0.9 * f.ListView1.ClientSize.Width)
                                                    Dim coloane = f.ListView1.Columns.Cast(Of ColumnHeader).Select(Function(c) c.Text).ToArray()
                                                    If t.Key = "Button19" Then
                                                        Assert.Equal({"Nr. crt.", "Faze si examinari / Cerinta ISO 9001", "Data / Interval orar", "Persoana de contact", "Observatii"}, coloane)
