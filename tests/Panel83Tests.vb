@@ -345,7 +345,13 @@ Public Class Panel83Tests
                                While f.ListView1.Items.Count < n
                                    f.ListView1.Items.Add(New ListViewItem(MMP1))
                                End While
-                               UI.Open(Of frmMMPTip)(Sub() f.ToolStripButton11.PerformClick(), Sub(p) pagini.Add(UI.Pages(p.PrintDocument1).Length))
+                               UI.Open(Of frmMMPTip)(Sub() f.ToolStripButton11.PerformClick(),
+                                                     Sub(p)
+                                                         Dim pg = UI.Pages(p.PrintDocument1)
+                                                         pagini.Add(pg.Length)
+                                                         ' the sheet is wider than it is tall
+                                                         Assert.True(pg(0).Image.Width > pg(0).Image.Height)
+                                                     End Sub)
                            Next
                            Assert.Equal({1, 2}, pagini.ToArray())
                        End Sub)

@@ -1,4 +1,4 @@
-''' <summary>Printing from the previews to the "PDF" printer of .ci/printer, and the landscape sheets.</summary>
+''' <summary>Printing from the previews to the "PDF" printer of .ci/printer.</summary>
 Public Class PrintTests
 
     <Fact>
@@ -15,21 +15,6 @@ Public Class PrintTests
                                        Assert.Contains(s, text)
                                    Next
                                    Assert.True(p.Visible)
-                               End Sub)
-                       End Sub)
-               End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub ProcessMatrixSheetIsWiderThanItIsTall()
-        UI.Run(Sub()
-                   UI.OpenFromMain(Of frmMMP)(Function(m) m.Button61,
-                       Sub(f)
-                           f.ListView1.Items.Add(New ListViewItem({"1", "Vânzãri", "Principal", "PS-01", "7.2", "Director", "Marketing", "Client extern", "Nr. reclamatii"}))
-                           UI.Open(Of frmMMPTip)(Sub() f.ToolStripButton11.PerformClick(),
-                               Sub(p)
-                                   Dim pagina = UI.Pages(p.PrintDocument1)(0).Image
-                                   Assert.True(pagina.Width > pagina.Height)
                                End Sub)
                        End Sub)
                End Sub)
