@@ -53,6 +53,7 @@ Module Grafice
         Dim VerticalPt As New Point(MargineStanga, MargineSus)
         Dim LinePen As New Pen(colLineColor, 2.0F)
         g.DrawLine(LinePen, ZeroPt, VerticalPt)
+        LinePen.Dispose()
 
         LungimeLinieVert = PBBarChart.Height - (MargineJos + MargineSus)
 
@@ -121,7 +122,9 @@ Module Grafice
         Dim GradatieFont As New Font("Arial", 8, FontStyle.Regular)
         Dim i As Integer
         For i = 1 To Segments ' Traseazã{ 5 sau 10 liniu;e orizontale, deasupra axei 0
-            g.DrawLine(New Pen(colLineColor), StartPt, EndPt) ' Traseazã{ o liniu;ã
+            Using TickPen As New Pen(colLineColor)
+                g.DrawLine(TickPen, StartPt, EndPt) ' Traseazã{ o liniu;ã
+            End Using
             If NrMaxContracte < 10 Then
                 ' The label sits at x = 2, raised 5 pixels so that it lines up with its tick.
                 g.DrawString(CStr(i * 1), GradatieFont, colGradatie, 2, (StartPt.Y - 5))
@@ -135,6 +138,7 @@ Module Grafice
             ' Schimbæ{ coordonatele la care sæ{ se terminæ{ liniuþã{:
             EndPt.Y = EndPt.Y - CInt(LungimeLinieVert / Segments)
         Next
+        GradatieFont.Dispose()
     End Sub
 
     ''' <summary>
@@ -184,9 +188,42 @@ Module Grafice
     Public Function GetGraphics(ByVal PBBarChart As PictureBox) As System.Drawing.Graphics
         ' The bitmap matches the box size and takes its resolution from the box's Graphics. It is
         ' kept in bmap, and the returned Graphics draws into it.
-        bmap = New Bitmap(PBBarChart.Width, PBBarChart.Height, PBBarChart.CreateGraphics())
+        Using BoxGraphics As Graphics = PBBarChart.CreateGraphics()
+            bmap = New Bitmap(PBBarChart.Width, PBBarChart.Height, BoxGraphics)
+        End Using
         Return Graphics.FromImage(bmap)
     End Function
+
+    ''' <summary>
+    ''' Scoate de pe formularul unei statistici controlul "TabControl1" desenat de DeseneazaTaburile
+    ''' si elibereazã graficele din el, înainte ca alt control cu acelasi nume sã-i ia locul.
+    ''' </summary>
+    Public Sub StergeTaburile(ByVal oForma As Form)
+        Dim oTaburi As Control = oForma.Controls("TabControl1")
+        If oTaburi Is Nothing Then Exit Sub
+        oForma.Controls.Remove(oTaburi)
+        For Each oPagina As Control In oTaburi.Controls
+            For Each oGrafic As PictureBox In oPagina.Controls.OfType(Of PictureBox)()
+                Dim oImagine As Image = oGrafic.Image
+                oGrafic.Image = Nothing
+                If oImagine IsNot Nothing Then oImagine.Dispose()
+            Next
+        Next
+        oTaburi.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Pune graficul în clipboard, singur. Dacã alt program tine clipboardul, spune asta în loc sã
+    ''' lase eroarea sã opreascã formularul de statistici.
+    ''' </summary>
+    Public Sub CopiazaGraficul(ByVal bmp As Bitmap)
+        Try
+            Clipboard.Clear()
+            Clipboard.SetImage(bmp)
+        Catch ex As System.Runtime.InteropServices.ExternalException
+            MessageBox.Show("A apãrut o eroare în timp ce încercam sã copiez graficul." & vbNewLine & ex.Message, "Eroare la copiere", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+        End Try
+    End Sub
 
     ''' <summary>
     ''' Writes the month names under the bars through the shared g. X starts at MargineStanga +
@@ -203,6 +240,7 @@ Module Grafice
             g.DrawString(objHist.Luna, NameFont, TextBrsh, StartDrawX, PBBarChart.Height - (MargineJos - 4))
             StartDrawX = StartDrawX + (LatimeBara + DistIntreBare)
         Next
+        NameFont.Dispose()
     End Sub
 
     ''' <summary>
@@ -227,8 +265,10 @@ Module Grafice
             ' 3 o'clock and run clockwise. This is Single division, so a zero total gives NaN
             ' rather than an exception.
             SweepAngle = 360.0F * objPie.Amount / TotalData
-            g.FillPie(New SolidBrush(objPie.Clr), PieRect, StartAngle, SweepAngle)
-            g.DrawPie(New Pen(Color.Black), PieRect, StartAngle, SweepAngle)
+            Using SliceBrush As New SolidBrush(objPie.Clr), SlicePen As New Pen(Color.Black)
+                g.FillPie(SliceBrush, PieRect, StartAngle, SweepAngle)
+                g.DrawPie(SlicePen, PieRect, StartAngle, SweepAngle)
+            End Using
             StartAngle += SweepAngle
         Next
 
@@ -252,8 +292,10 @@ Module Grafice
         g.DrawString("Legendã", LegendFont, LegendBrush, 420, 15)
         Dim YCoord As Integer = 45
         For Each objPie In ContractePie
-            g.FillEllipse(New SolidBrush(objPie.Clr), 420, YCoord, 15, 15)
-            g.DrawEllipse(New Pen(objPie.Clr), 420, YCoord, 15, 15)
+            Using MarkBrush As New SolidBrush(objPie.Clr), MarkPen As New Pen(objPie.Clr)
+                g.FillEllipse(MarkBrush, 420, YCoord, 15, 15)
+                g.DrawEllipse(MarkPen, 420, YCoord, 15, 15)
+            End Using
             ' The description and amount are drawn with NumberBrush; LegendBrush only draws the
             ' heading.
             g.DrawString(objPie.Description & " (" & CStr(objPie.Amount) & ")", LegendFont, NumberBrush, 440, YCoord)
@@ -283,8 +325,10 @@ Module Grafice
         Dim SweepAngle As Single = 0.0
         For Each objPie In ContractePie
             SweepAngle = 360.0F * objPie.Amount / TotalData
-            g.FillPie(New SolidBrush(objPie.Clr), PieRect, StartAngle, SweepAngle)
-            g.DrawPie(New Pen(Color.Black), PieRect, StartAngle, SweepAngle)
+            Using SliceBrush As New SolidBrush(objPie.Clr), SlicePen As New Pen(Color.Black)
+                g.FillPie(SliceBrush, PieRect, StartAngle, SweepAngle)
+                g.DrawPie(SlicePen, PieRect, StartAngle, SweepAngle)
+            End Using
             StartAngle += SweepAngle
         Next
 
@@ -294,8 +338,10 @@ Module Grafice
         g.DrawString("Legendã", LegendFont, LegendBrush, 220, 15)
         Dim YCoord As Integer = 45
         For Each objPie In ContractePie
-            g.FillEllipse(New SolidBrush(objPie.Clr), 220, YCoord, 15, 15)
-            g.DrawEllipse(New Pen(objPie.Clr), 220, YCoord, 15, 15)
+            Using MarkBrush As New SolidBrush(objPie.Clr), MarkPen As New Pen(objPie.Clr)
+                g.FillEllipse(MarkBrush, 220, YCoord, 15, 15)
+                g.DrawEllipse(MarkPen, 220, YCoord, 15, 15)
+            End Using
             g.DrawString(objPie.Description & " (" & CStr(objPie.Amount) & ")", LegendFont, NumberBrush, 240, YCoord)
             YCoord = YCoord + 18
         Next
