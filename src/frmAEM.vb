@@ -236,9 +236,9 @@ Public Class frmAEM
             Try
                 ListView1.Items.Clear()
                 Dim aFormatter As New BinaryFormatter()
-                Dim sr As New FileStream(OpenFileDialog1.FileName, FileMode.Open)
-                ListView1.Items.AddRange(CType(CType(aFormatter.Deserialize(sr), ArrayList).ToArray(GetType(ListViewItem)), ListViewItem()))
-                sr.Close()
+                Using sr As New FileStream(OpenFileDialog1.FileName, FileMode.Open)
+                    ListView1.Items.AddRange(CType(CType(aFormatter.Deserialize(sr), ArrayList).ToArray(GetType(ListViewItem)), ListViewItem()))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", _
                                 MessageBoxButtons.OK, _
@@ -258,9 +258,9 @@ Public Class frmAEM
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
                 Dim aFormatter As New BinaryFormatter()
-                Dim sr As New FileStream(OpenFileDialog1.FileName, FileMode.Open)
-                ListView1.Items.AddRange(CType(CType(aFormatter.Deserialize(sr), ArrayList).ToArray(GetType(ListViewItem)), ListViewItem()))
-                sr.Close()
+                Using sr As New FileStream(OpenFileDialog1.FileName, FileMode.Open)
+                    ListView1.Items.AddRange(CType(CType(aFormatter.Deserialize(sr), ArrayList).ToArray(GetType(ListViewItem)), ListViewItem()))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", _
                                 MessageBoxButtons.OK, _
@@ -280,9 +280,9 @@ Public Class frmAEM
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
                 Dim aFormatter As New BinaryFormatter()
-                Dim sw As New FileStream(SaveFileDialog1.FileName, FileMode.Create)
-                aFormatter.Serialize(sw, New ArrayList(Me.ListView1.Items))
-                sw.Close()
+                Using sw As New FileStream(SaveFileDialog1.FileName, FileMode.Create)
+                    aFormatter.Serialize(sw, New ArrayList(Me.ListView1.Items))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã salvez fisierul.", "Eroare la salvare", _
                                 MessageBoxButtons.OK, _
