@@ -195,9 +195,14 @@ Public Class frmAddFIns
 
             'Verificãm dacã numãrul existã
             Dim intCount As Integer
+            If Not IsNumeric(Me.TextBox1.Text) Then
+                Me.TextBox1.Select()
+                MsgBox("Vã rog introduceti un numãr curent valid!", MsgBoxStyle.Exclamation, "Eroare")
+                Exit Sub
+            End If
             For intCount = 0 To frmFIns.ListView1.Items.Count - 1 Step 1
                 ' The comparison is numeric, so "07" and "7" count as the same number.
-                If CInt(Me.TextBox1.Text) = CInt(frmFIns.ListView1.Items(intCount).Text) Then
+                If IsNumeric(frmFIns.ListView1.Items(intCount).Text) AndAlso CInt(Me.TextBox1.Text) = CInt(frmFIns.ListView1.Items(intCount).Text) Then
                     MsgBox("Numãrul curent existã! Vã rog sã introduceti un numãr unic!", MsgBoxStyle.Exclamation, "Eroare")
                     Exit Sub
                 End If
