@@ -41,6 +41,10 @@ Public Class frmAddFLUP
 
         ' The comparison is numeric, so "07" and "7" count as the same number.
         If bNrCrtUnice = True Then
+            If frmFLUP.ListView1.Items.Count > 0 AndAlso Not IsNumeric(TextBox13.Text) Then
+                MsgBox("Vã rog introduceti un numãr curent valid!", MsgBoxStyle.Exclamation, "Eroare")
+                Exit Sub
+            End If
             For i As Integer = 0 To frmFLUP.ListView1.Items.Count - 1
                 If CInt(TextBox13.Text) = CInt(frmFLUP.ListView1.Items.Item(i).Text) Then
                     MsgBox("Numãrul curent existã! Vã rog sã introduceti un numãr unic!", MsgBoxStyle.Exclamation, "Eroare")
