@@ -20,10 +20,28 @@ Public Class frmAddFisEIE
         End If
 
         If bNrCrtUnice = True Then
+            Dim nr As Integer
+            Try
+                nr = CInt(Me.TextBox1.Text)
+            Catch ex As InvalidCastException
+                MsgBox("Vã rog introduceti un numãr curent valid!", 48, "Eroare")
+                Exit Sub
+            Catch ex As OverflowException
+                MsgBox("Vã rog introduceti un numãr curent valid!", 48, "Eroare")
+                Exit Sub
+            End Try
             For i As Integer = 0 To (frmFisEIE.ListView1.Items.Count - 1)
-                ' Both texts go through CInt, so a non-numeric sheet number here, or in the main
-                ' list, raises an exception.
-                If CInt(Me.TextBox1.Text) = CInt(frmFisEIE.ListView1.Items.Item(i).Text) Then
+                ' Both texts go through CInt; a non-numeric number here is refused with a message,
+                ' and a non-numeric row in the main list is skipped.
+                Dim nrL As Integer
+                Try
+                    nrL = CInt(frmFisEIE.ListView1.Items.Item(i).Text)
+                Catch ex As InvalidCastException
+                    Continue For
+                Catch ex As OverflowException
+                    Continue For
+                End Try
+                If nr = nrL Then
                     MsgBox("Numãrul curent existã! Vã rog sã introduceti un numãr unic!", 48, "Eroare")
                     Exit Sub
                 End If
