@@ -245,12 +245,11 @@ Public Class frmCA
                 ListView1.Items.Clear()
                 Dim bFormat As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
                 bFormat.Binder = New ChecklistBinder()
-                Dim s
-                s = New System.IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open)
-                ' Deserialize returns Object and ToArray is bound at run time. A root that is not
-                ' an ArrayList of ListViewItem throws, and the Catch block shows the open error.
-                ListView1.Items.AddRange(bFormat.Deserialize(s).ToArray(GetType(ListViewItem)))
-                s.Close()
+                Using s As New System.IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open)
+                    ' Deserialize returns Object and ToArray is bound at run time. A root that is not
+                    ' an ArrayList of ListViewItem throws, and the Catch block shows the open error.
+                    ListView1.Items.AddRange(bFormat.Deserialize(s).ToArray(GetType(ListViewItem)))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
@@ -268,12 +267,11 @@ Public Class frmCA
             Try
                 Dim bFormat As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
                 bFormat.Binder = New ChecklistBinder()
-                Dim s
-                s = New System.IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open)
-                ' Items are appended after the current ones with no check for duplicates, so
-                ' loading the same file twice repeats every question.
-                ListView1.Items.AddRange(bFormat.Deserialize(s).ToArray(GetType(ListViewItem)))
-                s.Close()
+                Using s As New System.IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open)
+                    ' Items are appended after the current ones with no check for duplicates, so
+                    ' loading the same file twice repeats every question.
+                    ListView1.Items.AddRange(bFormat.Deserialize(s).ToArray(GetType(ListViewItem)))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
@@ -290,12 +288,12 @@ Public Class frmCA
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
                 Dim bFormat As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
-                Dim s As New System.IO.FileStream(SaveFileDialog1.FileName, IO.FileMode.Create)
-                ' The file holds one ArrayList of ListViewItem. Open and append both convert the
-                ' root back with ToArray, and ChecklistBinder must allow every type reachable from
-                ' it, so changing what is written here means changing both.
-                bFormat.Serialize(s, New ArrayList(ListView1.Items))
-                s.Close()
+                Using s As New System.IO.FileStream(SaveFileDialog1.FileName, IO.FileMode.Create)
+                    ' The file holds one ArrayList of ListViewItem. Open and append both convert the
+                    ' root back with ToArray, and ChecklistBinder must allow every type reachable from
+                    ' it, so changing what is written here means changing both.
+                    bFormat.Serialize(s, New ArrayList(ListView1.Items))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã salvez fisierul.", "Eroare la salvare", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
