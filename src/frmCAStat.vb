@@ -91,6 +91,7 @@ Public Class frmCAStat
                 ' and must not be.
                 SolidBrush.Dispose()
             End If
+            myFont.Dispose()
 
             ' Cleared first so that repeated redraws do not pile up bars. The order of the four
             ' adds is the order of the bars.
@@ -205,8 +206,11 @@ Public Class frmCAStat
                         CType(ControlCollection, PictureBox).DrawToBitmap(bmp, rec)
                         ' The image format comes from the chosen file name. Any save failure is
                         ' reported by the Catch below.
-                        bmp.Save(SaveFileDialog1.FileName, ImgFormat)
-                        bmp.Dispose()
+                        Try
+                            bmp.Save(SaveFileDialog1.FileName, ImgFormat)
+                        Finally
+                            bmp.Dispose()
+                        End Try
                         Exit For
                     End If
                 Next
@@ -250,7 +254,7 @@ Public Class frmCAStat
         End If
 
         ' The chart is redrawn whatever the dialog returns, so changed colours show at once.
-        Me.Controls.Remove(Me.Controls.Item("TabControl1"))
+        StergeTaburile(Me)
         ' The texts must match the combo items exactly, including "ã". Any other text leaves
         ' bGraphType unchanged.
         Select Case ToolStripComboBox2.Text
@@ -270,7 +274,7 @@ Public Class frmCAStat
             Exit Sub
         End If
 
-        Me.Controls.Remove(Me.Controls.Item("TabControl1"))
+        StergeTaburile(Me)
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
                 bGraphType = True
