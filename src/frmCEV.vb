@@ -310,11 +310,14 @@ Public Class frmCEV
                 formatter.Binder = New CevSerializationBinder()
                 Dim stream As Object = New FileStream(OpenFileDialog1.FileName, _
                 FileMode.Open)
-                ' The file must hold an ArrayList of ListViewItem, as written by
-                ' SalveazãToolStripMenuItem_Click. ToArray throws on any other element type, and
-                ' that error lands in the Catch below.
-                ListView1.Items.AddRange(formatter.Deserialize(stream).ToArray(GetType(ListViewItem)))
-                stream.Close()
+                Try
+                    ' The file must hold an ArrayList of ListViewItem, as written by
+                    ' SalveazãToolStripMenuItem_Click. ToArray throws on any other element type, and
+                    ' that error lands in the Catch below.
+                    ListView1.Items.AddRange(formatter.Deserialize(stream).ToArray(GetType(ListViewItem)))
+                Finally
+                    stream.Close()
+                End Try
             Catch exp As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, _
                                 MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
@@ -336,10 +339,13 @@ Public Class frmCEV
                 formatter.Binder = New CevSerializationBinder()
                 Dim stream As Object = New FileStream(OpenFileDialog1.FileName, _
                 FileMode.Open)
-                ' Items are added only after the whole file has been read, so a failed read
-                ' appends nothing and the current entries stay.
-                ListView1.Items.AddRange(formatter.Deserialize(stream).ToArray(GetType(ListViewItem)))
-                stream.Close()
+                Try
+                    ' Items are added only after the whole file has been read, so a failed read
+                    ' appends nothing and the current entries stay.
+                    ListView1.Items.AddRange(formatter.Deserialize(stream).ToArray(GetType(ListViewItem)))
+                Finally
+                    stream.Close()
+                End Try
             Catch exp As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, _
                                 MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
@@ -365,8 +371,11 @@ Public Class frmCEV
 
                 ' An ArrayList of ListViewItem is the format that both open paths expect back, and
                 ' its types are the ones CevSerializationBinder admits.
-                formatter.Serialize(stream, New ArrayList(ListView1.Items))
-                stream.Close()
+                Try
+                    formatter.Serialize(stream, New ArrayList(ListView1.Items))
+                Finally
+                    stream.Close()
+                End Try
             Catch exp As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã salvez fisierul.", "Eroare la salvare", MessageBoxButtons.OK, _
                                 MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
