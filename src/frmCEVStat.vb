@@ -91,6 +91,7 @@ Public Class frmCEVStat
                     g.DrawString(frmCEV.ListBox1.Items(i).ToString, FontObject, Culoare, width, 10)
                     Culoare.Dispose()
                 End If
+                FontObject.Dispose()
 
                 ' The data list is shared by all tabs, so it is cleared for each category.
                 ' Otherwise bars from earlier tabs would pile up.
@@ -326,7 +327,7 @@ Public Class frmCEVStat
             frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog()
         End If
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         ' These strings must match the designer items exactly, including "ã". Any other text
         ' leaves bGraphType unchanged.
         Select Case ToolStripComboBox2.Text
@@ -346,7 +347,7 @@ Public Class frmCEVStat
             bPrimaData = False
             Exit Sub
         End If
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
                 bGraphType = True
@@ -360,7 +361,7 @@ Public Class frmCEVStat
     ''' Rebuilds the tabs for the new period. At Load this is the call that first draws the tabs.
     ''' </summary>
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         DeseneazaTaburile(Me.ToolStripComboBox1.SelectedIndex)
     End Sub
 
