@@ -240,9 +240,9 @@ Public Class frmCPro
             Try
                 ListView1.Items.Clear()
                 Dim formatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-                Dim stream As Object = New IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open)
-                ListView1.Items.AddRange(formatter.Deserialize(stream).ToArray(GetType(ListViewItem)))
-                stream.Close()
+                Using stream As New IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open)
+                    ListView1.Items.AddRange(formatter.Deserialize(stream).ToArray(GetType(ListViewItem)))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
@@ -264,9 +264,9 @@ Public Class frmCPro
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
                 Dim formatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-                Dim stream As Object = New IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open)
-                ListView1.Items.AddRange(formatter.Deserialize(stream).ToArray(GetType(ListViewItem)))
-                stream.Close()
+                Using stream As New IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open)
+                    ListView1.Items.AddRange(formatter.Deserialize(stream).ToArray(GetType(ListViewItem)))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
@@ -288,9 +288,9 @@ Public Class frmCPro
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
                 Dim formatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-                Dim stream As New IO.FileStream(SaveFileDialog1.FileName, IO.FileMode.Create)
-                formatter.Serialize(stream, New System.Collections.ArrayList(ListView1.Items))
-                stream.Close()
+                Using stream As New IO.FileStream(SaveFileDialog1.FileName, IO.FileMode.Create)
+                    formatter.Serialize(stream, New System.Collections.ArrayList(ListView1.Items))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã salvez fisierul.", "Eroare la salvare", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
