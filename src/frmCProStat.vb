@@ -88,6 +88,7 @@ Public Class frmCProStat
                     g.DrawString(frmCPro.ListBox1.Items.Item(i).ToString, myFont, myBrush, myTitleX, 10)
                     myBrush.Dispose()
                 End If
+                myFont.Dispose()
 
                 ' Cleared per tab so the counts of the previous category do not carry into this
                 ' chart.
@@ -291,9 +292,12 @@ Public Class frmCProStat
                         Dim myBitmap As New Bitmap(myCastControl.ClientSize.Width, myCastControl.ClientSize.Height)
                         ' Renders the box as displayed, background colour and image together, at
                         ' client size.
-                        myCastControl.DrawToBitmap(myBitmap, myCastControl.ClientRectangle)
-                        myBitmap.Save(SaveFileDialog1.FileName, myImageFormat)
-                        myBitmap.Dispose()
+                        Try
+                            myCastControl.DrawToBitmap(myBitmap, myCastControl.ClientRectangle)
+                            myBitmap.Save(SaveFileDialog1.FileName, myImageFormat)
+                        Finally
+                            myBitmap.Dispose()
+                        End Try
                         ' If two categories share a text, the first match is the one used.
                         Exit For
                     End If
@@ -342,7 +346,7 @@ Public Class frmCProStat
 
         ' Redrawn after the dialog closes so changed colours take effect. The old TabControl is
         ' removed first for the name lookup described at DeseneazaTaburile.
-        Me.Controls.Remove(Me.Controls.Item("TabControl1"))
+        StergeTaburile(Me)
 
         ' The Case texts must match the Designer items exactly, including "ã". A mismatch leaves
         ' bGraphType unchanged.
@@ -364,7 +368,7 @@ Public Class frmCProStat
         Else
             ' Reached only after the first event, so the TabControl drawn at load is replaced
             ' rather than duplicated.
-            Me.Controls.Remove(Me.Controls.Item("TabControl1"))
+            StergeTaburile(Me)
             Select Case ToolStripComboBox2.Text
                 Case "Histogramã"
                     bGraphType = True
@@ -378,7 +382,7 @@ Public Class frmCProStat
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         ' Replaces the charts with ones for the new periodicity. The chart type stays as held in
         ' bGraphType.
-        Me.Controls.Remove(Me.Controls.Item("TabControl1"))
+        StergeTaburile(Me)
         DeseneazaTaburile(CByte(ToolStripComboBox1.SelectedIndex))
     End Sub
 
