@@ -77,6 +77,7 @@ Public Class frmDConfStat
                     g.DrawString(frmDConf.ListBox1.Items(i).ToString, myfont, TitleBrush, mysize, 10)
                     TitleBrush.Dispose()
                 End If
+                myfont.Dispose()
 
                 ' The data list is shared, so it is cleared for each category. Otherwise the bars
                 ' of earlier tabs would pile up in later ones.
@@ -320,7 +321,7 @@ Public Class frmDConfStat
             frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog()
         End If
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         ' These cases must match the item texts of ToolStripComboBox2 exactly. Any other text
         ' leaves bGraphType unchanged.
         Select Case ToolStripComboBox2.Text
@@ -340,7 +341,7 @@ Public Class frmDConfStat
             bPrimaData = False
             Exit Sub
         End If
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
                 bGraphType = True
@@ -354,7 +355,7 @@ Public Class frmDConfStat
     ''' Rebuilds every tab for the new periodicity. The chart type in bGraphType stays as it is.
     ''' </summary>
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         Call DeseneazaTaburile(ToolStripComboBox1.SelectedIndex)
     End Sub
 
