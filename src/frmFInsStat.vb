@@ -78,6 +78,7 @@ Public Class frmFInsStat
                     ' the other branch is shared and is left alone.
                     mTitluBrushObject.Dispose()
                 End If
+                AxisF.Dispose()
 
                 ' Cleared for each tab, because Add appends and each category's bars would
                 ' otherwise follow the previous category's.
@@ -340,7 +341,7 @@ Public Class frmFInsStat
 
         ' After the options dialog closes, the tabs are redrawn so the colours saved there take
         ' effect.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         With ToolStripComboBox2
             Select Case .Text
@@ -371,7 +372,7 @@ Public Class frmFInsStat
         ' Controls("TabControl1") would keep returning the first, stale control, and export and
         ' copy would read its selected tab. On the first draw none exists yet and nothing is
         ' removed.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         With ToolStripComboBox2
             Select Case .Text
@@ -388,7 +389,7 @@ Public Class frmFInsStat
 
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
 
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         ' SelectedIndex goes to a Byte parameter, so -1 (no selection) does not fit and would
         ' throw.
