@@ -328,10 +328,12 @@ Public Class frmFLUP
                 ' ToArray call and ends in the error box below.
                 reader = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
 
-                'Here we are reading data from the file and adding it to the listview  
-                ListView1.Items.AddRange(binaryFormatter.Deserialize(reader).ToArray(GetType(ListViewItem)))
-
-                reader.Close()
+                Try
+                    'Here we are reading data from the file and adding it to the listview  
+                    ListView1.Items.AddRange(binaryFormatter.Deserialize(reader).ToArray(GetType(ListViewItem)))
+                Finally
+                    reader.Close()
+                End Try
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
@@ -361,10 +363,12 @@ Public Class frmFLUP
 
                 reader = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
 
-                'Here we are reading data from the file and adding it to the listview  
-                ListView1.Items.AddRange(binaryFormatter.Deserialize(reader).ToArray(GetType(ListViewItem)))
-
-                reader.Close()
+                Try
+                    'Here we are reading data from the file and adding it to the listview  
+                    ListView1.Items.AddRange(binaryFormatter.Deserialize(reader).ToArray(GetType(ListViewItem)))
+                Finally
+                    reader.Close()
+                End Try
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
@@ -390,10 +394,12 @@ Public Class frmFLUP
                 Dim binaryFormatter As New BinaryFormatter
                 Dim writer As New FileStream(SaveFileDialog1.FileName, FileMode.Create)
 
-                'Here we are converting listview items to something that can be saved.  In this case a arraylist 
-                binaryFormatter.Serialize(writer, New ArrayList(ListView1.Items))
-
-                writer.Close()
+                Try
+                    'Here we are converting listview items to something that can be saved.  In this case a arraylist 
+                    binaryFormatter.Serialize(writer, New ArrayList(ListView1.Items))
+                Finally
+                    writer.Close()
+                End Try
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã salvez fisierul.", "Eroare la salvare", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
