@@ -92,6 +92,7 @@ Public Class frmFLUPStat
                     ' The shared Brushes.Black in the other branch is not disposed here.
                     BrushDrawing.Dispose()
                 End If
+                FontDrawing.Dispose()
 
                 ' ContracteHistData is a shared list, cleared per tab so one category's counts
                 ' never carry into the next.
@@ -290,11 +291,11 @@ Public Class frmFLUPStat
                     ' have the same text, the first matching picture box is used. If none matches,
                     ' nothing is saved and no message is shown.
                     If ctrl.Name = "PictureBox" & CType(Me.Controls.Item("TabControl1"), TabControl).SelectedTab.Text Then
-                        Dim png = New Bitmap(CType(ctrl, PictureBox).ClientSize.Width, CType(ctrl, PictureBox).ClientSize.Height)
-                        CType(ctrl, PictureBox).DrawToBitmap(png, CType(ctrl, PictureBox).ClientRectangle)
+                        Using png As New Bitmap(CType(ctrl, PictureBox).ClientSize.Width, CType(ctrl, PictureBox).ClientSize.Height)
+                            CType(ctrl, PictureBox).DrawToBitmap(png, CType(ctrl, PictureBox).ClientRectangle)
 
-                        png.Save(SaveFileDialog1.FileName, [iF])
-                        png.Dispose()
+                            png.Save(SaveFileDialog1.FileName, [iF])
+                        End Using
                         Exit For
                     End If
                 Next ctrl
@@ -339,7 +340,7 @@ Public Class frmFLUPStat
             frmOptiuni.ShowDialog()
         End If
         'sterg tabcontrol-ul
-        Me.Controls.Remove(Controls.Item("TabControl1"))
+        StergeTaburile(Me)
         ' These strings must match the designer items exactly, including "Histogramã". Any other
         ' text leaves bGraphType unchanged.
         Select Case ToolStripComboBox2.Text
@@ -363,7 +364,7 @@ Public Class frmFLUPStat
         ' Each drawing adds a fresh TabControl named TabControl1, so the old one has to go first.
         ' Otherwise the form holds two of them, and lookups by that name return the first, stale
         ' one.
-        Me.Controls.Remove(Controls.Item("TabControl1"))
+        StergeTaburile(Me)
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
                 bGraphType = True
@@ -376,7 +377,7 @@ Public Class frmFLUPStat
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         ' Changing the period rebuilds every tab with the new grouping. The chart type stays as
         ' bGraphType already holds it.
-        Me.Controls.Remove(Controls.Item("TabControl1"))
+        StergeTaburile(Me)
         DeseneazaTaburile(ToolStripComboBox1.SelectedIndex)
     End Sub
 
