@@ -226,6 +226,7 @@ Public Class frmFLUPTip
                                   & vbCrLf & "FLUP nr. " & frmFLUP.ListView1.Items(pageCount).Text & " din " & frmFLUP.ListView1.Items(pageCount).SubItems(1).Text, g, Brushes.Black, _
                                   oCustomRect, oStringFormat)
 
+            oStringFormat.Dispose()
             oStringFormat = New StringFormat(StringFormatFlags.NoClip)
             oStringFormat.Alignment = StringAlignment.Near
 
@@ -280,6 +281,7 @@ Public Class frmFLUPTip
             e.Graphics.DrawString("Data," & vbCrLf & aTempAprob(1), sFont, Brushes.Black, oCustomRect, oStringFormat)
 
             ''subsol...
+            oStringFormat.Dispose()
             oStringFormat = New StringFormat(StringFormatFlags.NoClip)
             oStringFormat.Alignment = StringAlignment.Near
             oCustomRect = New RectangleF(x, y + 978, 375, 30)
@@ -290,6 +292,7 @@ Public Class frmFLUPTip
                 e.Graphics.DrawString("Formular Cod: " & sKeySettings.GetSetting("CFFLUP"), sFont, Brushes.Black, oCustomRect, oStringFormat)
             End If
 
+            oStringFormat.Dispose()
             oStringFormat = New StringFormat(StringFormatFlags.NoClip)
             oStringFormat.Alignment = StringAlignment.Far
             oCustomRect = New RectangleF(x + 375, y + 978, 375, 30)
@@ -297,12 +300,14 @@ Public Class frmFLUPTip
         End If
 
         If nCurFLUPPage = 2 Then
+            oStringFormat.Dispose()
             oStringFormat = New StringFormat(StringFormatFlags.NoClip)
             oStringFormat.Alignment = StringAlignment.Near
             oCustomRect = New RectangleF(x, y, 750, 15)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(oCustomRect))
             e.Graphics.DrawString("9. Activitãti de proiectare:", sFont, Brushes.Black, oCustomRect, oStringFormat)
 
+            oStringFormat.Dispose()
             oStringFormat = New StringFormat(StringFormatFlags.NoClip)
             oStringFormat.Alignment = StringAlignment.Center
             oCustomRect = New RectangleF(x, y + 15, 50, 45)
@@ -367,16 +372,19 @@ Public Class frmFLUPTip
 
             ' Entry n is drawn in grid row n. nTempRowIndex walks aTempDeliv five fields per row.
             For nCountI = 1 To nTempCountNr
+                oStringFormat.Dispose()
                 oStringFormat = New StringFormat(StringFormatFlags.NoClip)
                 oStringFormat.Alignment = StringAlignment.Center
                 oCustomRect = New RectangleF(x, y + (nCountI * 60), 50, 60)
                 e.Graphics.DrawString(aTempDeliv(nTempRowIndex), sFont, Brushes.Black, oCustomRect, oStringFormat)
                 nTempRowIndex = nTempRowIndex + 1
+                oStringFormat.Dispose()
                 oStringFormat = New StringFormat(StringFormatFlags.NoClip)
                 oStringFormat.Alignment = StringAlignment.Near
                 oCustomRect = New RectangleF(x + 50, y + (nCountI * 60), 350, 60)
                 e.Graphics.DrawString(aTempDeliv(nTempRowIndex), sFont, Brushes.Black, oCustomRect, oStringFormat)
                 nTempRowIndex = nTempRowIndex + 1
+                oStringFormat.Dispose()
                 oStringFormat = New StringFormat(StringFormatFlags.NoClip)
                 oStringFormat.Alignment = StringAlignment.Center
                 oCustomRect = New RectangleF(x + 400, y + (nCountI * 60), 100, 60)
@@ -392,6 +400,7 @@ Public Class frmFLUPTip
 
 
 
+            oStringFormat.Dispose()
             oStringFormat = New StringFormat(StringFormatFlags.NoClip)
             oStringFormat.Alignment = StringAlignment.Near
             oCustomRect = New RectangleF(x, y + 978, 375, 30)
@@ -402,6 +411,7 @@ Public Class frmFLUPTip
                 e.Graphics.DrawString("Formular Cod: " & sKeySettings.GetSetting("CFFLUP"), sFont, Brushes.Black, oCustomRect, oStringFormat)
             End If
 
+            oStringFormat.Dispose()
             oStringFormat = New StringFormat(StringFormatFlags.NoClip)
             oStringFormat.Alignment = StringAlignment.Far
             oCustomRect = New RectangleF(x + 375, y + 978, 375, 30)
@@ -409,6 +419,7 @@ Public Class frmFLUPTip
         End If
 
         If nCurFLUPPage = 3 Then
+            oStringFormat.Dispose()
             oStringFormat = New StringFormat(StringFormatFlags.NoClip)
             oStringFormat.Alignment = StringAlignment.Near
 
@@ -447,11 +458,19 @@ Public Class frmFLUPTip
                 e.Graphics.DrawString("Formular Cod: " & sKeySettings.GetSetting("CFFLUP"), sFont, Brushes.Black, oCustomRect, oStringFormat)
             End If
 
+            oStringFormat.Dispose()
             oStringFormat = New StringFormat(StringFormatFlags.NoClip)
             oStringFormat.Alignment = StringAlignment.Far
             oCustomRect = New RectangleF(x + 375, y + 978, 375, 30)
             e.Graphics.DrawString("Pagina " & nCurFLUPPage & " din 3", sFont, Brushes.Black, oCustomRect, oStringFormat)
         End If
+
+        oStringFormat.Dispose()
+        g.Dispose()
+        oFontTitle.Dispose()
+        sFontHead.Dispose()
+        sFont.Dispose()
+        sFontB.Dispose()
 
         ' Advances the sheet position after drawing. Page 3 rolls over to page 1 of the next
         ' record.
