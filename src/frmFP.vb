@@ -294,13 +294,13 @@ Public Class frmFP
                 ListView1.Items.Clear()
                 Dim formatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
                 formatter.Binder = New ListViewItemBinder
-                Dim stream As Object = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
-                ' Deserialize returns Object, so ToArray is called late-bound; the file must hold
-                ' an ArrayList of ListViewItem, the shape written at 815. Items were already
-                ' cleared at 770, so a failed read leaves the list empty after the user agreed to
-                ' lose it.
-                ListView1.Items.AddRange(formatter.Deserialize(stream).ToArray(GetType(ListViewItem)))
-                stream.Close()
+                Using stream As New FileStream(OpenFileDialog1.FileName, FileMode.Open)
+                    ' Deserialize returns Object, so ToArray is called late-bound; the file must hold
+                    ' an ArrayList of ListViewItem, the shape written at 815. Items were already
+                    ' cleared at 770, so a failed read leaves the list empty after the user agreed to
+                    ' lose it.
+                    ListView1.Items.AddRange(formatter.Deserialize(stream).ToArray(GetType(ListViewItem)))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", _
                                 MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
@@ -322,11 +322,11 @@ Public Class frmFP
             Try
                 Dim formatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
                 formatter.Binder = New ListViewItemBinder
-                Dim stream As Object = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
-                ' Append adds every item from the file after the current ones, with no duplicate
-                ' check.
-                ListView1.Items.AddRange(formatter.Deserialize(stream).ToArray(GetType(ListViewItem)))
-                stream.Close()
+                Using stream As New FileStream(OpenFileDialog1.FileName, FileMode.Open)
+                    ' Append adds every item from the file after the current ones, with no duplicate
+                    ' check.
+                    ListView1.Items.AddRange(formatter.Deserialize(stream).ToArray(GetType(ListViewItem)))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", _
                                 MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
@@ -344,12 +344,12 @@ Public Class frmFP
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
                 Dim formatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-                Dim stream As New FileStream(SaveFileDialog1.FileName, FileMode.Create)
-                ' The items are copied into an ArrayList because that is the root type both Open
-                ' and Append read back and the binder allows. FileMode.Create overwrites an
-                ' existing file without asking.
-                formatter.Serialize(stream, New ArrayList(ListView1.Items))
-                stream.Close()
+                Using stream As New FileStream(SaveFileDialog1.FileName, FileMode.Create)
+                    ' The items are copied into an ArrayList because that is the root type both Open
+                    ' and Append read back and the binder allows. FileMode.Create overwrites an
+                    ' existing file without asking.
+                    formatter.Serialize(stream, New ArrayList(ListView1.Items))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã salvez fisierul.", "Eroare la salvare", _
                                 MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
