@@ -253,6 +253,7 @@ Public Class frmFPTip
         Rect1 = New RectangleF(L + 275, T + 20, 475, 60)  ' the rectangle that the text should be drawn within
         e.Graphics.DrawString("FISÃ PERSONALÃ", FontTitlu, System.Drawing.Brushes.Black, Rect1, sf)
 
+        sf.Dispose()
         sf = New StringFormat(StringFormatFlags.NoClip) ' the string formatting properties and options
         sf.Alignment = StringAlignment.Near
 
@@ -409,6 +410,7 @@ Public Class frmFPTip
         e.Graphics.DrawString("2. Studii si stagii de instruire:", FontSectiune, System.Drawing.Brushes.Black, Rect1, sf)
 
 
+        sf.Dispose()
         sf = New StringFormat(StringFormatFlags.NoClip) ' the string formatting properties and options
         sf.Alignment = StringAlignment.Center
 
@@ -473,6 +475,7 @@ Public Class frmFPTip
         ' Uses the same row formula as the empty grid, so text lands in the boxes. Only four rows
         ' are boxed, so more than four entries would print into section 3.
         For i = 1 To nColoane
+            sf.Dispose()
             sf = New StringFormat(StringFormatFlags.NoClip) ' the string formatting properties and options
             sf.Alignment = StringAlignment.Center
 
@@ -480,6 +483,7 @@ Public Class frmFPTip
             e.Graphics.DrawString(arrS(x), FontTextBold, System.Drawing.Brushes.Black, Rect1, sf)
             x = x + 1
 
+            sf.Dispose()
             sf = New StringFormat(StringFormatFlags.NoClip) ' the string formatting properties and options
             sf.Alignment = StringAlignment.Near
 
@@ -491,6 +495,7 @@ Public Class frmFPTip
             e.Graphics.DrawString(arrS(x), FontTextBold, System.Drawing.Brushes.Black, Rect1, sf)
             x = x + 1
 
+            sf.Dispose()
             sf = New StringFormat(StringFormatFlags.NoClip) ' the string formatting properties and options
             sf.Alignment = StringAlignment.Center
 
@@ -498,6 +503,7 @@ Public Class frmFPTip
             e.Graphics.DrawString(arrS(x), FontTextBold, System.Drawing.Brushes.Black, Rect1, sf)
             x = x + 1
 
+            sf.Dispose()
             sf = New StringFormat(StringFormatFlags.NoClip) ' the string formatting properties and options
             sf.Alignment = StringAlignment.Near
 
@@ -509,6 +515,7 @@ Public Class frmFPTip
 
         'chenar pana la pozitionarea urmatorului element
         'Experienta profesionala 
+        sf.Dispose()
         sf = New StringFormat(StringFormatFlags.NoClip) ' the string formatting properties and options
         sf.Alignment = StringAlignment.Near
 
@@ -518,6 +525,7 @@ Public Class frmFPTip
         e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(Rect1))
         e.Graphics.DrawString("3. Experientã profesionalã:", FontSectiune, System.Drawing.Brushes.Black, Rect1, sf)
 
+        sf.Dispose()
         sf = New StringFormat(StringFormatFlags.NoClip) ' the string formatting properties and options
         sf.Alignment = StringAlignment.Center
 
@@ -563,6 +571,7 @@ Public Class frmFPTip
 
         ' Alignment alternates per column: number centered, field left-aligned, months centered.
         For i = 1 To nColoane
+            sf.Dispose()
             sf = New StringFormat(StringFormatFlags.NoClip) ' the string formatting properties and options
             sf.Alignment = StringAlignment.Center
 
@@ -570,6 +579,7 @@ Public Class frmFPTip
             e.Graphics.DrawString(arrE(x), FontTextBold, System.Drawing.Brushes.Black, Rect1, sf)
             x = x + 1
 
+            sf.Dispose()
             sf = New StringFormat(StringFormatFlags.NoClip) ' the string formatting properties and options
             sf.Alignment = StringAlignment.Near
 
@@ -577,6 +587,7 @@ Public Class frmFPTip
             e.Graphics.DrawString(arrE(x), FontTextBold, System.Drawing.Brushes.Black, Rect1, sf)
             x = x + 1
 
+            sf.Dispose()
             sf = New StringFormat(StringFormatFlags.NoClip) ' the string formatting properties and options
             sf.Alignment = StringAlignment.Center
 
@@ -588,6 +599,7 @@ Public Class frmFPTip
 
         'chenar pana la pozitionarea urmatorului element
         'Limbi straine
+        sf.Dispose()
         sf = New StringFormat(StringFormatFlags.NoClip) ' the string formatting properties and options
         sf.Alignment = StringAlignment.Near
 
@@ -597,6 +609,7 @@ Public Class frmFPTip
         e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(Rect1))
         e.Graphics.DrawString("4. Limbi strãine cunoscute¹:", FontSectiune, System.Drawing.Brushes.Black, Rect1, sf)
 
+        sf.Dispose()
         sf = New StringFormat(StringFormatFlags.NoClip) ' the string formatting properties and options
         sf.Alignment = StringAlignment.Center
 
@@ -650,6 +663,7 @@ Public Class frmFPTip
         ' The language name is left-aligned and the three levels are centered, matching the
         ' header.
         For i = 1 To nColoane
+            sf.Dispose()
             sf = New StringFormat(StringFormatFlags.NoClip) ' the string formatting properties and options
             sf.Alignment = StringAlignment.Near
 
@@ -657,6 +671,7 @@ Public Class frmFPTip
             e.Graphics.DrawString(arrL(x), FontTextBold, System.Drawing.Brushes.Black, Rect1, sf)
             x = x + 1
 
+            sf.Dispose()
             sf = New StringFormat(StringFormatFlags.NoClip) ' the string formatting properties and options
             sf.Alignment = StringAlignment.Center
 
@@ -673,6 +688,7 @@ Public Class frmFPTip
             x = x + 1
         Next i
 
+        sf.Dispose()
         sf = New StringFormat(StringFormatFlags.NoClip) ' the string formatting properties and options
         sf.Alignment = StringAlignment.Near
 
@@ -682,6 +698,7 @@ Public Class frmFPTip
         e.Graphics.DrawString("5. Cunostinte în domeniul informaticii:", FontSectiune, System.Drawing.Brushes.Black, Rect1, sf)
 
 
+        sf.Dispose()
         sf = New StringFormat(StringFormatFlags.NoClip) ' the string formatting properties and options
         sf.Alignment = StringAlignment.Center
 
@@ -726,6 +743,7 @@ Public Class frmFPTip
         nColoane = nColoane / 3
 
         For i = 1 To nColoane
+            sf.Dispose()
             sf = New StringFormat(StringFormatFlags.NoClip) ' the string formatting properties and options
             sf.Alignment = StringAlignment.Center
 
@@ -733,6 +751,7 @@ Public Class frmFPTip
             e.Graphics.DrawString(arrI(x), FontTextBold, System.Drawing.Brushes.Black, Rect1, sf)
             x = x + 1
 
+            sf.Dispose()
             sf = New StringFormat(StringFormatFlags.NoClip) ' the string formatting properties and options
             sf.Alignment = StringAlignment.Near
 
@@ -740,6 +759,7 @@ Public Class frmFPTip
             e.Graphics.DrawString(arrI(x), FontTextBold, System.Drawing.Brushes.Black, Rect1, sf)
             x = x + 1
 
+            sf.Dispose()
             sf = New StringFormat(StringFormatFlags.NoClip) ' the string formatting properties and options
             sf.Alignment = StringAlignment.Center
 
@@ -748,6 +768,7 @@ Public Class frmFPTip
             x = x + 1
         Next i
 
+        sf.Dispose()
         sf = New StringFormat(StringFormatFlags.NoClip) ' the string formatting properties and options
         sf.Alignment = StringAlignment.Near
 
@@ -771,6 +792,7 @@ Public Class frmFPTip
         e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(Rect1))
         e.Graphics.DrawString("Data:" & vbCrLf & frmFP.ListView1.Items(pageCount).SubItems(14).Text, FontTextBold, System.Drawing.Brushes.Black, Rect1, sf)
 
+        sf.Dispose()
         sf = New StringFormat(StringFormatFlags.NoClip) ' the string formatting properties and options
         sf.Alignment = StringAlignment.Center
 
@@ -787,12 +809,20 @@ Public Class frmFPTip
         Else
             e.Graphics.DrawString("Formular Cod: " & oSettings.GetSetting("CFFisPers"), FontTextBold, System.Drawing.Brushes.Black, Rect1, sf)
         End If
+        sf.Dispose()
         sf = New StringFormat(StringFormatFlags.NoClip) ' the string formatting properties and options
         sf.Alignment = StringAlignment.Near
 
         Rect1 = New RectangleF(L, T + 985, 750, 15)  ' the rectangle that the text should be drawn within
         e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(Rect1))
         e.Graphics.DrawString("¹² În rubricile din tabel se va completa nivelul de cunostinte: FB - Foarte bine; B - Bine; S - Satisfãcãtor;", FontTextBold, System.Drawing.Brushes.Black, Rect1, sf)
+
+        sf.Dispose()
+        FontTitlu.Dispose()
+        FontSubtitlu.Dispose()
+        FontText.Dispose()
+        FontTextBold.Dispose()
+        FontSectiune.Dispose()
 
         ' Advances to the next ListView row. This must happen before the HasMorePages test, which
         ' compares the count of rows already drawn.
