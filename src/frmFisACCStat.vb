@@ -73,6 +73,7 @@ Public Class frmFisACCStat
                     g.DrawString(frmFisACC.ListBox1.Items(i).ToString, myTitleColor, myBrush, myTitlePosition, 10)
                     myBrush.Dispose()
                 End If
+                myTitleColor.Dispose()
 
                 ' Cleared for each category, so each tab's bars hold only that category's counts.
                 ContracteHistData.Clear()
@@ -262,10 +263,10 @@ Public Class frmFisACCStat
                         ' Rendering the control to a bitmap captures the background colour and the
                         ' chart image together. Saving only the Image would not include the
                         ' BackColor.
-                        Dim myBitmap As New Bitmap(CType(myPicturebox, PictureBox).ClientSize.Width, CType(myPicturebox, PictureBox).ClientSize.Height)
-                        CType(myPicturebox, PictureBox).DrawToBitmap(myBitmap, CType(myPicturebox, PictureBox).ClientRectangle)
-                        myBitmap.Save(SaveFileDialog1.FileName, myImageFormat)
-                        myBitmap.Dispose()
+                        Using myBitmap As New Bitmap(CType(myPicturebox, PictureBox).ClientSize.Width, CType(myPicturebox, PictureBox).ClientSize.Height)
+                            CType(myPicturebox, PictureBox).DrawToBitmap(myBitmap, CType(myPicturebox, PictureBox).ClientRectangle)
+                            myBitmap.Save(SaveFileDialog1.FileName, myImageFormat)
+                        End Using
                         Exit For
                     End If
                 Next
@@ -309,7 +310,7 @@ Public Class frmFisACCStat
 
         ' Colours are read from AppSettings on every redraw, so rebuilding after the options
         ' dialog closes picks up any change saved there.
-        Me.Controls.Remove(Me.Controls.Item("TabControl1"))
+        StergeTaburile(Me)
         ' These Case labels must match the item strings of ToolStripComboBox2 exactly. Any other
         ' text leaves bGraphType unchanged.
         Select Case ToolStripComboBox2.Text
@@ -331,7 +332,7 @@ Public Class frmFisACCStat
         Else
             ' Controls.Item returns the first control with this name. Leaving an old TabControl in
             ' place would make export and print look at stale tabs.
-            Me.Controls.Remove(Me.Controls.Item("TabControl1"))
+            StergeTaburile(Me)
             Select Case ToolStripComboBox2.Text
                 Case "Histogramã"
                     bGraphType = True
@@ -346,7 +347,7 @@ Public Class frmFisACCStat
     ''' Every periodicity change rebuilds all tabs and charts from the record list.
     ''' </summary>
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
-        Me.Controls.Remove(Me.Controls.Item("TabControl1"))
+        StergeTaburile(Me)
         DeseneazaTaburile(ToolStripComboBox1.SelectedIndex)
     End Sub
 
