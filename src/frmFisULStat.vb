@@ -91,6 +91,7 @@ Public Class frmFisULStat
                     g.DrawString(frmFisUL.ListBox1.Items(i).ToString, f, myFontColor, mymeanX, 10)
                     myFontColor.Dispose()
                 End If
+                f.Dispose()
 
                 ' Draw3DBars and WriteTheNames read this shared list, not a parameter. Clearing it
                 ' keeps the previous category's bars from being drawn again.
@@ -324,7 +325,7 @@ Public Class frmFisULStat
 
         ' Redraw after the dialog closes so changed colours take effect. The old TabControl is
         ' removed first so only the new one answers to its name.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         ' These strings must match the designer's combo items exactly, including the "ã", or
         ' bGraphType keeps its old value.
         Select Case ToolStripComboBox2.Text
@@ -346,7 +347,7 @@ Public Class frmFisULStat
             Exit Sub
         End If
 
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
                 bGraphType = True
@@ -360,7 +361,7 @@ Public Class frmFisULStat
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         ' Remove the old TabControl before adding the new one, so lookups by name find the current
         ' tabs.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         DeseneazaTaburile(ToolStripComboBox1.SelectedIndex)
     End Sub
 
