@@ -234,6 +234,7 @@ Public Class frmFisULTip
         e.Graphics.DrawString("FISÃ DE URMÃRIRE LUCRARE" & vbCrLf & "nr. " & frmFisUL.ListView1.Items.Item(pageCount).Text & " / " & frmFisUL.ListView1.Items.Item(pageCount).SubItems(1).Text, fontTitle, Brushes.Black, rectArea, drawFormat)
         ' A new StringFormat is needed because the shared one was center-aligned for the headers
         ' and these cells are left-aligned.
+        drawFormat.Dispose()
         drawFormat = New StringFormat(StringFormatFlags.NoClip)
         drawFormat.Alignment = StringAlignment.Near
         'Tabel 2
@@ -251,6 +252,7 @@ Public Class frmFisULTip
         e.Graphics.DrawString("Comandã / contract: " & frmFisUL.ListView1.Items.Item(pageCount).SubItems(4).Text, fontItem, Brushes.Black, rectArea, drawFormat)
 
         'Table3
+        drawFormat.Dispose()
         drawFormat = New StringFormat(StringFormatFlags.NoClip)
         drawFormat.Alignment = StringAlignment.Center
         rectArea = New RectangleF(iLineXPos, iLineYStart + 120, 40, 30)
@@ -315,6 +317,7 @@ Public Class frmFisULTip
         trvaluecount = trvaluecount / 5
         For i = 1 To trvaluecount
             'Nr. operatie
+            drawFormat.Dispose()
             drawFormat = New StringFormat(StringFormatFlags.NoClip)
             drawFormat.Alignment = StringAlignment.Center
             rectArea = New RectangleF(iLineXPos, iLineYStart + 90 + i * 60, 40, 60)
@@ -323,6 +326,7 @@ Public Class frmFisULTip
             e.Graphics.DrawString(sItemList(displaycount), fontItem2, Brushes.Black, rectArea, drawFormat)
             displaycount = displaycount + 1
             'Denumire operatie
+            drawFormat.Dispose()
             drawFormat = New StringFormat(StringFormatFlags.NoClip)
             drawFormat.Alignment = StringAlignment.Near
             rectArea = New RectangleF(iLineXPos + 40, iLineYStart + 90 + i * 60, 580, 60)
@@ -333,18 +337,26 @@ Public Class frmFisULTip
             e.Graphics.DrawString(sItemList(displaycount), fontItem2, Brushes.Black, rectArea, drawFormat)
             displaycount = displaycount + 1
             'Data
+            drawFormat.Dispose()
             drawFormat = New StringFormat(StringFormatFlags.NoClip)
             drawFormat.Alignment = StringAlignment.Center
             rectArea = New RectangleF(iLineXPos + 820, iLineYStart + 90 + i * 60, 80, 60)
             e.Graphics.DrawString(sItemList(displaycount), fontItem2, Brushes.Black, rectArea, drawFormat)
             displaycount = displaycount + 1
             'Observatii
+            drawFormat.Dispose()
             drawFormat = New StringFormat(StringFormatFlags.NoClip)
             drawFormat.Alignment = StringAlignment.Near
             rectArea = New RectangleF(iLineXPos + 900, iLineYStart + 90 + i * 60, 100, 60)
             e.Graphics.DrawString(sItemList(displaycount), fontItem2, Brushes.Black, rectArea, drawFormat)
             displaycount = displaycount + 1
         Next
+        drawFormat.Dispose()
+        fontTitle.Dispose()
+        fontHeader.Dispose()
+        fontItem.Dispose()
+        fontItem2.Dispose()
+        fontCapItem.Dispose()
         pageCount = pageCount + 1
         If bStartPrinting Then
             ' ToPage is 1-based and pageCount has already been advanced, so this stops after the
