@@ -192,8 +192,11 @@ Public Class frmLstCS
                     Me.ListView1.Items.Clear()
                     binForm = New BinaryFormatter()
                     binStr = New FileStream(.FileName, FileMode.Open)
-                    Me.ListView1.Items.AddRange(binForm.Deserialize(binStr).ToArray(GetType(ListViewItem)))
-                    binStr.Close()
+                    Try
+                        Me.ListView1.Items.AddRange(binForm.Deserialize(binStr).ToArray(GetType(ListViewItem)))
+                    Finally
+                        binStr.Close()
+                    End Try
                 Catch ex As Exception
                     MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                 End Try
@@ -214,11 +217,14 @@ Public Class frmLstCS
                     'Creates an instance of BinaryFormatter.
                     Dim binStr As Object = New FileStream(.FileName, FileMode.Open)
                     'Opens a FileStream object on the selected file.
-                    Me.ListView1.Items.AddRange(binForm.Deserialize(binStr).ToArray(GetType(ListViewItem)))
-                    'Deserializes the object and converts it to an array of ListViewItem. 
-                    'The Deserialize method takes a Stream object as input.
-                    binStr.Close()
-                    'Closes the stream after its object is deserialized.
+                    Try
+                        Me.ListView1.Items.AddRange(binForm.Deserialize(binStr).ToArray(GetType(ListViewItem)))
+                        'Deserializes the object and converts it to an array of ListViewItem. 
+                        'The Deserialize method takes a Stream object as input.
+                    Finally
+                        binStr.Close()
+                        'Closes the stream after its object is deserialized.
+                    End Try
                 Catch ex As Exception
                     MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                 End Try
