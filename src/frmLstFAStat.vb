@@ -78,7 +78,7 @@ Public Class frmLstFAStat
 
                     font = New Font("Arial", 16, System.Drawing.FontStyle.Bold)
                     'seteaza pozitia orizontala a titlului in mijloc
-                    AxeCenter = CInt(PicBox.Width / 2)
+                    AxeCenter = Math.Max(0, CInt((PicBox.Width - g.MeasureString(frmLstFA.ListBox1.Items.Item(i).ToString, font).Width) / 2))
                     If MySett.GetSetting("CuloareTitlu") = "" Then
                         'pune titlul sub grafic (dupa imaginea picboxului)
                         g.DrawString(frmLstFA.ListBox1.Items.Item(i).ToString, font, Brushes.Black, CSng(AxeCenter), 10)
@@ -89,6 +89,7 @@ Public Class frmLstFAStat
                         ' shared and is never disposed.
                         sbr.Dispose()
                     End If
+                    font.Dispose()
                     ' The list is shared by all items, so it is emptied for each tab. Without
                     ' this, each chart would also carry the previous item's periods.
                     ContracteHistData.Clear()
@@ -326,7 +327,7 @@ Public Class frmLstFAStat
         End If
 
         'daca se apasa pe Optiuni, se reincarca taburile cu noile optiuni de culoare, fundal, etc
-        Me.Controls.Remove(Me.Controls.Item("TabControl1")) 'remove control collection tbl control
+        StergeTaburile(Me)
 
         ' bGraphType is re-read from the combo text, which must match the Designer items exactly,
         ' including "Histogramã". Any other text leaves it unchanged.
@@ -347,7 +348,7 @@ Public Class frmLstFAStat
             bPrimaData = False
             Exit Sub
         End If
-        Me.Controls.Remove(Me.Controls.Item("TabControl1")) 'remove control collection tbl control
+        StergeTaburile(Me)
         'deseneaza la loc toate aceste taburi...
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
@@ -363,7 +364,7 @@ Public Class frmLstFAStat
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         ' On the first call, from Load, no TabControl1 exists yet and the lookup yields Nothing.
         ' After that, this removes the tab set DeseneazaTaburile added.
-        Me.Controls.Remove(Me.Controls.Item("TabControl1")) 'remove control collection tbl control
+        StergeTaburile(Me)
         'deseneaza la loc toate aceste taburi...
         DeseneazaTaburile(ToolStripComboBox1.SelectedIndex)
     End Sub
