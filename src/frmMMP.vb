@@ -360,6 +360,8 @@ Public Class frmMMP
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", _
                     "Eroare la deschidere", MessageBoxButtons.OK, _
                      MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+            Finally
+                If Stream IsNot Nothing Then Stream.Close()
             End Try
         End If
     End Sub
@@ -392,6 +394,8 @@ Public Class frmMMP
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", _
                     "Eroare la deschidere", MessageBoxButtons.OK, _
                      MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+            Finally
+                If Stream IsNot Nothing Then Stream.Close()
             End Try
         End If
     End Sub
@@ -422,6 +426,8 @@ Public Class frmMMP
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã salvez fisierul.", _
                     "Eroare la salvare", MessageBoxButtons.OK, _
                      MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+            Finally
+                If Stream IsNot Nothing Then Stream.Close()
             End Try
         End If
 
