@@ -25,11 +25,19 @@ Public Class frmModActPro_A
         'Verifica daca exista deja numarul curent introdus
         If bNrCrtUnice Then
             ' The loop runs only when the number changed, so the row being edited cannot match
-            ' itself. CInt compares numerically, so "05" equals "5"; text that is not a number
-            ' throws.
-            If CInt(frmAddFLUP.ListView1.SelectedItems.Item(0).Text) <> CInt(TextBox1.Text) Then
+            ' itself. CInt compares numerically, so "05" equals "5"; rows whose text is not a
+            ' number cannot match and are skipped.
+            Dim nrNou As Integer
+            Dim nrVechi As Integer
+            Dim nrRand As Integer
+            If Not IncearcaNumar(TextBox1.Text, nrNou) Then
+                TextBox1.Select()
+                MsgBox("Vã rog introduceti un numar curent valid!", MsgBoxStyle.Exclamation, "Eroare")
+                Exit Sub
+            End If
+            If Not IncearcaNumar(frmAddFLUP.ListView1.SelectedItems.Item(0).Text, nrVechi) OrElse nrVechi <> nrNou Then
                 For i As Integer = 0 To frmAddFLUP.ListView1.Items.Count - 1
-                    If CInt(TextBox1.Text) = CInt(frmAddFLUP.ListView1.Items.Item(i).Text) Then
+                    If IncearcaNumar(frmAddFLUP.ListView1.Items.Item(i).Text, nrRand) AndAlso nrRand = nrNou Then
                         MsgBox("Numãrul curent existã! Vã rog introduceti un numãr unic!", MsgBoxStyle.Exclamation, "Eroare")
                         Exit Sub
                     End If
@@ -58,4 +66,15 @@ Public Class frmModActPro_A
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
         Me.Close()
     End Sub
+
+    Private Function IncearcaNumar(ByVal text As String, ByRef numar As Integer) As Boolean
+        Try
+            numar = CInt(text)
+            Return True
+        Catch ex As InvalidCastException
+            Return False
+        Catch ex As OverflowException
+            Return False
+        End Try
+    End Function
 End Class
