@@ -27,6 +27,13 @@ Public Class frmModCPSMC
         End If
         ' Duplicates are checked only when bNrCrtUnice is set.
         If bNrCrtUnice = True Then
+            Try
+                CInt(TextBox1.Text).ToString()
+            Catch ex As Exception When TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+                TextBox1.Select()
+                MsgBox("Vã rog introduceti un numãr curent valid!", MsgBoxStyle.Exclamation, "Eroare")
+                Exit Sub
+            End Try
             ' The number must be numeric, as CInt throws otherwise. An unchanged number skips the
             ' scan, because the scan would find the selected entry itself and reject it.
             If CInt(frmCPSMC.ListView1.SelectedItems.Item(0).Text) = CInt(TextBox1.Text) Then
