@@ -100,6 +100,11 @@ Public Class frmModFLUP
                 ' The search is skipped when the number is unchanged. The loop also visits the
                 ' selected item itself, and that item would otherwise match its own number. CInt
                 ' needs both texts to be numeric.
+                If Not IsNumeric(Me.TextBox13.Text) Then
+                    Me.TextBox13.Select()
+                    MsgBox("Vã rog introduceti un numar curent valid!", MsgBoxStyle.Exclamation, "Eroare")
+                    Exit Sub
+                End If
                 If CInt(frmFLUP.ListView1.SelectedItems(0).Text) <> CInt(Me.TextBox13.Text) Then
                     'verific daca numarul curent exista
                     Dim x As Integer
