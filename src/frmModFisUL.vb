@@ -68,6 +68,11 @@ Public Class frmModFisUL
         ' compared with itself. Both numbers are converted with CInt, so they are expected to be
         ' numeric.
         If bNrCrtUnice = True Then
+            If Not IsNumeric(TextBox1.Text) Then
+                TextBox1.Select()
+                MsgBox("Vã rog introduceti un numãr curent valid!", MsgBoxStyle.Exclamation, "Eroare")
+                Exit Sub
+            End If
             If CInt(frmFisUL.ListView1.SelectedItems(0).Text) <> CInt(TextBox1.Text) Then
                 For i = 0 To frmFisUL.ListView1.Items.Count - 1
                     If CInt(TextBox1.Text) = CInt(frmFisUL.ListView1.Items(i).Text) Then
@@ -217,11 +222,11 @@ Public Class frmModFisUL
                 ' saved operation list contains. Any other type throws and lands in the Catch
                 ' below.
                 objStreamReader.Binder = New ListaOperatiiBinder()
-                Dim objFileStream = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
-                ' Deserialize returns Object, so ToArray is called late-bound. The file must hold
-                ' an ArrayList of ListViewItem, as written by Button10.
-                ListView1.Items.AddRange(objStreamReader.Deserialize(objFileStream).ToArray(GetType(ListViewItem)))
-                objFileStream.Close()
+                Using objFileStream = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
+                    ' Deserialize returns Object, so ToArray is called late-bound. The file must hold
+                    ' an ArrayList of ListViewItem, as written by Button10.
+                    ListView1.Items.AddRange(objStreamReader.Deserialize(objFileStream).ToArray(GetType(ListViewItem)))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
