@@ -24,6 +24,13 @@ Public Class frmModProgAI
             Exit Sub
         End If
         If bNrCrtUnice = True Then
+            Try
+                CInt(TextBox1.Text).ToString()
+            Catch ex As Exception When TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+                TextBox1.Select()
+                MsgBox("Vã rog introduceti un numãr curent valid!", MsgBoxStyle.Exclamation, "Eroare")
+                Exit Sub
+            End Try
             ' The check runs only when the number differs from the selected entry's, so keeping
             ' the same number never reports a clash with the entry itself.
             If CInt(frmProgAI.ListView1.SelectedItems.Item(0).Text) <> CInt(TextBox1.Text) Then
