@@ -26,7 +26,16 @@ Public Class frmModProp
         End If
         ' The uniqueness scan runs only when the number was changed, so the row's own entry never
         ' counts as a duplicate. The comparison is numeric, so "05" clashes with "5". Non-numeric
-        ' text makes CInt throw.
+        ' text is rejected with a message when the scan is enabled.
+        If bNrCrtUnice Then
+            Dim nrNou As Integer
+            Try
+                nrNou = CInt(TextBox1.Text)
+            Catch ex As Exception When TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+                TextBox1.Select()
+                MsgBox("Vã rog introduceti un numãr curent valid!", MsgBoxStyle.Exclamation, "Eroare") : Exit Sub
+            End Try
+        End If
         If bNrCrtUnice AndAlso CInt(frmProp.ListView1.SelectedItems(0).Text) <> CInt(TextBox1.Text) Then
             For i As Integer = 0 To frmProp.ListView1.Items.Count - 1
                 If CInt(TextBox1.Text) = CInt(frmProp.ListView1.Items(i).Text) Then
