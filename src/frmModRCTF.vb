@@ -39,6 +39,11 @@ Public Class frmModRCTF
             ' Only a changed number is checked, so the loop below never matches the row being
             ' edited. Values compare as integers, so "07" equals "7", and both texts must parse as
             ' Integer.
+            If Not IsNumeric(TextBox1.Text) Then
+                TextBox1.Select()
+                MsgBox("Vã rog introduceti un numãr curent valid!", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Eroare")
+                Exit Sub
+            End If
             If CInt(frmRCTF.ListView1.SelectedItems(0).Text) <> CInt(TextBox1.Text) Then
                 For i As Integer = 0 To frmRCTF.ListView1.Items.Count - 1
                     If CInt(TextBox1.Text) = CInt(frmRCTF.ListView1.Items.Item(i).Text) Then
