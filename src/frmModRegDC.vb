@@ -28,8 +28,14 @@ Public Class frmModRegDC
         End If
 
         If bNrCrtUnice Then
+            Dim nrCrt As Integer
+            If Not Integer.TryParse(TextBox1.Text, nrCrt) Then
+                TextBox1.Select()
+                MsgBox("Vã rog introduceti un numãr curent valid!", MsgBoxStyle.Exclamation, "Eroare")
+                Exit Sub
+            End If
             ' Skip the scan when the number is unchanged, since the scan would otherwise match the
-            ' edited entry itself. CInt throws on non-numeric text in the box or the list.
+            ' edited entry itself. CInt throws on non-numeric text in the list.
             If CInt(frmRegDC.ListView1.SelectedItems(0).Text) <> CInt(TextBox1.Text) Then
 
                 For j As Integer = 0 To frmRegDC.ListView1.Items.Count - 1
