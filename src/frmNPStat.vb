@@ -77,6 +77,7 @@ Public Class frmNPStat
                     ' disposed.
                     myBrush.Dispose()
                 End If
+                myFont.Dispose()
 
                 ' ContracteHistData is shared and cleared for each tab. When the drawing calls
                 ' below read it, it holds only the current item's periods. It must be filled
@@ -411,7 +412,7 @@ Public Class frmNPStat
             frmOptiuni.ShowDialog()
         End If
 
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         ' The match is on the exact item texts set in the designer, "Histogramã" and "Pie". If an
         ' item is renamed, neither case matches and bGraphType keeps its previous value.
@@ -439,7 +440,7 @@ Public Class frmNPStat
             Exit Sub
         End If
 
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
@@ -454,7 +455,7 @@ Public Class frmNPStat
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         ' On the first call there is no "TabControl1" yet. Controls("TabControl1") then returns
         ' Nothing, and removing Nothing has no effect.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         DeseneazaTaburile(ToolStripComboBox1.SelectedIndex)
     End Sub
 
