@@ -253,6 +253,7 @@ Partial Public Class frmOptiuni
         Dim oB2 As New SolidBrush(PictureBox6.BackColor)
         Dim oB As Brush = oB2
         g.DrawString("Titlu", oFontT, oB, iX, 1)
+        oFontT.Dispose()
         ' The title brush is disposed as soon as the string is drawn. oB is only another reference
         ' to the same brush and must not be used after this line.
         oB2.Dispose()
@@ -313,6 +314,7 @@ Partial Public Class frmOptiuni
         ContractePie.Add(New PieGraphData(8, Color.DarkOrange, "Octombrie"))
         ContractePie.Add(New PieGraphData(14, Color.SaddleBrown, "Noiembrie"))
         ContractePie.Add(New PieGraphData(20, Color.HotPink, "Decembrie"))
+        g.Dispose()
         Grafice.g = GetGraphics(picPiePreview)
         DrawThePreviewPie(PictureBox9.BackColor, PictureBox8.BackColor)
         'Set the image of the PictureBox control
