@@ -79,6 +79,7 @@ Public Class frmPVAStat
                     ' brush and must not be.
                     myHBrush.Dispose()
                 End If
+                myFont.Dispose()
 
                 ContracteHistData.Clear() 'se goleste colectia cu date
                 ' PeriodicitateGrafic follows the item order of ToolStripComboBox1: 0 monthly, 1
@@ -279,9 +280,12 @@ Public Class frmPVAStat
                         ' the chart image. If no box matches, nothing is written and no message
                         ' appears.
                         Dim bmp As Bitmap = New Bitmap(CType(itm, PictureBox).ClientSize.Width, CType(itm, PictureBox).ClientSize.Height)
-                        CType(itm, PictureBox).DrawToBitmap(bmp, CType(itm, PictureBox).ClientRectangle)
-                        bmp.Save(SaveFileDialog1.FileName, fm)
-                        bmp.Dispose()
+                        Try
+                            CType(itm, PictureBox).DrawToBitmap(bmp, CType(itm, PictureBox).ClientRectangle)
+                            bmp.Save(SaveFileDialog1.FileName, fm)
+                        Finally
+                            bmp.Dispose()
+                        End Try
                         Exit For
                     End If
                 Next
@@ -322,7 +326,7 @@ Public Class frmPVAStat
         End If
 
         'redeseneaza graficele - sterge controlul cu tab-uri
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         'daca am ales alt tip de grafic se redeseneaza
         Dim sChoosed As String
@@ -349,7 +353,7 @@ Public Class frmPVAStat
             bPrimaData = False
         Else
             'sterge tab-urile
-            Me.Controls.Remove(Me.Controls("TabControl1"))
+            StergeTaburile(Me)
 
             'redeseneaza cu tab-uri noi
             Dim sChoosed As String
@@ -368,7 +372,7 @@ Public Class frmPVAStat
 
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         'sterge tab-urile
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         'redeseneaza cu tab-uri noi
         DeseneazaTaburile(CByte(ToolStripComboBox1.SelectedIndex))
     End Sub
