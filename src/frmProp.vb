@@ -229,9 +229,9 @@ Public Class frmProp
             Try
                 ListView1.Items.Clear()
                 Dim bf As New BinaryFormatter
-                Dim fs = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
-                ListView1.Items.AddRange(bf.Deserialize(fs).ToArray(GetType(ListViewItem)))
-                fs.Close()
+                Using fs As New FileStream(OpenFileDialog1.FileName, FileMode.Open)
+                    ListView1.Items.AddRange(bf.Deserialize(fs).ToArray(GetType(ListViewItem)))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", _
                         MessageBoxButtons.OK, _
@@ -252,9 +252,9 @@ Public Class frmProp
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
                 Dim bf As New BinaryFormatter
-                Dim fs = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
-                ListView1.Items.AddRange(bf.Deserialize(fs).ToArray(GetType(ListViewItem)))
-                fs.Close()
+                Using fs As New FileStream(OpenFileDialog1.FileName, FileMode.Open)
+                    ListView1.Items.AddRange(bf.Deserialize(fs).ToArray(GetType(ListViewItem)))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", _
                         MessageBoxButtons.OK, _
@@ -275,9 +275,9 @@ Public Class frmProp
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
                 Dim bf As New BinaryFormatter
-                Dim fs As New FileStream(SaveFileDialog1.FileName, FileMode.Create)
-                bf.Serialize(fs, New ArrayList(ListView1.Items))
-                fs.Close()
+                Using fs As New FileStream(SaveFileDialog1.FileName, FileMode.Create)
+                    bf.Serialize(fs, New ArrayList(ListView1.Items))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã salvez fisierul.", "Eroare la salvare", _
                         MessageBoxButtons.OK, _
