@@ -80,6 +80,7 @@ Public Class frmPropStat
                     ' branch is shared and must not be disposed.
                     brush.Dispose()
                 End If
+                fontGraph.Dispose()
                 ' ContracteHistData is shared across tabs, so it is cleared before each tab.
                 ' Without this, bars from earlier categories would pile onto later charts.
                 ContracteHistData.Clear()
@@ -263,9 +264,12 @@ Public Class frmPropStat
                         ' DrawToBitmap renders the visible control at its client size, 594x368, so
                         ' the background colour is included as well as the chart image.
                         bmpimage = New Bitmap(CType(Contr, PictureBox).ClientSize.Width, CType(Contr, PictureBox).ClientSize.Height)
-                        CType(Contr, PictureBox).DrawToBitmap(bmpimage, CType(Contr, PictureBox).ClientRectangle)
-                        bmpimage.Save(SaveFileDialog1.FileName, myImageFormat)
-                        bmpimage.Dispose()
+                        Try
+                            CType(Contr, PictureBox).DrawToBitmap(bmpimage, CType(Contr, PictureBox).ClientRectangle)
+                            bmpimage.Save(SaveFileDialog1.FileName, myImageFormat)
+                        Finally
+                            bmpimage.Dispose()
+                        End Try
                         Exit Sub
                     End If
                 Next
@@ -315,7 +319,7 @@ Public Class frmPropStat
         ' The old TabControl must be removed before rebuilding. Otherwise two controls share the
         ' key "TabControl1", and Controls("TabControl1") in export and copy would keep returning
         ' the old one.
-        Me.Controls.Remove(Controls("TabControl1"))
+        StergeTaburile(Me)
         ' This matches the exact item text from the designer, including "ã". Renaming an item
         ' there would leave bGraphType unchanged.
         Select Case ToolStripComboBox2.Text
@@ -331,7 +335,7 @@ Public Class frmPropStat
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         ' Same removal as for the chart type, so the rebuild for the new period does not leave a
         ' stale TabControl behind.
-        Me.Controls.Remove(Controls("TabControl1"))
+        StergeTaburile(Me)
         DeseneazaTaburile(ToolStripComboBox1.SelectedIndex)
         Return
     End Sub
@@ -357,7 +361,7 @@ Public Class frmPropStat
             frmOptiuni.ShowDialog()
         End If
         ' Rebuilt whether or not anything was changed in the options dialog.
-        Me.Controls.Remove(Controls("TabControl1"))
+        StergeTaburile(Me)
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
                 bGraphType = True
