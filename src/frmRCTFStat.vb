@@ -89,6 +89,7 @@ Public Class frmRCTFStat
                     g.DrawString(frmRCTF.ListBox1.Items(i).ToString, Font1, sbfg, X1, 10)
                     sbfg.Dispose()
                 End If
+                Font1.Dispose()
 
                 ' This list is shared. It is cleared for each tab so counts from the previous
                 ' category do not carry over.
@@ -334,7 +335,7 @@ Public Class frmRCTFStat
             frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog()
         End If
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         ' The text must match the designer items "Histogramã" and "Pie" exactly. Any other text
         ' leaves bGraphType as it was.
         Select Case ToolStripComboBox2.Text
@@ -356,7 +357,7 @@ Public Class frmRCTFStat
         If bPrimaData = True Then
             bPrimaData = False
         Else
-            Me.Controls.Remove(Me.Controls("TabControl1"))
+            StergeTaburile(Me)
             Select Case ToolStripComboBox2.Text
                 Case Is = "Histogramã"
                     bGraphType = True
@@ -373,7 +374,7 @@ Public Class frmRCTFStat
     ''' SelectedIndex must be 0 to 4; a value of -1 would make CByte throw an OverflowException.
     ''' </summary>
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         DeseneazaTaburile(CByte(ToolStripComboBox1.SelectedIndex))
     End Sub
 
