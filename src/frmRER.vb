@@ -204,8 +204,11 @@ Public Class frmRER
                 Dim myStream As Object
                 Dim fmt As New BinaryFormatter
                 myStream = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
-                ListView1.Items.AddRange(fmt.Deserialize(myStream).ToArray(GetType(ListViewItem)))
-                myStream.Close()
+                Try
+                    ListView1.Items.AddRange(fmt.Deserialize(myStream).ToArray(GetType(ListViewItem)))
+                Finally
+                    myStream.Close()
+                End Try
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
@@ -226,8 +229,11 @@ Public Class frmRER
                 Dim myStream As Object
                 Dim fmt As New BinaryFormatter
                 myStream = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
-                ListView1.Items.AddRange(fmt.Deserialize(myStream).ToArray(GetType(ListViewItem)))
-                myStream.Close()
+                Try
+                    ListView1.Items.AddRange(fmt.Deserialize(myStream).ToArray(GetType(ListViewItem)))
+                Finally
+                    myStream.Close()
+                End Try
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
@@ -246,8 +252,11 @@ Public Class frmRER
                 Dim fmt As New BinaryFormatter
                 Dim myStream As FileStream
                 myStream = New FileStream(SaveFileDialog1.FileName, FileMode.Create)
-                fmt.Serialize(myStream, New ArrayList(ListView1.Items))
-                myStream.Close()
+                Try
+                    fmt.Serialize(myStream, New ArrayList(ListView1.Items))
+                Finally
+                    myStream.Close()
+                End Try
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã salvez fisierul.", "Eroare la salvare", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
