@@ -79,6 +79,8 @@ Public Class frmRERStat
                     drawBrush.Dispose()
                 End If
 
+                drawFont.Dispose()
+
                 ' The data list is shared by every pass of the loop, so it is cleared before each
                 ' category is filled.
                 ContracteHistData.Clear()
@@ -328,7 +330,7 @@ Public Class frmRERStat
             frmOptiuni.ShowDialog()
         End If
 
-        Controls.Remove(Controls.Item("TabControl1"))
+        StergeTaburile(Me)
 
         ' The texts must match the combo items exactly, including "ã". Any other text leaves
         ' bGraphType as it was.
@@ -352,7 +354,7 @@ Public Class frmRERStat
             Exit Sub
         End If
 
-        Controls.Remove(Controls.Item("TabControl1"))
+        StergeTaburile(Me)
 
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
@@ -368,7 +370,7 @@ Public Class frmRERStat
         ' The old tab control is found and removed by its fixed name before a new one is added.
         ' Without this, two controls named "TabControl1" would exist and the lookups by name would
         ' find only the first.
-        Controls.Remove(Controls.Item("TabControl1"))
+        StergeTaburile(Me)
 
         DeseneazaTaburile(CByte(ToolStripComboBox1.SelectedIndex))
     End Sub
