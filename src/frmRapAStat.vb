@@ -90,6 +90,7 @@ Public Class frmRapAStat
                     ' brush and must not be.
                     SBrush.Dispose()
                 End If
+                SFont.Dispose()
 
                 ' The list is shared by all tabs, so it is emptied before this category's counts
                 ' are added.
@@ -271,9 +272,12 @@ Public Class frmRapAStat
                         ' The bitmap matches the client area, 594 x 368. DrawToBitmap renders both
                         ' the BackColor and the chart image.
                         myPicBoxBitmap = New Bitmap(CType(ctrl, PictureBox).ClientSize.Width, CType(ctrl, PictureBox).ClientSize.Height)
-                        CType(ctrl, PictureBox).DrawToBitmap(myPicBoxBitmap, CType(ctrl, PictureBox).ClientRectangle)
-                        myPicBoxBitmap.Save(SaveFileDialog1.FileName, theImageFormat)
-                        myPicBoxBitmap.Dispose()
+                        Try
+                            CType(ctrl, PictureBox).DrawToBitmap(myPicBoxBitmap, CType(ctrl, PictureBox).ClientRectangle)
+                            myPicBoxBitmap.Save(SaveFileDialog1.FileName, theImageFormat)
+                        Finally
+                            myPicBoxBitmap.Dispose()
+                        End Try
                         ' Names are meant to be unique, so the first match ends the search.
                         Exit For
                     End If
@@ -317,7 +321,7 @@ Public Class frmRapAStat
             frmOptiuni.ShowDialog()
         End If
         ' The old TabControl is removed before the redraw adds a new one with the same name.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         ' These strings must match the designer items of ToolStripComboBox2 exactly. Any other
         ' text leaves bGraphType unchanged.
         Select Case ToolStripComboBox2.Text
@@ -336,7 +340,7 @@ Public Class frmRapAStat
             bPrimaData = False
         Else
             ' The old TabControl is removed so the rebuilt one is the only "TabControl1".
-            Me.Controls.Remove(Me.Controls("TabControl1"))
+            StergeTaburile(Me)
             Select Case ToolStripComboBox2.Text
                 Case "Histogramã"
                     bGraphType = True
@@ -350,7 +354,7 @@ Public Class frmRapAStat
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         ' The old TabControl is removed so Controls("TabControl1") finds the new one after the
         ' redraw.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         DeseneazaTaburile(CByte(ToolStripComboBox1.SelectedIndex))
     End Sub
 
