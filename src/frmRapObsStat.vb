@@ -72,6 +72,7 @@ Public Class frmRapObsStat
                     g.DrawString(frmRapObs.ListBox1.Items(i).ToString, myFontTilu, mybrush, iLocX, 10)
                     mybrush.Dispose()
                 End If
+                myFontTilu.Dispose()
 
 
                 ' The shared list is emptied for each category, so only this tab's periods are in
@@ -255,9 +256,12 @@ Public Class frmRapObsStat
                         ' 368. The bitmap is that size and captures the chart as shown, including
                         ' the background colour.
                         bm = New Bitmap(CType(mypicbox, PictureBox).ClientSize.Width, CType(mypicbox, PictureBox).ClientSize.Height)
-                        CType(mypicbox, PictureBox).DrawToBitmap(bm, CType(mypicbox, PictureBox).ClientRectangle)
-                        bm.Save(SaveFileDialog1.FileName, myImageformat)
-                        bm.Dispose()
+                        Try
+                            CType(mypicbox, PictureBox).DrawToBitmap(bm, CType(mypicbox, PictureBox).ClientRectangle)
+                            bm.Save(SaveFileDialog1.FileName, myImageformat)
+                        Finally
+                            bm.Dispose()
+                        End Try
                         ' Only the first matching box is saved.
                         Exit For
                     End If
@@ -307,7 +311,7 @@ Public Class frmRapObsStat
         ' The chart tab control is found by the fixed name "TabControl1" given in
         ' DeseneazaTaburile. Only one must exist at a time, or the lookups here and in export
         ' would hit the wrong one.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         ' The text must equal the item strings exactly, including "ã". Any other text leaves
         ' bGraphType as it was.
         Select Case ToolStripComboBox2.Text
@@ -327,7 +331,7 @@ Public Class frmRapObsStat
             bPrimaData = False
         Else
             ' Switching chart type rebuilds every tab with the current period choice.
-            Me.Controls.Remove(Me.Controls("TabControl1"))
+            StergeTaburile(Me)
             Select Case ToolStripComboBox2.Text
                 Case "Histogramã"
                     bGraphType = True
@@ -343,7 +347,7 @@ Public Class frmRapObsStat
     ''' time.
     ''' </summary>
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         DeseneazaTaburile(ToolStripComboBox1.SelectedIndex)
     End Sub
 
