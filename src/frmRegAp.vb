@@ -188,9 +188,9 @@ Public Class frmRegAp
             Try
                 ListView1.Items.Clear()
                 Dim bSerializer As New BinaryFormatter
-                Dim loadStream As Object = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
-                Me.ListView1.Items.AddRange(bSerializer.Deserialize(loadStream).toarray(GetType(ListViewItem)))
-                loadStream.Close()
+                Using loadStream As New FileStream(OpenFileDialog1.FileName, FileMode.Open)
+                    Me.ListView1.Items.AddRange(bSerializer.Deserialize(loadStream).toarray(GetType(ListViewItem)))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
@@ -207,9 +207,9 @@ Public Class frmRegAp
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
             Try
                 Dim bSerializer As New BinaryFormatter
-                Dim loadStream As Object = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
-                Me.ListView1.Items.AddRange(bSerializer.Deserialize(loadStream).toarray(GetType(ListViewItem)))
-                loadStream.Close()
+                Using loadStream As New FileStream(OpenFileDialog1.FileName, FileMode.Open)
+                    Me.ListView1.Items.AddRange(bSerializer.Deserialize(loadStream).toarray(GetType(ListViewItem)))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
@@ -226,9 +226,9 @@ Public Class frmRegAp
         If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
             Try
                 Dim bSerializer As New BinaryFormatter
-                Dim saveStream As New FileStream(SaveFileDialog1.FileName, FileMode.Create)
-                bSerializer.Serialize(saveStream, New ArrayList(ListView1.Items))
-                saveStream.Close()
+                Using saveStream As New FileStream(SaveFileDialog1.FileName, FileMode.Create)
+                    bSerializer.Serialize(saveStream, New ArrayList(ListView1.Items))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã salvez fisierul.", "Eroare la salvare", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
