@@ -99,6 +99,8 @@ Public Class frmRegApStat
                     myBrush.Dispose()
                 End If
 
+                _font.Dispose()
+
                 ' Goleste colectia ce tine datele pentru histograma
                 Grafice.ContracteHistData.Clear()
 
@@ -512,7 +514,7 @@ Public Class frmRegApStat
         End If
         ' The options dialog can change colours. Each build creates a new AppSettings and reads
         ' the colours again, so rebuilding here makes the changes visible.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         ' The chart type is taken again from the box text, which must equal the designer items
         ' exactly, accents included. A text that matches neither case leaves bGraphType unchanged.
@@ -538,7 +540,7 @@ Public Class frmRegApStat
             Exit Sub
         End If
         ' Schimb valoarea booleanului
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         ' Same rule as in the options handler: only the exact item texts switch bGraphType.
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
@@ -552,7 +554,7 @@ Public Class frmRegApStat
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         ' Drops the current tab control before a new one named "TabControl1" is added, so the name
         ' lookups reach only the freshly built one.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         DeseneazaTaburile(ToolStripComboBox1.SelectedIndex)
     End Sub
 
