@@ -150,6 +150,10 @@ Public Class frmRegCOP
 
     Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem2.Click
         Dim msr As MsgBoxResult
+        If ListView1.SelectedItems.Count = 0 Then
+            MsgBox("Selectati o cerere de ofertã mai întâi!", MsgBoxStyle.Exclamation, "Atentie!")
+            Exit Sub
+        End If
         msr = MsgBox("Sunteti sigur cã doriti sã stergeti cererea de ofertã nr. " & ListView1.SelectedItems(0).Text & " din " & ListView1.SelectedItems(0).SubItems(1).Text & " ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Sterge")
         If msr = MsgBoxResult.Yes Then
             ListView1.Items.Remove(ListView1.SelectedItems(0))
@@ -193,9 +197,9 @@ Public Class frmRegCOP
             Try
                 ListView1.Items.Clear()
                 Dim serializer As New BinaryFormatter
-                Dim fs2 = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
-                ListView1.Items.AddRange(serializer.Deserialize(fs2).ToArray(GetType(ListViewItem)))
-                fs2.Close()
+                Using fs2 = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
+                    ListView1.Items.AddRange(serializer.Deserialize(fs2).ToArray(GetType(ListViewItem)))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
@@ -213,9 +217,9 @@ Public Class frmRegCOP
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
                 Dim serializer As New BinaryFormatter
-                Dim fs2 = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
-                ListView1.Items.AddRange(serializer.Deserialize(fs2).ToArray(GetType(ListViewItem)))
-                fs2.Close()
+                Using fs2 = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
+                    ListView1.Items.AddRange(serializer.Deserialize(fs2).ToArray(GetType(ListViewItem)))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
