@@ -99,6 +99,7 @@ Public Class frmRegCOPStat
                     ' brush and is not disposed.
                     MySolidBrushTitlu.Dispose()
                 End If
+                MyFont.Dispose()
 
 
                 ' Desenam datele si scara
@@ -314,12 +315,12 @@ Public Class frmRegCOPStat
                     ' If no box matches the selected tab, nothing is saved and no message is
                     ' shown.
                     If ctrl.Name = "PictureBox" & CType(Me.Controls("TabControl1"), TabControl).SelectedTab.Text Then
-                        Dim bmp As New Bitmap(CType(ctrl, PictureBox).ClientSize.Width, CType(ctrl, PictureBox).ClientSize.Height)
-                        ' DrawToBitmap draws the back colour as well as the image, so the saved
-                        ' file looks like the screen.
-                        CType(ctrl, PictureBox).DrawToBitmap(bmp, CType(ctrl, PictureBox).ClientRectangle)
-                        bmp.Save(SaveFileDialog1.FileName, ifmt)
-                        bmp.Dispose()
+                        Using bmp As New Bitmap(CType(ctrl, PictureBox).ClientSize.Width, CType(ctrl, PictureBox).ClientSize.Height)
+                            ' DrawToBitmap draws the back colour as well as the image, so the saved
+                            ' file looks like the screen.
+                            CType(ctrl, PictureBox).DrawToBitmap(bmp, CType(ctrl, PictureBox).ClientRectangle)
+                            bmp.Save(SaveFileDialog1.FileName, ifmt)
+                        End Using
                         ' Stops at the first match.
                         Exit Sub
                     End If
@@ -344,8 +345,7 @@ Public Class frmRegCOPStat
                 Dim bmp As New Bitmap(CType(ctrl, PictureBox).ClientSize.Width, CType(ctrl, PictureBox).ClientSize.Height)
                 CType(ctrl, PictureBox).DrawToBitmap(bmp, CType(ctrl, PictureBox).ClientRectangle)
                 ' The clipboard is cleared first, so it holds only the image.
-                Clipboard.Clear()
-                Clipboard.SetImage(bmp)
+                CopiazaGraficul(bmp)
                 bmp.Dispose()
                 Exit For
             End If
@@ -365,7 +365,7 @@ Public Class frmRegCOPStat
 
         ' The tabs are rebuilt after the options dialog closes, whether or not anything changed,
         ' so saved colours take effect at once.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         ' The text must match the combo items exactly, including "ã". Any other text leaves
         ' bGraphType as it was.
@@ -389,7 +389,7 @@ Public Class frmRegCOPStat
         End If
 
         ' The old tab control is removed by name, so the rebuild does not stack a second one.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
                 bGraphType = True
@@ -402,7 +402,7 @@ Public Class frmRegCOPStat
 
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         ' Periodicity changes keep the current chart type and only rebuild the tabs.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         DeseneazaTaburile(CByte(ToolStripComboBox1.SelectedIndex))
     End Sub
 
