@@ -69,6 +69,7 @@ Public Class frmRegComStat
                     g.DrawString(frmRegCom.ListBox1.Items(index).ToString, myFont, myBrush, x, 10)
                     myBrush.Dispose()
                 End If
+                myFont.Dispose()
                 ' The same list is reused for every tab. Without Clear, each chart would also get
                 ' the bars of every earlier tab.
                 ContracteHistData.Clear()
@@ -388,7 +389,7 @@ Public Class frmRegComStat
             frmOptiuni.ShowDialog()
         End If
         ' Must run before DeseneazaTaburile adds a new control with the same name.
-        Me.Controls.Remove(Me.Controls.Item("TabControl1"))
+        StergeTaburile(Me)
         ' The text must match the combo items exactly, including "ã". Text that matches neither
         ' case leaves bGraphType unchanged.
         Select Case ToolStripComboBox2.Text
@@ -406,7 +407,7 @@ Public Class frmRegComStat
             Exit Sub
         End If
         ' This redraw keeps the current period and changes only the chart type.
-        Me.Controls.Remove(Me.Controls.Item("TabControl1"))
+        StergeTaburile(Me)
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
                 bGraphType = True
@@ -420,7 +421,7 @@ Public Class frmRegComStat
         ' On the first drawing no TabControl1 exists yet, so Controls.Item gives Nothing here.
         ' Every later call removes the previous tab control before a new one with the same name is
         ' added.
-        Me.Controls.Remove(Me.Controls.Item("TabControl1"))
+        StergeTaburile(Me)
         ' This redraw keeps the current chart type and changes only the period.
         DeseneazaTaburile(CByte(ToolStripComboBox1.SelectedIndex))
     End Sub
