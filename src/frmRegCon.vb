@@ -235,11 +235,11 @@ Public Class frmRegCon
 
                 ' Deschide fisierul si adauga in ListView itemii din fisier
                 Dim objReader As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-                Dim sReader As Object = New System.IO.FileStream(OpenFileDialog1.FileName, System.IO.FileMode.Open)
+                Using sReader As New System.IO.FileStream(OpenFileDialog1.FileName, System.IO.FileMode.Open)
 
-                ListView1.Items.AddRange(objReader.Deserialize(sReader).ToArray(GetType(ListViewItem)))
+                    ListView1.Items.AddRange(objReader.Deserialize(sReader).ToArray(GetType(ListViewItem)))
 
-                sReader.Close()
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", _
                 MessageBoxButtons.OK, MessageBoxIcon.Error, _
@@ -392,10 +392,10 @@ Public Class frmRegCon
             Try
                 ' Adauga in ListView itemii din fisier
                 Dim objFile As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-                Dim oFile As Object = New System.IO.FileStream(OpenFileDialog1.FileName, System.IO.FileMode.Open)
+                Using oFile As New System.IO.FileStream(OpenFileDialog1.FileName, System.IO.FileMode.Open)
 
-                ListView1.Items.AddRange(objFile.Deserialize(oFile).ToArray(GetType(ListViewItem)))
-                oFile.Close()
+                    ListView1.Items.AddRange(objFile.Deserialize(oFile).ToArray(GetType(ListViewItem)))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", _
                 MessageBoxButtons.OK, MessageBoxIcon.Error, _
@@ -415,10 +415,10 @@ Public Class frmRegCon
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' Exporta
             Try
-                If Strings.Right(SaveFileDialog1.FileName, 5) = ".html" Then
+                If LCase(Strings.Right(SaveFileDialog1.FileName, 5)) = ".html" Then
                     Call ExportaHTML(SaveFileDialog1.FileName, ListView1, "Registru contracte")
                 End If
-                If Strings.Right(SaveFileDialog1.FileName, 4) = ".txt" Then
+                If LCase(Strings.Right(SaveFileDialog1.FileName, 4)) = ".txt" Then
                     Call ExportaTXT(SaveFileDialog1.FileName, ListView1, "Registru contracte")
                 End If
 
