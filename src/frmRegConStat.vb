@@ -81,9 +81,9 @@ Public Class frmRegConStat
                 g = GetGraphics(myPicBox)
                 'desenam titlul graficului
                 Dim f As New System.Drawing.Font("Arial", 16, FontStyle.Bold)
-                ' cx = 594 / 2 = 297. DrawString with a point uses it as the left edge of the
-                ' text, so the title starts at the middle of the box.
-                Dim cx As Integer = myPicBox.Width / 2
+                ' DrawString with a point uses cx as the left edge of the text, so cx is half of
+                ' the box width less half of the measured title width.
+                Dim cx As Integer = CInt((myPicBox.Width - g.MeasureString(isoAssist.frmRegCon.ListBox1.Items(i).ToString, f).Width) / 2)
                 If mySettings.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(isoAssist.frmRegCon.ListBox1.Items(i).ToString, f, Brushes.Black, cx, 10)
                 Else
@@ -91,6 +91,7 @@ Public Class frmRegConStat
                     g.DrawString(isoAssist.frmRegCon.ListBox1.Items(i).ToString, f, br, cx, 10)
                     br.Dispose()
                 End If
+                f.Dispose()
                 ' ContracteHistData is shared by all tabs and cleared here so each chart holds
                 ' only its own entry's counts.
                 ContracteHistData.Clear()
@@ -336,7 +337,7 @@ Public Class frmRegConStat
             frmOptiuni.ShowDialog()
         End If
         ' The old TabControl is removed before DeseneazaTaburile adds one with the same name.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         ' bGraphType is set again from ToolStripComboBox2 so the rebuilt chart type matches the
         ' combo.
         Select Case ToolStripComboBox2.Text
@@ -353,7 +354,7 @@ Public Class frmRegConStat
             bPrimaData = False
         Else
             ' The old TabControl is removed before DeseneazaTaburile adds one with the same name.
-            Me.Controls.Remove(Me.Controls("TabControl1"))
+            StergeTaburile(Me)
             Select Case ToolStripComboBox2.Text
                 Case "Histogramã"
                     bGraphType = True
@@ -366,7 +367,7 @@ Public Class frmRegConStat
 
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         'desenam din nou tab control-ul
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         ' SelectedIndex is 0 to 4 here once Load has run; a -1 would overflow CByte.
         DeseneazaTaburile(CByte(ToolStripComboBox1.SelectedIndex))
     End Sub
