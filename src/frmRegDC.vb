@@ -231,9 +231,9 @@ Public Class frmRegDC
             Try
                 Me.ListView1.Items.Clear()
                 Dim reader As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-                Dim fs = New IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open)
-                Me.ListView1.Items.AddRange(reader.Deserialize(fs).ToArray(GetType(ListViewItem)))
-                fs.Close()
+                Using fs = New IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open)
+                    Me.ListView1.Items.AddRange(reader.Deserialize(fs).ToArray(GetType(ListViewItem)))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
@@ -250,9 +250,9 @@ Public Class frmRegDC
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
             Try
                 Dim reader As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-                Dim fs = New IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open)
-                Me.ListView1.Items.AddRange(reader.Deserialize(fs).ToArray(GetType(ListViewItem)))
-                fs.Close()
+                Using fs = New IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open)
+                    Me.ListView1.Items.AddRange(reader.Deserialize(fs).ToArray(GetType(ListViewItem)))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
@@ -269,9 +269,9 @@ Public Class frmRegDC
         If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
             Try
                 Dim s = New BinaryFormatter()
-                Dim fs = New FileStream(SaveFileDialog1.FileName, FileMode.Create)
-                s.Serialize(fs, New ArrayList(Me.ListView1.Items))
-                fs.Close()
+                Using fs = New FileStream(SaveFileDialog1.FileName, FileMode.Create)
+                    s.Serialize(fs, New ArrayList(Me.ListView1.Items))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã salvez fisierul.", "Eroare la salvare", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
