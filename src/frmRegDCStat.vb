@@ -79,6 +79,7 @@ Public Class frmRegDCStat
                     ' system brush and must not be disposed.
                     BrushCuloareTitlu.Dispose()
                 End If
+                normalFont.Dispose()
 
                 ' The histogram data is shared by all tabs, so it must be emptied for each
                 ' category. Otherwise the previous category's bars would be drawn again.
@@ -391,8 +392,11 @@ Public Class frmRegDCStat
                         ' DrawToBitmap renders the control as shown, with its BackColor and Image,
                         ' so the export matches the screen.
                         pBox.DrawToBitmap(bmpExport, pBox.ClientRectangle)
-                        bmpExport.Save(SaveFileDialog1.FileName, imgFormat)
-                        bmpExport.Dispose()
+                        Try
+                            bmpExport.Save(SaveFileDialog1.FileName, imgFormat)
+                        Finally
+                            bmpExport.Dispose()
+                        End Try
                         ' Only the first box whose name matches is saved. If none matches, the
                         ' dialog closes with nothing written and no message.
                         Exit Sub
@@ -447,7 +451,7 @@ Public Class frmRegDCStat
 
         ' The old TabControl is removed before a new one with the same name is added. Otherwise
         ' the lookup by "TabControl1" could return the old control.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         ' These strings must match the items of ToolStripComboBox2 exactly, accented character
         ' included. Any other text leaves bGraphType unchanged.
@@ -479,7 +483,7 @@ Public Class frmRegDCStat
 
         ' As for the options button, the old TabControl is removed before the rebuild adds a new
         ' one with the same name.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         Select Case CStr(ToolStripComboBox2.Text)
             Case "Histogramã"
@@ -496,7 +500,7 @@ Public Class frmRegDCStat
     ''' </summary>
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         ' As for the other rebuilds, the old TabControl must go before the new one is added.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         DeseneazaTaburile(CByte(ToolStripComboBox1.SelectedIndex))
     End Sub
 
