@@ -94,6 +94,7 @@ Public Class frmRegDIStat
                     ' shared system brush and is left alone.
                     TitleBrush.Dispose()
                 End If
+                myFont.Dispose()
 
                 'Curata
                 ContracteHistData.Clear()
@@ -302,9 +303,12 @@ Public Class frmRegDIStat
                         ' the BackColor as well as the image, so the saved file keeps the chosen
                         ' background.
                         bmp = New Bitmap(DirectCast(myCtrl, PictureBox).ClientSize.Width, DirectCast(myCtrl, PictureBox).ClientSize.Height)
-                        DirectCast(myCtrl, PictureBox).DrawToBitmap(bmp, DirectCast(myCtrl, PictureBox).ClientRectangle)
-                        bmp.Save(SaveFileDialog1.FileName, ImgFormat)
-                        bmp.Dispose()
+                        Try
+                            DirectCast(myCtrl, PictureBox).DrawToBitmap(bmp, DirectCast(myCtrl, PictureBox).ClientRectangle)
+                            bmp.Save(SaveFileDialog1.FileName, ImgFormat)
+                        Finally
+                            bmp.Dispose()
+                        End Try
                         ' Names come from the register text, so the first match is the one saved.
                         Exit For
                     End If
@@ -351,7 +355,7 @@ Public Class frmRegDIStat
         End If
 
         ' Redesenam.
-        Controls.Remove(Controls("TabControl1"))
+        StergeTaburile(Me)
         ' These texts must match the designer Items exactly, including "ã". Any other text leaves
         ' bGraphType unchanged.
         Select Case ToolStripComboBox2.Text
@@ -380,7 +384,7 @@ Public Class frmRegDIStat
         ' DeseneazaTaburile always adds a new TabControl1, so the old one is taken off first.
         ' Otherwise the lookup by name would keep finding the older control, which was added
         ' first.
-        Controls.Remove(Controls("TabControl1"))
+        StergeTaburile(Me)
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
                 bGraphType = True
@@ -391,7 +395,7 @@ Public Class frmRegDIStat
     End Sub
 
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
-        Controls.Remove(Controls("TabControl1"))
+        StergeTaburile(Me)
         ' Only the bucket size changes here; bGraphType keeps the current chart type.
         DeseneazaTaburile(ToolStripComboBox1.SelectedIndex)
     End Sub
