@@ -91,6 +91,7 @@ Public Class frmRegINStat
                     ' a shared system brush and is left alone.
                     myBrush.Dispose()
                 End If
+                myFont.Dispose()
 
 
                 ' ContracteHistData is not local to this loop and is reused for every category. It
@@ -507,10 +508,10 @@ Public Class frmRegINStat
                         ' The bitmap takes the box's client size, 594×368 here. DrawToBitmap
                         ' copies the box as it appears, background colour and chart image
                         ' together.
-                        Dim bitmap1 As New System.Drawing.Bitmap(CType(MyBox, PictureBox).ClientSize.Width, CType(MyBox, PictureBox).ClientSize.Height)
-                        CType(MyBox, PictureBox).DrawToBitmap(bitmap1, CType(MyBox, PictureBox).ClientRectangle)
-                        bitmap1.Save(SaveFileDialog1.FileName, formats)
-                        bitmap1.Dispose()
+                        Using bitmap1 As New System.Drawing.Bitmap(CType(MyBox, PictureBox).ClientSize.Width, CType(MyBox, PictureBox).ClientSize.Height)
+                            CType(MyBox, PictureBox).DrawToBitmap(bitmap1, CType(MyBox, PictureBox).ClientRectangle)
+                            bitmap1.Save(SaveFileDialog1.FileName, formats)
+                        End Using
                         Exit For
                     End If
                 Next MyBox
@@ -561,7 +562,7 @@ Public Class frmRegINStat
             frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog()
         End If
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         ' bGraphType is set again from the combo's text before redrawing, so the combo's choice
         ' wins over any other value it holds. These strings must match the designer items exactly,
@@ -585,7 +586,7 @@ Public Class frmRegINStat
         End If
         ' The old tab control must go before the redraw. The new one gets the same name, and
         ' lookups by "TabControl1" return the first match.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
                 bGraphType = True
@@ -599,7 +600,7 @@ Public Class frmRegINStat
 
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         ' The same removal rule applies here. SelectedIndex, 0 to 4, becomes the Byte periodicity.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         DeseneazaTaburile(ToolStripComboBox1.SelectedIndex)
     End Sub
