@@ -269,9 +269,9 @@ Public Class frmRegOT
                 ListView1.Items.Clear()
 
                 Dim binaryReader As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-                Dim Infile = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
-                ListView1.Items.AddRange(binaryReader.Deserialize(Infile).ToArray(GetType(ListViewItem)))
-                Infile.Close()
+                Using Infile = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
+                    ListView1.Items.AddRange(binaryReader.Deserialize(Infile).ToArray(GetType(ListViewItem)))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
@@ -290,9 +290,9 @@ Public Class frmRegOT
         If OpenFileDialog1.ShowDialog = DialogResult.OK Then
             Try
                 Dim binaryReader As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-                Dim Infile = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
-                ListView1.Items.AddRange(binaryReader.Deserialize(Infile).ToArray(GetType(ListViewItem)))
-                Infile.Close()
+                Using Infile = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
+                    ListView1.Items.AddRange(binaryReader.Deserialize(Infile).ToArray(GetType(ListViewItem)))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
