@@ -66,8 +66,8 @@ Public Class frmRegOTStat
 
                 'Adaugam titlul calculam indicele orizontal al titlului
                 Dim myFont As New Font("Arial", 16, FontStyle.Bold)
-                ' 594 / 2 = 297. DrawString takes this as the left edge of the text.
-                Dim myCenter As Integer = myPictureBox.Width / 2
+                ' Left edge of the centred title: half the box width less half the title width.
+                Dim myCenter As Integer = CInt((myPictureBox.Width - Grafice.g.MeasureString(frmRegOT.ListBox1.Items(i).ToString, myFont).Width) / 2)
                 If setari.GetSetting("CuloareTitlu") = "" Then
                     Grafice.g.DrawString(frmRegOT.ListBox1.Items(i).ToString, myFont, Brushes.Black, myCenter, 10)
                 Else
@@ -77,6 +77,7 @@ Public Class frmRegOTStat
                     ' system brush and must not be.
                     myColorBrushText.Dispose()
                 End If
+                myFont.Dispose()
 
                 ' The chart data list is shared by all tabs, so it is emptied before each category
                 ' is counted.
@@ -303,7 +304,7 @@ Public Class frmRegOTStat
         End If
         ' Every redraw must remove the current "TabControl1" first. DeseneazaTaburile adds a new
         ' control with the same name, and lookup by name would otherwise keep finding the old one.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         ' These texts must match the ToolStripComboBox2 items exactly, including "ã". Any other
         ' text leaves Grafice.bGraphType unchanged.
         Select Case ToolStripComboBox2.Text
@@ -320,7 +321,7 @@ Public Class frmRegOTStat
             bPrimaData = False
             Exit Sub
         End If
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
                 Grafice.bGraphType = True
@@ -333,7 +334,7 @@ Public Class frmRegOTStat
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         ' This also runs once on load, before any tab control exists, and draws the first set of
         ' tabs.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         DeseneazaTaburile(ToolStripComboBox1.SelectedIndex)
     End Sub
 
