@@ -32,7 +32,7 @@ Public Class frmRegOUTTip
         Me.PrintPreviewControl1.Zoom = 1
         ToolStripStatusLabel3.Text = "Zoom: 100%"
         ToolStripStatusLabel1.Text = "Pagina curentã: 1"
-        PrintDocument1.DocumentName = CStr(CInt(Math.Ceiling(frmRegOUT.ListView1.Items.Count / 30)))
+        PrintDocument1.DocumentName = CStr(CInt(Math.Ceiling(frmRegOUT.ListView1.Items.Count / 16)))
     End Sub
 
     Private Sub frmRegOUTTip_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
@@ -176,128 +176,85 @@ Public Class frmRegOUTTip
 
         rectLayout = New RectangleF(colLeft, RowTop, 275, 60)
         myFormat = New StringFormat(StringFormatFlags.NoClip)
-        ' If the CFRegIesiri setting is empty, the built-in form code is printed instead.
-        Dim TfsAppFields As New AppSettings(AppSettings.Config.PrivateFile)
-        myFormat.Alignment = StringAlignment.Center
-        myFormat.HotkeyPrefix = Drawing.Text.HotkeyPrefix.None
-        e.Graphics.DrawString(sDenumireaOrganizatiei, FontHdr1, Brushes.Black, rectLayout, myFormat)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
-        rectLayout.Offset(275, 0)
-        e.Graphics.FillRectangle(Brushes.LightGray, Rectangle.Truncate(rectLayout))
-        e.Graphics.DrawString("REGISTRU DE IESIRI", FontHdr, Brushes.Black, rectLayout, myFormat)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
-        rectLayout = New RectangleF(colLeft + 550, RowTop, 200, 60)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
-        e.Graphics.DrawString("Pagina " & pageCount + 1 & " din " & pageTotal, FontLine, _
-        Brushes.Black, rectLayout, myFormat)
-        rectLayout = New RectangleF(colLeft + 550, RowTop + 30, 200, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
-        If TfsAppFields.GetSetting("CFRegIesiri") = "" Then
-            e.Graphics.DrawString("Formular Cod: F-4.2.3-02/1.1", FontLine, _
+        Try
+            ' If the CFRegIesiri setting is empty, the built-in form code is printed instead.
+            Dim TfsAppFields As New AppSettings(AppSettings.Config.PrivateFile)
+            myFormat.Alignment = StringAlignment.Center
+            myFormat.HotkeyPrefix = Drawing.Text.HotkeyPrefix.None
+            e.Graphics.DrawString(sDenumireaOrganizatiei, FontHdr1, Brushes.Black, rectLayout, myFormat)
+            e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
+            rectLayout.Offset(275, 0)
+            e.Graphics.FillRectangle(Brushes.LightGray, Rectangle.Truncate(rectLayout))
+            e.Graphics.DrawString("REGISTRU DE IESIRI", FontHdr, Brushes.Black, rectLayout, myFormat)
+            e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
+            rectLayout = New RectangleF(colLeft + 550, RowTop, 200, 60)
+            e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
+            e.Graphics.DrawString("Pagina " & pageCount + 1 & " din " & pageTotal, FontLine, _
             Brushes.Black, rectLayout, myFormat)
-        Else
-            e.Graphics.DrawString("Formular Cod: " & TfsAppFields.GetSetting("CFRegIesiri"), FontLine, _
-            Brushes.Black, rectLayout, myFormat)
-        End If
-        ' The column widths 50 + 90 + 140 + 140 + 200 + 130 add up to 750, the width of the outer
-        ' box. A column change has to keep this sum and the offsets of the header, the grid and
-        ' the data rows in step.
-        rectLayout = New RectangleF(colLeft, RowTop + 60, 750, 30)
-        e.Graphics.FillRectangle(Brushes.LightGray, Rectangle.Truncate(rectLayout))
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
-        rectLayout = New RectangleF(colLeft, RowTop + 60, 50, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
-        e.Graphics.DrawString("Nr. curent", FontLine, Brushes.Black, rectLayout, myFormat)
-        rectLayout = New RectangleF(colLeft + 50, RowTop + 60, 90, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
-        e.Graphics.DrawString("Data", FontLine, Brushes.Black, rectLayout, myFormat)
-        rectLayout = New RectangleF(colLeft + 140, RowTop + 60, 140, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
-        e.Graphics.DrawString("Destinatar" & vbCrLf & _
-            "Date de contact", FontLine, Brushes.Black, rectLayout, myFormat)
-        rectLayout = New RectangleF(colLeft + 280, RowTop + 60, 140, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
-        e.Graphics.DrawString("Expeditor", FontLine, Brushes.Black, rectLayout, myFormat)
-        rectLayout = New RectangleF(colLeft + 420, RowTop + 60, 200, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
-        e.Graphics.DrawString("Continutul pe scurt al documentului", FontLine, Brushes.Black, rectLayout, myFormat)
-        rectLayout = New RectangleF(colLeft + 620, RowTop + 60, 130, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
-        e.Graphics.DrawString("Observatii", FontLine, Brushes.Black, rectLayout, myFormat)
-
-        ' The whole grid is drawn before the data check, so a short or empty last page still shows
-        ' all sixteen ruled rows.
-        Dim y As Integer
-        Dim z As Integer
-        Dim li As Integer
-        For li = 0 To linesPerPage
-            ' Rows are 60 high and start 90 below RowTop: 60 for the title band and 30 for the
-            ' column headings. Row 0 is at 125 and row 15 at 1025.
-            y = CInt(RowTop + (li * 60) + 90)
-            rectLayout = New RectangleF(colLeft, y, 750, 60)
+            rectLayout = New RectangleF(colLeft + 550, RowTop + 30, 200, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
-            rectLayout = New RectangleF(colLeft, y, 50, 60)
+            If TfsAppFields.GetSetting("CFRegIesiri") = "" Then
+                e.Graphics.DrawString("Formular Cod: F-4.2.3-02/1.1", FontLine, _
+                Brushes.Black, rectLayout, myFormat)
+            Else
+                e.Graphics.DrawString("Formular Cod: " & TfsAppFields.GetSetting("CFRegIesiri"), FontLine, _
+                Brushes.Black, rectLayout, myFormat)
+            End If
+            ' The column widths 50 + 90 + 140 + 140 + 200 + 130 add up to 750, the width of the outer
+            ' box. A column change has to keep this sum and the offsets of the header, the grid and
+            ' the data rows in step.
+            rectLayout = New RectangleF(colLeft, RowTop + 60, 750, 30)
+            e.Graphics.FillRectangle(Brushes.LightGray, Rectangle.Truncate(rectLayout))
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
-            rectLayout = New RectangleF(colLeft + 50, y, 90, 60)
+            rectLayout = New RectangleF(colLeft, RowTop + 60, 50, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
-            rectLayout = New RectangleF(colLeft + 140, y, 140, 60)
+            e.Graphics.DrawString("Nr. curent", FontLine, Brushes.Black, rectLayout, myFormat)
+            rectLayout = New RectangleF(colLeft + 50, RowTop + 60, 90, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
-            rectLayout = New RectangleF(colLeft + 280, y, 140, 60)
+            e.Graphics.DrawString("Data", FontLine, Brushes.Black, rectLayout, myFormat)
+            rectLayout = New RectangleF(colLeft + 140, RowTop + 60, 140, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
-            rectLayout = New RectangleF(colLeft + 420, y, 200, 60)
+            e.Graphics.DrawString("Destinatar" & vbCrLf & _
+                "Date de contact", FontLine, Brushes.Black, rectLayout, myFormat)
+            rectLayout = New RectangleF(colLeft + 280, RowTop + 60, 140, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
-            rectLayout = New RectangleF(colLeft + 620, y, 130, 60)
+            e.Graphics.DrawString("Expeditor", FontLine, Brushes.Black, rectLayout, myFormat)
+            rectLayout = New RectangleF(colLeft + 420, RowTop + 60, 200, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
-        Next
+            e.Graphics.DrawString("Continutul pe scurt al documentului", FontLine, Brushes.Black, rectLayout, myFormat)
+            rectLayout = New RectangleF(colLeft + 620, RowTop + 60, 130, 30)
+            e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
+            e.Graphics.DrawString("Observatii", FontLine, Brushes.Black, rectLayout, myFormat)
 
-        ' This is true when pageCount * 16 equals the item count, so no item is left for this
-        ' page. An empty list ends here after one ruled page with no rows. The state is reset so
-        ' the next run starts from page 0.
-        If pageCount * (linesPerPage + 1) + nvoli = frmRegOUT.ListView1.Items.Count + 1 Then
-            pageCount = 0
-            pageTotal = 0
-            nvoli = 1
-            e.HasMorePages = False
-            Exit Sub
-        End If
+            ' The whole grid is drawn before the data check, so a short or empty last page still shows
+            ' all sixteen ruled rows.
+            Dim y As Integer
+            Dim z As Integer
+            Dim li As Integer
+            For li = 0 To linesPerPage
+                ' Rows are 60 high and start 90 below RowTop: 60 for the title band and 30 for the
+                ' column headings. Row 0 is at 125 and row 15 at 1025.
+                y = CInt(RowTop + (li * 60) + 90)
+                rectLayout = New RectangleF(colLeft, y, 750, 60)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
+                rectLayout = New RectangleF(colLeft, y, 50, 60)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
+                rectLayout = New RectangleF(colLeft + 50, y, 90, 60)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
+                rectLayout = New RectangleF(colLeft + 140, y, 140, 60)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
+                rectLayout = New RectangleF(colLeft + 280, y, 140, 60)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
+                rectLayout = New RectangleF(colLeft + 420, y, 200, 60)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
+                rectLayout = New RectangleF(colLeft + 620, y, 130, 60)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
+            Next
 
-        'primul rid de date
-        z = CInt(RowTop + 90)
-        rectLayout = New RectangleF(colLeft, z, 50, 60) 'primul rid: Nr.crt.
-        ' The page's first item is at index pageCount * (linesPerPage + 1). For example, page
-        ' index 2 starts at item 32.
-        strText = frmRegOUT.ListView1.Items.Item(pageCount * (linesPerPage + 1)).Text
-        e.Graphics.DrawString(strText, FontLine1, Brushes.Black, rectLayout, myFormat)
-        rectLayout = New RectangleF(colLeft + 50, z, 90, 60) 'primul rid: Data
-        strText = frmRegOUT.ListView1.Items.Item(pageCount * (linesPerPage + 1)).SubItems(1).Text
-        e.Graphics.DrawString(strText, FontLine1, Brushes.Black, rectLayout, myFormat)
-
-        ' The number and date columns are centred and the text columns are left-aligned. The
-        ' format is rebuilt for each group.
-        myFormat = New StringFormat(StringFormatFlags.NoClip)
-        myFormat.Alignment = StringAlignment.Near
-
-        rectLayout = New RectangleF(colLeft + 140, z, 140, 60) 'primul rid: Destinatar/date de contact
-        strText = frmRegOUT.ListView1.Items.Item(pageCount * (linesPerPage + 1)).SubItems(2).Text
-        e.Graphics.DrawString(strText, FontLine1, Brushes.Black, rectLayout, myFormat)
-        rectLayout = New RectangleF(colLeft + 280, z, 140, 60) 'primul rid: Expeditor
-        strText = frmRegOUT.ListView1.Items.Item(pageCount * (linesPerPage + 1)).SubItems(3).Text
-        e.Graphics.DrawString(strText, FontLine1, Brushes.Black, rectLayout, myFormat)
-        rectLayout = New RectangleF(colLeft + 420, z, 200, 60) 'primul rid: Continutul documentului pe scurt
-        strText = frmRegOUT.ListView1.Items.Item(pageCount * (linesPerPage + 1)).SubItems(4).Text
-        e.Graphics.DrawString(strText, FontLine1, Brushes.Black, rectLayout, myFormat)
-        rectLayout = New RectangleF(colLeft + 620, z, 130, 60) 'primul rid: Observatii
-        strText = frmRegOUT.ListView1.Items.Item(pageCount * (linesPerPage + 1)).SubItems(5).Text
-        e.Graphics.DrawString(strText, FontLine1, Brushes.Black, rectLayout, myFormat)
-
-        ' Centred alignment is restored so the next row's number and date columns are centred.
-        myFormat = New StringFormat(StringFormatFlags.NoClip)
-        myFormat.Alignment = StringAlignment.Center
-
-        While nvoli <= linesPerPage
-            ' The index pageCount * 16 + nvoli would be one past the last item. Stopping here ends
-            ' the run partway through the page, so the counters are reset here as well.
-            If pageCount * (linesPerPage + 1) + nvoli = frmRegOUT.ListView1.Items.Count Then
+            ' This is true when pageCount * 16 equals the item count, so no item is left for this
+            ' page. An empty list ends here after one ruled page with no rows. The state is reset so
+            ' the next run starts from page 0.
+            If pageCount * (linesPerPage + 1) + nvoli = frmRegOUT.ListView1.Items.Count + 1 Then
                 pageCount = 0
                 pageTotal = 0
                 nvoli = 1
@@ -305,64 +262,120 @@ Public Class frmRegOUTTip
                 Exit Sub
             End If
 
-            'Randul de date
-            y = CInt(RowTop + (nvoli * 60) + 90)
-            rectLayout = New RectangleF(colLeft, y, 50, 60) 'Nr.crt.
-            strText = frmRegOUT.ListView1.Items.Item(pageCount * (linesPerPage + 1) + nvoli).Text
+            'primul rid de date
+            z = CInt(RowTop + 90)
+            rectLayout = New RectangleF(colLeft, z, 50, 60) 'primul rid: Nr.crt.
+            ' The page's first item is at index pageCount * (linesPerPage + 1). For example, page
+            ' index 2 starts at item 32.
+            strText = frmRegOUT.ListView1.Items.Item(pageCount * (linesPerPage + 1)).Text
             e.Graphics.DrawString(strText, FontLine1, Brushes.Black, rectLayout, myFormat)
-            rectLayout = New RectangleF(colLeft + 50, y, 90, 60) 'Data
-            strText = frmRegOUT.ListView1.Items.Item(pageCount * (linesPerPage + 1) + nvoli).SubItems(1).Text
+            rectLayout = New RectangleF(colLeft + 50, z, 90, 60) 'primul rid: Data
+            strText = frmRegOUT.ListView1.Items.Item(pageCount * (linesPerPage + 1)).SubItems(1).Text
             e.Graphics.DrawString(strText, FontLine1, Brushes.Black, rectLayout, myFormat)
 
+            ' The number and date columns are centred and the text columns are left-aligned. The
+            ' format is rebuilt for each group.
+            myFormat.Dispose()
             myFormat = New StringFormat(StringFormatFlags.NoClip)
             myFormat.Alignment = StringAlignment.Near
 
-            rectLayout = New RectangleF(colLeft + 140, y, 140, 60) 'Destinatar/date de contact
-            strText = frmRegOUT.ListView1.Items.Item(pageCount * (linesPerPage + 1) + nvoli).SubItems(2).Text
+            rectLayout = New RectangleF(colLeft + 140, z, 140, 60) 'primul rid: Destinatar/date de contact
+            strText = frmRegOUT.ListView1.Items.Item(pageCount * (linesPerPage + 1)).SubItems(2).Text
             e.Graphics.DrawString(strText, FontLine1, Brushes.Black, rectLayout, myFormat)
-            rectLayout = New RectangleF(colLeft + 280, y, 140, 60) 'Expeditor
-            strText = frmRegOUT.ListView1.Items.Item(pageCount * (linesPerPage + 1) + nvoli).SubItems(3).Text
+            rectLayout = New RectangleF(colLeft + 280, z, 140, 60) 'primul rid: Expeditor
+            strText = frmRegOUT.ListView1.Items.Item(pageCount * (linesPerPage + 1)).SubItems(3).Text
             e.Graphics.DrawString(strText, FontLine1, Brushes.Black, rectLayout, myFormat)
-            rectLayout = New RectangleF(colLeft + 420, y, 200, 60) 'Continutul documentului pe scurt
-            strText = frmRegOUT.ListView1.Items.Item(pageCount * (linesPerPage + 1) + nvoli).SubItems(4).Text
+            rectLayout = New RectangleF(colLeft + 420, z, 200, 60) 'primul rid: Continutul documentului pe scurt
+            strText = frmRegOUT.ListView1.Items.Item(pageCount * (linesPerPage + 1)).SubItems(4).Text
             e.Graphics.DrawString(strText, FontLine1, Brushes.Black, rectLayout, myFormat)
-            rectLayout = New RectangleF(colLeft + 620, y, 130, 60) 'Observatii
-            strText = frmRegOUT.ListView1.Items.Item(pageCount * (linesPerPage + 1) + nvoli).SubItems(5).Text
+            rectLayout = New RectangleF(colLeft + 620, z, 130, 60) 'primul rid: Observatii
+            strText = frmRegOUT.ListView1.Items.Item(pageCount * (linesPerPage + 1)).SubItems(5).Text
             e.Graphics.DrawString(strText, FontLine1, Brushes.Black, rectLayout, myFormat)
 
+            ' Centred alignment is restored so the next row's number and date columns are centred.
+            myFormat.Dispose()
             myFormat = New StringFormat(StringFormatFlags.NoClip)
             myFormat.Alignment = StringAlignment.Center
 
-            nvoli = nvoli + 1
-        End While
+            While nvoli <= linesPerPage
+                ' The index pageCount * 16 + nvoli would be one past the last item. Stopping here ends
+                ' the run partway through the page, so the counters are reset here as well.
+                If pageCount * (linesPerPage + 1) + nvoli = frmRegOUT.ListView1.Items.Count Then
+                    pageCount = 0
+                    bStartPrinting = False
+                    pageTotal = 0
+                    nvoli = 1
+                    e.HasMorePages = False
+                    Exit Sub
+                End If
 
-        ' From here on pageCount is the number of pages already drawn.
-        pageCount += 1
-        If bStartPrinting = True Then
-            ' ToPage is one-based, and pageCount now counts pages done, so printing stops after
-            ' page ToPage.
-            If pageCount < PrintDocument1.PrinterSettings.ToPage Then
-                e.HasMorePages = True
+                'Randul de date
+                y = CInt(RowTop + (nvoli * 60) + 90)
+                rectLayout = New RectangleF(colLeft, y, 50, 60) 'Nr.crt.
+                strText = frmRegOUT.ListView1.Items.Item(pageCount * (linesPerPage + 1) + nvoli).Text
+                e.Graphics.DrawString(strText, FontLine1, Brushes.Black, rectLayout, myFormat)
+                rectLayout = New RectangleF(colLeft + 50, y, 90, 60) 'Data
+                strText = frmRegOUT.ListView1.Items.Item(pageCount * (linesPerPage + 1) + nvoli).SubItems(1).Text
+                e.Graphics.DrawString(strText, FontLine1, Brushes.Black, rectLayout, myFormat)
+
+                myFormat.Dispose()
+                myFormat = New StringFormat(StringFormatFlags.NoClip)
+                myFormat.Alignment = StringAlignment.Near
+
+                rectLayout = New RectangleF(colLeft + 140, y, 140, 60) 'Destinatar/date de contact
+                strText = frmRegOUT.ListView1.Items.Item(pageCount * (linesPerPage + 1) + nvoli).SubItems(2).Text
+                e.Graphics.DrawString(strText, FontLine1, Brushes.Black, rectLayout, myFormat)
+                rectLayout = New RectangleF(colLeft + 280, y, 140, 60) 'Expeditor
+                strText = frmRegOUT.ListView1.Items.Item(pageCount * (linesPerPage + 1) + nvoli).SubItems(3).Text
+                e.Graphics.DrawString(strText, FontLine1, Brushes.Black, rectLayout, myFormat)
+                rectLayout = New RectangleF(colLeft + 420, y, 200, 60) 'Continutul documentului pe scurt
+                strText = frmRegOUT.ListView1.Items.Item(pageCount * (linesPerPage + 1) + nvoli).SubItems(4).Text
+                e.Graphics.DrawString(strText, FontLine1, Brushes.Black, rectLayout, myFormat)
+                rectLayout = New RectangleF(colLeft + 620, y, 130, 60) 'Observatii
+                strText = frmRegOUT.ListView1.Items.Item(pageCount * (linesPerPage + 1) + nvoli).SubItems(5).Text
+                e.Graphics.DrawString(strText, FontLine1, Brushes.Black, rectLayout, myFormat)
+
+                myFormat.Dispose()
+                myFormat = New StringFormat(StringFormatFlags.NoClip)
+                myFormat.Alignment = StringAlignment.Center
+
+                nvoli = nvoli + 1
+            End While
+
+            ' From here on pageCount is the number of pages already drawn.
+            pageCount += 1
+            If bStartPrinting = True Then
+                ' ToPage is one-based, and pageCount now counts pages done, so printing stops after
+                ' page ToPage.
+                If pageCount < PrintDocument1.PrinterSettings.ToPage Then
+                    e.HasMorePages = True
+                Else
+                    pageCount = 0
+                    pageTotal = 0
+                    nvoli = 1
+                    ' bStartPrinting is cleared here and at the early end of a short last page, so
+                    ' later preview renders go back to using pageTotal.
+                    bStartPrinting = False
+                    e.HasMorePages = False
+                End If
             Else
-                pageCount = 0
-                pageTotal = 0
-                nvoli = 1
-                ' bStartPrinting is cleared only here, so later preview renders go back to using
-                ' pageTotal.
-                bStartPrinting = False
-                e.HasMorePages = False
+                ' The preview keeps asking for pages until all pageTotal pages are drawn. It then
+                ' resets so the next render recomputes from page 0.
+                If pageCount < pageTotal Then
+                    e.HasMorePages = True
+                Else
+                    pageCount = 0
+                    pageTotal = 0
+                    nvoli = 1
+                    e.HasMorePages = False
+                End If
             End If
-        Else
-            ' The preview keeps asking for pages until all pageTotal pages are drawn. It then
-            ' resets so the next render recomputes from page 0.
-            If pageCount < pageTotal Then
-                e.HasMorePages = True
-            Else
-                pageCount = 0
-                pageTotal = 0
-                nvoli = 1
-                e.HasMorePages = False
-            End If
-        End If
+        Finally
+            FontHdr.Dispose()
+            FontHdr1.Dispose()
+            FontLine.Dispose()
+            FontLine1.Dispose()
+            myFormat.Dispose()
+        End Try
     End Sub
 End Class
