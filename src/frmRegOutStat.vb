@@ -75,6 +75,7 @@ Public Class frmRegOUTStat
                     ' Brushes.Black is shared and is not disposed.
                     MyCuloareTitlu.Dispose()
                 End If
+                fntTitlu.Dispose()
 
                 ' The list is shared and refilled for each category. Without clearing it, each tab
                 ' would also show the bars of the tabs before it.
@@ -381,9 +382,12 @@ Public Class frmRegOUTStat
                         ' The bitmap matches the client size of the box, so background and image
                         ' are exported together as shown on screen.
                         myBitmap = New Bitmap(DirectCast(ctl, PictureBox).ClientSize.Width, DirectCast(ctl, PictureBox).ClientSize.Height)
-                        DirectCast(ctl, PictureBox).DrawToBitmap(myBitmap, DirectCast(ctl, PictureBox).ClientRectangle)
-                        myBitmap.Save(SaveFileDialog1.FileName, myImageFormat)
-                        myBitmap.Dispose()
+                        Try
+                            DirectCast(ctl, PictureBox).DrawToBitmap(myBitmap, DirectCast(ctl, PictureBox).ClientRectangle)
+                            myBitmap.Save(SaveFileDialog1.FileName, myImageFormat)
+                        Finally
+                            myBitmap.Dispose()
+                        End Try
                         Exit For
                     End If
                 Next
@@ -434,7 +438,7 @@ Public Class frmRegOUTStat
 
         ' The tabs are rebuilt after the modal options dialog closes, so colours changed there are
         ' used at once.
-        Me.Controls.Remove(Me.Controls.Item("TabControl1"))
+        StergeTaburile(Me)
 
         ' The chart type is read back from the combo text. These strings must match the designer
         ' items exactly, including "ã".
@@ -457,7 +461,7 @@ Public Class frmRegOUTStat
         End If
         ' Remove the current tab set before drawing a new one, so exactly one "TabControl1" stays
         ' on the form.
-        Me.Controls.Remove(Me.Controls.Item("TabControl1"))
+        StergeTaburile(Me)
 
         ' The matching is by displayed text, so renaming a combo item without changing this breaks
         ' the type switch.
@@ -473,7 +477,7 @@ Public Class frmRegOUTStat
 
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         ' Changing the periodicity rebuilds every tab with the same chart type.
-        Me.Controls.Remove(Me.Controls.Item("TabControl1"))
+        StergeTaburile(Me)
 
         DeseneazaTaburile(CByte(ToolStripComboBox1.SelectedIndex))
 
