@@ -218,11 +218,11 @@ Public Class frmRegRNC
                 ' Set before Deserialize so every type read from the stream passes through
                 ' BindToType.
                 mBinary.Binder = New RegistruBinder()
-                Dim mFile = New IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open)
-                ' The root must be the ArrayList written by Save. ToArray gives the typed array
-                ' AddRange needs; any other root fails here and lands in the catch.
-                ListView1.Items.AddRange(mBinary.Deserialize(mFile).ToArray(GetType(ListViewItem)))
-                mFile.Close()
+                Using mFile = New IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open)
+                    ' The root must be the ArrayList written by Save. ToArray gives the typed array
+                    ' AddRange needs; any other root fails here and lands in the catch.
+                    ListView1.Items.AddRange(mBinary.Deserialize(mFile).ToArray(GetType(ListViewItem)))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", _
                                 "Eroare la deschidere", MessageBoxButtons.OK, _
@@ -242,11 +242,11 @@ Public Class frmRegRNC
             Try
                 Dim mBinary As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
                 mBinary.Binder = New RegistruBinder()
-                Dim mFile = New IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open)
-                ' Appends to the current items without checking for duplicates. Numbers in column
-                ' 0 are kept as stored.
-                ListView1.Items.AddRange(mBinary.Deserialize(mFile).ToArray(GetType(ListViewItem)))
-                mFile.Close()
+                Using mFile = New IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open)
+                    ' Appends to the current items without checking for duplicates. Numbers in column
+                    ' 0 are kept as stored.
+                    ListView1.Items.AddRange(mBinary.Deserialize(mFile).ToArray(GetType(ListViewItem)))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", _
                                 "Eroare la deschidere", MessageBoxButtons.OK, _
