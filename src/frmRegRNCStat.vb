@@ -70,6 +70,7 @@ Public Class frmRegRNCStat
                                  PozitieBotom, 10)
                     Brush1.Dispose()
                 End If
+                Font1.Dispose()
 
                 ' ContracteHistData is shared by every tab. Clearing it here keeps one category's
                 ' bars from piling onto the next.
@@ -555,7 +556,7 @@ Public Class frmRegRNCStat
         ' The tabs are rebuilt whatever the dialog's result, so colours saved in the options show
         ' at once. bGraphType is set again from ToolStripComboBox2 so the redraw matches the type
         ' shown in the toolbar.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         Select Case ToolStripComboBox2.Text
             ' These cases must match the designer's item strings exactly, including the ã. Any
             ' other text matches no case and leaves bGraphType unchanged.
@@ -576,7 +577,7 @@ Public Class frmRegRNCStat
             bPrimaData = False
             Exit Sub
         End If
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         ' Same rule as in the options handler: the text must equal a designer item, or bGraphType
         ' keeps its previous value.
         Select Case ToolStripComboBox2.Text
@@ -592,7 +593,7 @@ Public Class frmRegRNCStat
         ' DeseneazaTaburile always names its tab control TabControl1, so the old one must go
         ' first. Otherwise Me.Controls("TabControl1") in the export and copy handlers would keep
         ' finding the earlier control, and both controls would sit at the same place on the form.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         DeseneazaTaburile(ToolStripComboBox1.SelectedIndex)
     End Sub
 
