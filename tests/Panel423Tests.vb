@@ -264,6 +264,10 @@ Public Class Panel423Tests
                                                          Dim r = UI.Answer("OK")
                                                          d.Button2.PerformClick()
                                                          Assert.Contains("Numãrul curent existã", r.Mesaj)
+                                                         d.TextBox1.Text = "cinci"
+                                                         r = UI.Answer("OK")
+                                                         d.Button2.PerformClick()
+                                                         Assert.Contains("numãr curent valid", r.Mesaj)
                                                          d.TextBox1.Text = "5"
                                                          d.TextBox3.Text = "PS-01"
                                                          d.butAzi.PerformClick()

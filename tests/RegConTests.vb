@@ -90,7 +90,7 @@ Public Class RegConTests
     <Fact>
     Public Sub FileSaveNewOpenAppendAndExport()
         UI.Run(Sub()
-                   Dim fisier = UI.TempFile("rcn"), html = UI.TempFile("html"), txt = UI.TempFile("txt")
+                   Dim fisier = UI.TempFile("rcn"), html = UI.TempFile("html"), txt = UI.TempFile("txt"), mare = UI.TempFile("HTML")
                    DeschideRegCon(Sub(f)
                                       UI.AddRows(Of frmAddCon)(f.ToolStripButton6, Contract1, Contract2)
                                       UI.ChooseFile(fisier)
@@ -98,6 +98,8 @@ Public Class RegConTests
                                       UI.ChooseFile(html)
                                       f.SalveazãCaToolStripMenuItem.PerformClick()
                                       UI.ChooseFile(txt)
+                                      f.SalveazãCaToolStripMenuItem.PerformClick()
+                                      UI.ChooseFile(mare)
                                       f.SalveazãCaToolStripMenuItem.PerformClick()
                                       UI.Answer("Yes")
                                       f.ToolStripButton2.PerformClick()
@@ -112,6 +114,7 @@ Public Class RegConTests
                    Assert.Contains("SC Beta", File.ReadAllText(html))
                    Assert.Contains("Registru contracte", File.ReadAllText(html))
                    Assert.Contains("Negociere", File.ReadAllText(txt))
+                   Assert.Contains("SC Beta", File.ReadAllText(mare))
                End Sub)
     End Sub
 
@@ -139,6 +142,10 @@ Public Class RegConTests
                                                                 Sub(s)
                                                                     Dim tc = CType(s.Controls("TabControl1"), TabControl)
                                                                     Assert.Equal({"2007", "2008"}, tc.TabPages.Cast(Of TabPage).Select(Function(p) p.Text).ToArray())
+                                                                    ' the title "2007" is centred over the chart
+                                                                    Dim img = CType(tc.TabPages(0).Controls(0), PictureBox).Image, bmp = New Bitmap(img)
+                                                                    Dim x = Enumerable.Range(0, bmp.Width).Where(Function(i) Enumerable.Range(10, 16).Any(Function(y) bmp.GetPixel(i, y).A > 128)).ToArray()
+                                                                    Assert.InRange(x.First() + x.Last() - bmp.Width, -6, 6)
                                                                     UI.Open(Of frmStatTip)(Sub() s.ToolStripButton2.PerformClick(),
                                                                                            Sub(p) pagini = UI.Pages(p.PrintDocument1).Length)
                                                                 End Sub)
