@@ -344,7 +344,7 @@ Public Class frmNIStat
         End If
 
         'Stergem Tabcontrolul
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         'Initializam bGraphType
         Select Case ToolStripComboBox2.Text
@@ -372,7 +372,7 @@ Public Class frmNIStat
         End If
 
         'Stergem Tabcontrolul
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         'Initializam bGraphType
         Select Case ToolStripComboBox2.Text
@@ -391,7 +391,7 @@ Public Class frmNIStat
     ''' </summary>
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         'Stergem Tabcontrolul
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         DeseneazaTaburile(ToolStripComboBox1.SelectedIndex)
     End Sub

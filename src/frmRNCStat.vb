@@ -379,7 +379,7 @@ Public Class frmRNCStat
             frmOptiuni.ShowDialog()
         End If
 
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         ' bGraphType is resynced from the combo text. These strings must match the items set in
         ' the Designer exactly, including "ã".
@@ -402,7 +402,7 @@ Public Class frmRNCStat
             Exit Sub
         End If
 
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
@@ -419,7 +419,7 @@ Public Class frmRNCStat
     ''' Load.
     ''' </summary>
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         DeseneazaTaburile(ToolStripComboBox1.SelectedIndex)
     End Sub
 
