@@ -77,6 +77,7 @@ Public Class frmNIStat
                     ' brush and must not be disposed.
                     myBrush.Dispose()
                 End If
+                myFont.Dispose()
 
                 ' ContracteHistData is cleared for every tab so each chart shows only its own
                 ' category's periods.

@@ -94,6 +94,7 @@ Public Class frmRNCStat
                     ' shared and are left alone.
                     myFontCuloareCulture.Dispose()
                 End If
+                myFont.Dispose()
 
 
                 'Acum in functie de periodicitate vom popula vectorul datelor
