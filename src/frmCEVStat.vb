@@ -279,8 +279,11 @@ Public Class frmCEVStat
                         ' both the BackColor and the chart image.
                         objBmp = New Bitmap(CType(Pic, PictureBox).ClientSize.Width, CType(Pic, PictureBox).ClientSize.Height)
                         CType(Pic, PictureBox).DrawToBitmap(objBmp, CType(Pic, PictureBox).ClientRectangle)
-                        objBmp.Save(SaveFileDialog1.FileName, bExportType)
-                        objBmp.Dispose()
+                        Try
+                            objBmp.Save(SaveFileDialog1.FileName, bExportType)
+                        Finally
+                            objBmp.Dispose()
+                        End Try
                         Exit For
                     End If
                 Next

@@ -272,8 +272,11 @@ Public Class frmDConfStat
                         ' the saved file looks like the screen.
                         bmap = New Bitmap(CType(myCtrl, PictureBox).ClientSize.Width, CType(myCtrl, PictureBox).ClientSize.Height)
                         CType(myCtrl, PictureBox).DrawToBitmap(bmap, CType(myCtrl, PictureBox).ClientRectangle)
-                        bmap.Save(SaveFileDialog1.FileName, myImgFormatex)
-                        bmap.Dispose()
+                        Try
+                            bmap.Save(SaveFileDialog1.FileName, myImgFormatex)
+                        Finally
+                            bmap.Dispose()
+                        End Try
                         Exit For
                     End If
                 Next

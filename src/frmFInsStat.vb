@@ -292,10 +292,10 @@ Public Class frmFInsStat
                     If myPicBoxControl.Name = "PictureBox" & CType(Me.Controls.Item("TabControl1"), TabControl).SelectedTab.Text Then
                         ' DrawToBitmap captures both the background colour and the image at the
                         ' box's client size. That is 594 x 368 here, since the box has no border.
-                        Dim mybmps As Bitmap = New Bitmap(CType(myPicBoxControl, PictureBox).ClientSize.Width, CType(myPicBoxControl, PictureBox).ClientSize.Height)
-                        CType(myPicBoxControl, PictureBox).DrawToBitmap(mybmps, CType(myPicBoxControl, PictureBox).ClientRectangle)
-                        mybmps.Save(SaveFileDialog1.FileName, format)
-                        mybmps.Dispose()
+                        Using mybmps As Bitmap = New Bitmap(CType(myPicBoxControl, PictureBox).ClientSize.Width, CType(myPicBoxControl, PictureBox).ClientSize.Height)
+                            CType(myPicBoxControl, PictureBox).DrawToBitmap(mybmps, CType(myPicBoxControl, PictureBox).ClientRectangle)
+                            mybmps.Save(SaveFileDialog1.FileName, format)
+                        End Using
                         Exit For
                     End If
 

@@ -276,10 +276,10 @@ Public Class frmFisULStat
                     If myPictureBox.Name = "PictureBox" + CType(Me.Controls("TabControl1"), TabControl).SelectedTab.Text Then
                         ' The bitmap matches the box's client area, 594 x 368, and DrawToBitmap
                         ' captures the background colour together with the drawn image.
-                        Dim myBitmap As New Bitmap(CType(myPictureBox, PictureBox).ClientSize.Width, CType(myPictureBox, PictureBox).ClientSize.Height)
-                        CType(myPictureBox, PictureBox).DrawToBitmap(myBitmap, CType(myPictureBox, PictureBox).ClientRectangle)
-                        myBitmap.Save(SaveFileDialog1.FileName, myImageFormat)
-                        myBitmap.Dispose()
+                        Using myBitmap As New Bitmap(CType(myPictureBox, PictureBox).ClientSize.Width, CType(myPictureBox, PictureBox).ClientSize.Height)
+                            CType(myPictureBox, PictureBox).DrawToBitmap(myBitmap, CType(myPictureBox, PictureBox).ClientRectangle)
+                            myBitmap.Save(SaveFileDialog1.FileName, myImageFormat)
+                        End Using
                         Exit For
                     End If
                 Next

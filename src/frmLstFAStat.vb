@@ -271,10 +271,10 @@ Public Class frmLstFAStat
                     ' same list text as the tab caption. If two list items have the same text, the
                     ' first matching box is taken.
                     If ctl.Name = "PictureBox" & CType(Me.Controls("TabControl1"), TabControl).SelectedTab.Text Then
-                        Dim bmp As Bitmap = New Bitmap(ctl.ClientSize.Width, ctl.ClientSize.Height)
-                        ctl.DrawToBitmap(bmp, ctl.ClientRectangle)
-                        bmp.Save(SaveFileDialog1.FileName, configData)
-                        bmp.Dispose()
+                        Using bmp As Bitmap = New Bitmap(ctl.ClientSize.Width, ctl.ClientSize.Height)
+                            ctl.DrawToBitmap(bmp, ctl.ClientRectangle)
+                            bmp.Save(SaveFileDialog1.FileName, configData)
+                        End Using
                         Exit For
                     End If
                 Next

@@ -285,8 +285,11 @@ Public Class frmNIStat
                             fig_bm, CType(myControl, PictureBox).ClientRectangle)
 
                         'Save it using the selected file name.
-                        fig_bm.Save(SaveFileDialog1.FileName, myImageFormat)
-                        fig_bm.Dispose()
+                        Try
+                            fig_bm.Save(SaveFileDialog1.FileName, myImageFormat)
+                        Finally
+                            fig_bm.Dispose()
+                        End Try
                         Exit For
                     End If
                 Next

@@ -360,10 +360,10 @@ Public Class frmNPStat
                     If myControl.Name = "PictureBox" & CType(Me.Controls("TabControl1"), TabControl).SelectedTab.Text Then
                         ' DrawToBitmap renders the picture box at its client size, so the saved
                         ' image includes the BackColor as well as the drawn chart.
-                        Dim bmap As New Bitmap(CType(myControl, PictureBox).ClientSize.Width, CType(myControl, PictureBox).ClientSize.Height)
-                        CType(myControl, PictureBox).DrawToBitmap(bmap, CType(myControl, PictureBox).ClientRectangle)
-                        bmap.Save(SaveFileDialog1.FileName, ImgFormat)
-                        bmap.Dispose()
+                        Using bmap As New Bitmap(CType(myControl, PictureBox).ClientSize.Width, CType(myControl, PictureBox).ClientSize.Height)
+                            CType(myControl, PictureBox).DrawToBitmap(bmap, CType(myControl, PictureBox).ClientRectangle)
+                            bmap.Save(SaveFileDialog1.FileName, ImgFormat)
+                        End Using
                         Exit For
                     End If
                 Next

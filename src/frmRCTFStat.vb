@@ -284,8 +284,11 @@ Public Class frmRCTFStat
                     If mpb.Name = "PictureBox" & CType(Me.Controls("TabControl1"), TabControl).SelectedTab.Text Then
                         bmap = New Bitmap(CType(mpb, PictureBox).ClientSize.Width, CType(mpb, PictureBox).ClientSize.Height)
                         CType(mpb, PictureBox).DrawToBitmap(bmap, CType(mpb, PictureBox).ClientRectangle)
-                        bmap.Save(SaveFileDialog1.FileName, imf)
-                        bmap.Dispose()
+                        Try
+                            bmap.Save(SaveFileDialog1.FileName, imf)
+                        Finally
+                            bmap.Dispose()
+                        End Try
                         ' Only the first matching box is saved.
                         Exit Sub
                     End If

@@ -284,8 +284,11 @@ Public Class frmRERStat
                         ' DrawToBitmap captures the background colour as well as the image, so the
                         ' exported file matches what is on screen.
                         myPB.DrawToBitmap(myBitmap, myPB.ClientRectangle)
-                        myBitmap.Save(SaveFileDialog1.FileName, myImageFormat)
-                        myBitmap.Dispose()
+                        Try
+                            myBitmap.Save(SaveFileDialog1.FileName, myImageFormat)
+                        Finally
+                            myBitmap.Dispose()
+                        End Try
                         Exit For
                     End If
                 Next

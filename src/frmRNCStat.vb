@@ -332,8 +332,11 @@ Public Class frmRNCStat
                         ' x 368.
                         MyBMP = New Bitmap(DirectCast(myObj, PictureBox).ClientSize.Width, DirectCast(myObj, PictureBox).ClientSize.Height)
                         DirectCast(myObj, PictureBox).DrawToBitmap(MyBMP, DirectCast(myObj, PictureBox).ClientRectangle)
-                        MyBMP.Save(SaveFileDialog1.FileName, myFormat)
-                        MyBMP.Dispose()
+                        Try
+                            MyBMP.Save(SaveFileDialog1.FileName, myFormat)
+                        Finally
+                            MyBMP.Dispose()
+                        End Try
                         Exit For
                     End If
                 Next

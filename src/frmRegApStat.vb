@@ -463,8 +463,11 @@ Public Class frmRegApStat
                         ' background colour.
                         CType(myControl, PictureBox).DrawToBitmap(myBitmap, CType(myControl, PictureBox).ClientRectangle)
                         ' Fac o iesire anticipata din functie
-                        myBitmap.Save(SaveFileDialog1.FileName, sframt)
-                        myBitmap.Dispose()
+                        Try
+                            myBitmap.Save(SaveFileDialog1.FileName, sframt)
+                        Finally
+                            myBitmap.Dispose()
+                        End Try
                         ' Only the first picture box whose name matches the selected tab is saved.
                         Exit For
                     End If

@@ -342,10 +342,10 @@ Public Class frmRegComStat
                         ' With the size set above and no border, the client area is 594 x 368, so
                         ' the file is 594 x 368 pixels. DrawToBitmap captures both the background
                         ' colour and the assigned image.
-                        Dim bmap As New Bitmap(CType(myActiveCtrl, PictureBox).ClientSize.Width, CType(myActiveCtrl, PictureBox).ClientSize.Height)
-                        CType(myActiveCtrl, PictureBox).DrawToBitmap(bmap, CType(myActiveCtrl, PictureBox).ClientRectangle)
-                        bmap.Save(SaveFileDialog1.FileName, ImageFormat)
-                        bmap.Dispose()
+                        Using bmap As New Bitmap(CType(myActiveCtrl, PictureBox).ClientSize.Width, CType(myActiveCtrl, PictureBox).ClientSize.Height)
+                            CType(myActiveCtrl, PictureBox).DrawToBitmap(bmap, CType(myActiveCtrl, PictureBox).ClientRectangle)
+                            bmap.Save(SaveFileDialog1.FileName, ImageFormat)
+                        End Using
                         Exit For
                     End If
                 Next

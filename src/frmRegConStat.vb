@@ -284,10 +284,13 @@ Public Class frmRegConStat
                         'salvam imaginea grafic
                         mybmp = New Bitmap(CType(myPicBox, PictureBox).ClientSize.Width, CType(myPicBox, PictureBox).ClientSize.Height)
                         CType(myPicBox, PictureBox).DrawToBitmap(mybmp, CType(myPicBox, PictureBox).ClientRectangle)
-                        mybmp.Save(SaveFileDialog1.FileName, myImageFormat)
                         ' The bitmap is released right after saving; the picture box keeps its own
                         ' image.
-                        mybmp.Dispose()
+                        Try
+                            mybmp.Save(SaveFileDialog1.FileName, myImageFormat)
+                        Finally
+                            mybmp.Dispose()
+                        End Try
                         Exit For
                     End If
                 Next

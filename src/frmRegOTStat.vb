@@ -256,10 +256,10 @@ Public Class frmRegOTStat
                     ' name, the first picture box wins. If none matches, nothing is saved and no
                     ' message is shown.
                     If myControl.Name = "PictureBox" & CType(Me.Controls("TabControl1"), TabControl).SelectedTab.Text Then
-                        Dim myBitmap As New Bitmap(CType(myControl, PictureBox).ClientSize.Width, CType(myControl, PictureBox).ClientSize.Height)
-                        CType(myControl, PictureBox).DrawToBitmap(myBitmap, CType(myControl, PictureBox).ClientRectangle)
-                        myBitmap.Save(SaveFileDialog1.FileName, myFormat)
-                        myBitmap.Dispose()
+                        Using myBitmap As New Bitmap(CType(myControl, PictureBox).ClientSize.Width, CType(myControl, PictureBox).ClientSize.Height)
+                            CType(myControl, PictureBox).DrawToBitmap(myBitmap, CType(myControl, PictureBox).ClientRectangle)
+                            myBitmap.Save(SaveFileDialog1.FileName, myFormat)
+                        End Using
                         Exit Sub
                     End If
                 Next

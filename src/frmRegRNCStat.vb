@@ -510,11 +510,11 @@ Public Class frmRegRNCStat
                     ' shown, background colour included, at its client size: 594 by 368 for the
                     ' boxes built here.
                     If PictureBox1.Name = "PictureBox" & CType(Me.Controls("TabControl1"), TabControl).SelectedTab.Text Then
-                        Dim ThisBMP As New Bitmap(CType(PictureBox1, PictureBox).ClientSize.Width, _
-                                                  CType(PictureBox1, PictureBox).ClientSize.Height)
-                        CType(PictureBox1, PictureBox).DrawToBitmap(ThisBMP, CType(PictureBox1, PictureBox).ClientRectangle)
-                        ThisBMP.Save(SaveFileDialog1.FileName, ImgFormat)
-                        ThisBMP.Dispose()
+                        Using ThisBMP As New Bitmap(CType(PictureBox1, PictureBox).ClientSize.Width, _
+                                                    CType(PictureBox1, PictureBox).ClientSize.Height)
+                            CType(PictureBox1, PictureBox).DrawToBitmap(ThisBMP, CType(PictureBox1, PictureBox).ClientRectangle)
+                            ThisBMP.Save(SaveFileDialog1.FileName, ImgFormat)
+                        End Using
                         Exit For
                     End If
                 Next PictureBox1
