@@ -233,8 +233,7 @@ Public Class frmCAStat
                 Dim bmp As New Bitmap(CType(ControlCollection, PictureBox).ClientSize.Width, CType(ControlCollection, PictureBox).ClientSize.Height)
                 Dim rec As Rectangle = CType(ControlCollection, PictureBox).ClientRectangle
                 CType(ControlCollection, PictureBox).DrawToBitmap(bmp, rec)
-                Clipboard.Clear()
-                Clipboard.SetImage(bmp)
+                CopiazaGraficul(bmp)
                 bmp.Dispose()
                 Exit For
             End If

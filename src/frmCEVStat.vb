@@ -309,8 +309,7 @@ Public Class frmCEVStat
                 objBmp = New Bitmap(CType(Pic, PictureBox).ClientSize.Width, CType(Pic, PictureBox).ClientSize.Height)
                 CType(Pic, PictureBox).DrawToBitmap(objBmp, CType(Pic, PictureBox).ClientRectangle)
                 ' Clearing first removes any earlier clipboard formats, so only the image is left.
-                Clipboard.Clear()
-                Clipboard.SetImage(objBmp)
+                CopiazaGraficul(objBmp)
                 objBmp.Dispose()
                 Exit For
             End If

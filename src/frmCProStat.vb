@@ -321,8 +321,7 @@ Public Class frmCProStat
             If myControl.Name = "PictureBox" & CType(Controls.Item("TabControl1"), TabControl).SelectedTab.Text Then
                 Dim myBitmap As New Bitmap(myCastControl.ClientSize.Width, myCastControl.ClientSize.Height)
                 myCastControl.DrawToBitmap(myBitmap, myCastControl.ClientRectangle)
-                Clipboard.Clear()
-                Clipboard.SetImage(myBitmap)
+                CopiazaGraficul(myBitmap)
                 myBitmap.Dispose()
                 Exit For
             End If

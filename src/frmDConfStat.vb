@@ -301,8 +301,7 @@ Public Class frmDConfStat
                 CType(myCtrl, PictureBox).DrawToBitmap(bmap, CType(myCtrl, PictureBox).ClientRectangle)
                 ' Clearing first ensures that no older clipboard content remains next to the new
                 ' image.
-                Clipboard.Clear()
-                Clipboard.SetImage(bmap)
+                CopiazaGraficul(bmap)
                 bmap.Dispose()
                 Exit For
             End If

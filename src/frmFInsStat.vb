@@ -319,8 +319,7 @@ Public Class frmFInsStat
                 CType(myPicBoxControl, PictureBox).DrawToBitmap(mybmps, CType(myPicBoxControl, PictureBox).ClientRectangle)
                 ' The clipboard is filled before frmStatTip opens. The dialog opens even when no
                 ' box matched.
-                Clipboard.Clear()
-                Clipboard.SetImage(mybmps)
+                CopiazaGraficul(mybmps)
                 mybmps.Dispose()
                 Exit For
             End If

@@ -316,8 +316,7 @@ Public Class frmFLUPStat
                 CType(ctrl, PictureBox).DrawToBitmap(png, CType(ctrl, PictureBox).ClientRectangle)
                 ' The selected chart is put on the clipboard before frmStatTip opens, so the image
                 ' is already there when that dialog shows.
-                Clipboard.Clear()
-                Clipboard.SetImage(png)
+                CopiazaGraficul(png)
 
                 png.Dispose()
                 Exit For

@@ -287,8 +287,7 @@ Public Class frmFisACCStat
                 Dim myBitmap As New Bitmap(CType(myPicturebox, PictureBox).ClientSize.Width, CType(myPicturebox, PictureBox).ClientSize.Height)
                 CType(myPicturebox, PictureBox).DrawToBitmap(myBitmap, CType(myPicturebox, PictureBox).ClientRectangle)
                 ' The clipboard is cleared first so that only the chart image is left on it.
-                Clipboard.Clear()
-                Clipboard.SetImage(myBitmap)
+                CopiazaGraficul(myBitmap)
                 myBitmap.Dispose()
                 Exit For
             End If

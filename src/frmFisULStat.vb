@@ -304,8 +304,7 @@ Public Class frmFisULStat
             If myPictureBox.Name = "PictureBox" + CType(Me.Controls("TabControl1"), TabControl).SelectedTab.Text Then
                 Dim myBitmap As New Bitmap(CType(myPictureBox, PictureBox).ClientSize.Width, CType(myPictureBox, PictureBox).ClientSize.Height)
                 CType(myPictureBox, PictureBox).DrawToBitmap(myBitmap, CType(myPictureBox, PictureBox).ClientRectangle)
-                Clipboard.Clear()
-                Clipboard.SetImage(myBitmap)
+                CopiazaGraficul(myBitmap)
                 myBitmap.Dispose()
                 Exit For
             End If

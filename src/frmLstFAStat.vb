@@ -303,8 +303,7 @@ Public Class frmLstFAStat
                 ctl.DrawToBitmap(bmp, ctl.ClientRectangle)
                 ' Clearing first drops every format left by an earlier copy, so only this image
                 ' remains.
-                Clipboard.Clear()
-                Clipboard.SetImage(bmp)
+                CopiazaGraficul(bmp)
                 bmp.Dispose()
                 Exit For
             End If

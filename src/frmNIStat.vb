@@ -322,8 +322,7 @@ Public Class frmNIStat
                     fig_bm, CType(myControl, PictureBox).ClientRectangle)
 
                 'Copy it to the clipboard
-                Clipboard.Clear()
-                Clipboard.SetImage(fig_bm)
+                CopiazaGraficul(fig_bm)
                 fig_bm.Dispose()
                 Exit For
             End If

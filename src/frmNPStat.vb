@@ -389,8 +389,7 @@ Public Class frmNPStat
             If myControl.Name = "PictureBox" & CType(Me.Controls("TabControl1"), TabControl).SelectedTab.Text Then
                 Dim bmap As New Bitmap(CType(myControl, PictureBox).ClientSize.Width, CType(myControl, PictureBox).ClientSize.Height)
                 CType(myControl, PictureBox).DrawToBitmap(bmap, CType(myControl, PictureBox).ClientRectangle)
-                Clipboard.Clear()
-                Clipboard.SetImage(bmap)
+                CopiazaGraficul(bmap)
                 bmap.Dispose()
                 Exit For
             End If

@@ -304,8 +304,7 @@ Public Class frmPVAStat
                 Dim bmp As Bitmap = New Bitmap(CType(itm, PictureBox).ClientSize.Width, CType(itm, PictureBox).ClientSize.Height)
                 CType(itm, PictureBox).DrawToBitmap(bmp, CType(itm, PictureBox).ClientRectangle)
                 ' Clearing first leaves only the bitmap on the clipboard.
-                Clipboard.Clear()
-                Clipboard.SetImage(bmp)
+                CopiazaGraficul(bmp)
                 bmp.Dispose()
                 Exit For
             End If

@@ -293,8 +293,7 @@ Public Class frmPropStat
                 CType(Contr, PictureBox).DrawToBitmap(bmpimage, CType(Contr, PictureBox).ClientRectangle)
                 ' The clipboard is emptied first, so only the rendered chart of the selected tab
                 ' is left on it.
-                Clipboard.Clear()
-                Clipboard.SetImage(bmpimage)
+                CopiazaGraficul(bmpimage)
                 bmpimage.Dispose()
                 Exit For
             End If

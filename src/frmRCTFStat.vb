@@ -315,8 +315,7 @@ Public Class frmRCTFStat
             If mpb.Name = "PictureBox" & CType(Me.Controls("TabControl1"), TabControl).SelectedTab.Text Then
                 bmap = New Bitmap(CType(mpb, PictureBox).ClientSize.Width, CType(mpb, PictureBox).ClientSize.Height)
                 CType(mpb, PictureBox).DrawToBitmap(bmap, CType(mpb, PictureBox).ClientRectangle)
-                System.Windows.Forms.Clipboard.Clear()
-                System.Windows.Forms.Clipboard.SetImage(bmap)
+                CopiazaGraficul(bmap)
                 bmap.Dispose()
                 Exit For
             End If

@@ -312,8 +312,7 @@ Public Class frmRERStat
                 myPB.DrawToBitmap(myBitmap, myPB.ClientRectangle)
 
                 ' The clipboard is cleared first so that only the new chart image is on it.
-                Clipboard.Clear()
-                Clipboard.SetImage(CType(myBitmap, Image))
+                CopiazaGraficul(myBitmap)
                 myBitmap.Dispose()
                 Exit For
             End If

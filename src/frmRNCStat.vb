@@ -361,8 +361,7 @@ Public Class frmRNCStat
             If myObj.Name = "PictureBox" + DirectCast(Me.Controls("TabControl1"), TabControl).SelectedTab.Text Then
                 MyBMP = New Bitmap(DirectCast(myObj, PictureBox).ClientSize.Width, DirectCast(myObj, PictureBox).ClientSize.Height)
                 DirectCast(myObj, PictureBox).DrawToBitmap(MyBMP, DirectCast(myObj, PictureBox).ClientRectangle)
-                Clipboard.Clear()
-                Clipboard.SetImage(MyBMP)
+                CopiazaGraficul(MyBMP)
                 MyBMP.Dispose()
                 Exit For
             End If

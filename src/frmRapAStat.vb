@@ -298,8 +298,7 @@ Public Class frmRapAStat
                 myPicBoxBitmap = New Bitmap(CType(ctrl, PictureBox).ClientSize.Width, CType(ctrl, PictureBox).ClientSize.Height)
                 CType(ctrl, PictureBox).DrawToBitmap(myPicBoxBitmap, CType(ctrl, PictureBox).ClientRectangle)
                 ' The clipboard is cleared first so only the chart image remains on it.
-                System.Windows.Forms.Clipboard.Clear()
-                System.Windows.Forms.Clipboard.SetImage(myPicBoxBitmap)
+                CopiazaGraficul(myPicBoxBitmap)
                 myPicBoxBitmap.Dispose()
                 Exit For
             End If

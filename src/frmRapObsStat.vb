@@ -283,8 +283,7 @@ Public Class frmRapObsStat
                 CType(mypicbox, PictureBox).DrawToBitmap(bm, CType(mypicbox, PictureBox).ClientRectangle)
                 ' Copies the chart on the selected tab to the clipboard, replacing whatever was
                 ' there before.
-                Clipboard.Clear()
-                Clipboard.SetImage(bm)
+                CopiazaGraficul(bm)
                 bm.Dispose()
                 Exit For
             End If

@@ -491,8 +491,7 @@ Public Class frmRegApStat
                 Dim myBitmap As New Bitmap(CType(myControl, PictureBox).ClientSize.Width, CType(myControl, PictureBox).ClientSize.Height)
                 CType(myControl, PictureBox).DrawToBitmap(myBitmap, CType(myControl, PictureBox).ClientRectangle)
                 ' Fac o iesire anticipata din functie
-                Clipboard.Clear()
-                Clipboard.SetImage(myBitmap)
+                CopiazaGraficul(myBitmap)
                 myBitmap.Dispose()
                 Exit For
             End If

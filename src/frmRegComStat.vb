@@ -367,8 +367,7 @@ Public Class frmRegComStat
             If myActiveCtrl.Name = "PictureBox" & CType(Me.Controls.Item("TabControl1"), TabControl).SelectedTab.Text Then
                 Dim bmap As New Bitmap(CType(myActiveCtrl, PictureBox).ClientSize.Width, CType(myActiveCtrl, PictureBox).ClientSize.Height)
                 CType(myActiveCtrl, PictureBox).DrawToBitmap(bmap, CType(myActiveCtrl, PictureBox).ClientRectangle)
-                Windows.Forms.Clipboard.Clear()
-                Windows.Forms.Clipboard.SetImage(bmap)
+                CopiazaGraficul(bmap)
                 bmap.Dispose()
                 Exit For
             End If

@@ -315,8 +315,7 @@ Public Class frmRegConStat
                 mybmp = New Bitmap(CType(myPicBox, PictureBox).ClientSize.Width, CType(myPicBox, PictureBox).ClientSize.Height)
                 CType(myPicBox, PictureBox).DrawToBitmap(mybmp, CType(myPicBox, PictureBox).ClientRectangle)
                 ' The clipboard is emptied before the chart image is placed on it.
-                Clipboard.Clear()
-                Clipboard.SetImage(mybmp)
+                CopiazaGraficul(mybmp)
                 mybmp.Dispose()
                 Exit For
             End If

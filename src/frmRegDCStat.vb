@@ -426,8 +426,7 @@ Public Class frmRegDCStat
                 Dim bmpCopy As New System.Drawing.Bitmap(pBox.ClientSize.Width, pBox.ClientSize.Height)
                 pBox.DrawToBitmap(bmpCopy, pBox.ClientRectangle)
                 ' The clipboard is emptied first, so only the image is left on it.
-                Clipboard.Clear()
-                Clipboard.SetImage(bmpCopy)
+                CopiazaGraficul(bmpCopy)
                 bmpCopy.Dispose()
                 Exit For
             End If

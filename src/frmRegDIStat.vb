@@ -334,8 +334,7 @@ Public Class frmRegDIStat
             If myCtrl.Name = "PictureBox" & DirectCast(Controls("TabControl1"), TabControl).SelectedTab.Text Then
                 bmp = New Bitmap(DirectCast(myCtrl, PictureBox).ClientSize.Width, DirectCast(myCtrl, PictureBox).ClientSize.Height)
                 DirectCast(myCtrl, PictureBox).DrawToBitmap(bmp, DirectCast(myCtrl, PictureBox).ClientRectangle)
-                Clipboard.Clear()
-                Clipboard.SetImage(bmp)
+                CopiazaGraficul(bmp)
                 bmp.Dispose()
                 Exit For
             End If

@@ -540,8 +540,7 @@ Public Class frmRegINStat
                 Dim bitmap1 As New System.Drawing.Bitmap(CType(MyBox, PictureBox).ClientSize.Width, _
                     CType(MyBox, PictureBox).ClientSize.Height)
                 CType(MyBox, PictureBox).DrawToBitmap(bitmap1, CType(MyBox, PictureBox).ClientRectangle)
-                Clipboard.Clear()
-                Clipboard.SetImage(bitmap1)
+                CopiazaGraficul(bitmap1)
                 bitmap1.Dispose()
                 Exit For
             End If

@@ -414,8 +414,7 @@ Public Class frmRegOUTStat
                 myBitmap = New Bitmap(DirectCast(ctl, PictureBox).ClientSize.Width, DirectCast(ctl, PictureBox).ClientSize.Height)
                 DirectCast(ctl, PictureBox).DrawToBitmap(myBitmap, DirectCast(ctl, PictureBox).ClientRectangle)
                 ' The clipboard is cleared first so only the new image is left on it.
-                Clipboard.Clear()
-                Clipboard.SetImage(myBitmap)
+                CopiazaGraficul(myBitmap)
                 myBitmap.Dispose()
 
                 Exit For

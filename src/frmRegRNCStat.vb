@@ -536,8 +536,7 @@ Public Class frmRegRNCStat
                 ' The clipboard is filled before frmStatTip opens, so the chart image is already
                 ' there while that dialog shows. If no box matches, the clipboard is left
                 ' untouched and the dialog still opens.
-                Clipboard.Clear()
-                Clipboard.SetImage(ThisBMP)
+                CopiazaGraficul(ThisBMP)
                 ThisBMP.Dispose()
                 Exit For
             End If
