@@ -77,9 +77,8 @@ Public Class frmCAStat
             g = GetGraphics(oPictureBox)
             Dim myFont As New Font("Arial", 16, FontStyle.Bold)
 
-            ' Integer half of 594 is 297. The title begins at the middle of the box rather than
-            ' being centred on it.
-            iMargineStanga = oPictureBox.Width / 2
+            ' Left edge of the centred title: half the box width less half the title width.
+            iMargineStanga = CInt((oPictureBox.Width - g.MeasureString("Îndeplinirea cerintelor", myFont).Width) / 2)
             'Seteaza culoarea titlului
             If mySettings.GetSetting("CuloareTitlu") = "" Then
                 g.DrawString("Îndeplinirea cerintelor", myFont, Brushes.Black, iMargineStanga, 10)

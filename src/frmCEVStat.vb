@@ -79,9 +79,8 @@ Public Class frmCEVStat
 
                 'Write the main graph title.
                 Dim FontObject As New System.Drawing.Font("Arial", 16, FontStyle.Bold)
-                ' The title is drawn starting at this x (297 for the 594-pixel box), so its left
-                ' edge, not its centre, sits at mid-width.
-                Dim width As Integer = mypicbox.Width / 2
+                ' Left edge of the centred title: half the box width less half the title width.
+                Dim width As Integer = CInt((mypicbox.Width - g.MeasureString(frmCEV.ListBox1.Items(i).ToString, FontObject).Width) / 2)
                 If MySettings.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmCEV.ListBox1.Items(i).ToString, FontObject, Brushes.Black, width, 10)
                 Else

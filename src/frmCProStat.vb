@@ -79,8 +79,8 @@ Public Class frmCProStat
 
                 'lucrez la titlu
                 Dim myFont As New Font("Arial", 16, FontStyle.Bold)
-                ' 594 / 2 gives 297, the x where the title text starts.
-                Dim myTitleX As Integer = CInt(myPicBox.Width / 2)
+                ' Left edge of the centred title: half the box width less half the title width.
+                Dim myTitleX As Integer = CInt((myPicBox.Width - g.MeasureString(frmCPro.ListBox1.Items.Item(i).ToString, myFont).Width) / 2)
                 If oSetting.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmCPro.ListBox1.Items.Item(i).ToString, myFont, Brushes.Black, myTitleX, 10)
                 Else

@@ -65,9 +65,8 @@ Public Class frmDConfStat
 
 
                 Dim myfont As New Font("Arial", 16, FontStyle.Bold)
-                ' The title starts at the horizontal middle of the box rather than being centred.
-                ' For example, 594 / 2 gives x = 297.
-                Dim mysize As Integer = myPB.Width / 2
+                ' Left edge of the centred title: half the box width less half the title width.
+                Dim mysize As Integer = CInt((myPB.Width - g.MeasureString(frmDConf.ListBox1.Items(i).ToString, myfont).Width) / 2)
 
                 'Daca nu exista setari salvate
                 If myAppSettings.GetSetting("CuloareTitlu") = "" Then

@@ -65,9 +65,8 @@ Public Class frmFInsStat
                 'Desenare titlu:
                 Dim AxisF As New Font("Arial", 16, FontStyle.Bold)
                 Dim PozitieTitlu As New Integer
-                ' 594 / 2 = 297, so the title's left edge starts at the middle of the picture, 10
-                ' pixels from the top.
-                PozitieTitlu = myPicBox.Width / 2
+                ' Left edge of the centred title: half the box width less half the title width.
+                PozitieTitlu = CInt((myPicBox.Width - g.MeasureString(frmFIns.ListBox1.Items(l).ToString, AxisF).Width) / 2)
 
                 If MyRegSet.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmFIns.ListBox1.Items(l).ToString, AxisF, System.Drawing.Brushes.Black, PozitieTitlu, 10)

@@ -80,9 +80,8 @@ Public Class frmFLUPStat
 
                 g = GetGraphics(myPicBox)
                 FontDrawing = New Font("Arial", 16, FontStyle.Bold)
-                ' 594 / 2 = 297. DrawString takes this as the left edge of the title, so the text
-                ' starts at the horizontal middle and runs rightwards.
-                DrawingPosition = myPicBox.Width / 2
+                ' Left edge of the centred title: half the box width less half the title width.
+                DrawingPosition = CInt((myPicBox.Width - g.MeasureString(frmFLUP.ListBox1.Items.Item(I).ToString, FontDrawing).Width) / 2)
                 If mySettings.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmFLUP.ListBox1.Items.Item(I).ToString, FontDrawing, Brushes.Black, DrawingPosition, 10)
                 Else

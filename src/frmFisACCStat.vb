@@ -61,9 +61,8 @@ Public Class frmFisACCStat
                 End If
                 g = GetGraphics(myPicturebox)
                 myTitleColor = New Font("Arial", 16, FontStyle.Bold)
-                ' DrawString puts the text's left edge, not its centre, at this x. For the
-                ' 594-pixel box that is 297.
-                myTitlePosition = myPicturebox.Width / 2
+                ' Left edge of the centred title: half the box width less half the title width.
+                myTitlePosition = CInt((myPicturebox.Width - g.MeasureString(frmFisACC.ListBox1.Items(i).ToString, myTitleColor).Width) / 2)
                 If AppSet.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmFisACC.ListBox1.Items(i).ToString, myTitleColor, Brushes.Black, myTitlePosition, 10)
                 Else

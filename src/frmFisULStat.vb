@@ -81,9 +81,8 @@ Public Class frmFisULStat
                 ' must come before any helper draws on it.
                 g = GetGraphics(myPictureBox)
                 Dim f As New Font("Arial", 16, FontStyle.Bold)
-                ' For the 594-pixel box, 594 / 2 gives 297. The title text starts at this x, 10
-                ' pixels from the top.
-                Dim mymeanX As Integer = CInt(myPictureBox.Width / 2)
+                ' Left edge of the centred title: half the box width less half the title width.
+                Dim mymeanX As Integer = CInt((myPictureBox.Width - g.MeasureString(frmFisUL.ListBox1.Items(i).ToString, f).Width) / 2)
                 If MySettings.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmFisUL.ListBox1.Items(i).ToString, f, Brushes.Black, mymeanX, 10)
                 Else

@@ -65,9 +65,8 @@ Public Class frmNIStat
                 End If
                 g = GetGraphics(myPictureBox)
                 myFont = New Font("Arial", 16, FontStyle.Bold)
-                ' 594 / 2 gives 297. DrawString uses this as the left edge of the title, so the
-                ' text starts at the middle rather than being centred on it.
-                x = myPictureBox.Width / 2
+                ' Left edge of the centred title: half the box width less half the title width.
+                x = CInt((myPictureBox.Width - g.MeasureString(frmNI.ListBox1.Items(i).ToString, myFont).Width) / 2)
                 If mySettings.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmNI.ListBox1.Items(i).ToString, myFont, Brushes.Black, x, 10)
                 Else

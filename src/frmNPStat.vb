@@ -61,10 +61,8 @@ Public Class frmNPStat
                 Grafice.g = Grafice.GetGraphics(myPictureBox)
 
                 Dim myFont As New Font("Arial", 16, FontStyle.Bold)
-                ' 594 / 2 = 297, so the title starts at x = 297 and runs to the right. DrawString
-                ' with a point and no StringFormat puts the text's left edge at that point, not
-                ' its centre.
-                XPosOfGraphName = CInt(myPictureBox.Width / 2)
+                ' Left edge of the centred title: half the box width less half the title width.
+                XPosOfGraphName = CInt((myPictureBox.Width - Grafice.g.MeasureString(frmRapNP.ListBox1.Items(i).ToString, myFont).Width) / 2)
 
                 If Settings.GetSetting("CuloareTitlu") = "" Then
                     Grafice.g.DrawString(frmRapNP.ListBox1.Items(i).ToString, myFont, _

@@ -245,11 +245,8 @@ Partial Public Class frmOptiuni
         g = GetGraphics(picPreview)
 
         Dim oFontT As New Font("Arial", 16, System.Drawing.FontStyle.Bold)
-        ' picPreview.Width / 2 is floating-point division, rounded to the nearest integer with
-        ' ties to even when assigned to iX. A width of 301 gives 150.5, which is stored as 150.
-        ' The title's left edge starts at this point, one pixel from the top, so the text begins
-        ' at the middle rather than being centred on it.
-        Dim iX As Integer = picPreview.Width / 2
+        ' Left edge of the centred title: half the box width less half the title width.
+        Dim iX As Integer = CInt((picPreview.Width - g.MeasureString("Titlu", oFontT).Width) / 2)
         Dim oB2 As New SolidBrush(PictureBox6.BackColor)
         Dim oB As Brush = oB2
         g.DrawString("Titlu", oFontT, oB, iX, 1)

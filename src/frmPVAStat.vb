@@ -66,9 +66,8 @@ Public Class frmPVAStat
 
                 'culoarea titlului
                 myFont = New Font("Arial", 16.0!, FontStyle.Bold)
-                ' 594 / 2 gives 297. DrawString puts the left edge of the text there, so the title
-                ' starts at the middle rather than being centred on it.
-                xPos = pb.Width / 2
+                ' Left edge of the centred title: half the box width less half the title width.
+                xPos = CInt((pb.Width - g.MeasureString(frmPVA.ListBox1.Items(i).ToString, myFont).Width) / 2)
 
                 If objSetting.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmPVA.ListBox1.Items(i).ToString, myFont, Brushes.Black, xPos, 10.0F)

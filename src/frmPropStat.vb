@@ -68,9 +68,8 @@ Public Class frmPropStat
                 g = GetGraphics(myPic)
                 'Punerea titlului
                 fontGraph = New Font("Arial", 16, FontStyle.Bold)
-                ' x is half the picture width, 297 for 594 pixels. The title's left edge starts at
-                ' that point, 10 pixels from the top.
-                x = CInt(myPic.Width / 2)
+                ' Left edge of the centred title: half the box width less half the title width.
+                x = CInt((myPic.Width - g.MeasureString(frmProp.ListBox1.Items.Item(i).ToString, fontGraph).Width) / 2)
                 If objSettings.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmProp.ListBox1.Items.Item(i).ToString, fontGraph, Brushes.Black, x, 10)
                 Else

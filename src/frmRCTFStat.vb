@@ -79,8 +79,8 @@ Public Class frmRCTFStat
                 g = GetGraphics(TabPB)
 
                 Font1 = New System.Drawing.Font("Arial", 16, FontStyle.Bold)
-                ' The title starts at mid-width, 594 / 2 = 297 px, and 10 px from the top.
-                X1 = CInt(TabPB.Width / 2)
+                ' Left edge of the centred title: half the box width less half the title width.
+                X1 = CInt((TabPB.Width - g.MeasureString(frmRCTF.ListBox1.Items(i).ToString, Font1).Width) / 2)
 
                 If AS1.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmRCTF.ListBox1.Items(i).ToString, Font1, Brushes.Black, X1, 10)

@@ -65,9 +65,8 @@ Public Class frmRERStat
 
                 Dim s As Integer
 
-                ' Half the picture width, 594 / 2 = 297. The title starts at this x, so its left
-                ' edge sits at the centre of the box.
-                s = CInt(newPictureBox.Width / 2)
+                ' Left edge of the centred title: half the box width less half the title width.
+                s = CInt((newPictureBox.Width - g.MeasureString(frmRER.ListBox1.Items(i).ToString, drawFont).Width) / 2)
 
                 If myAppSettings.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmRER.ListBox1.Items(i).ToString, drawFont, Brushes.Black, s, 10)

@@ -79,9 +79,8 @@ Public Class frmRNCStat
 
                 'Desenam titul graficului
                 myFont = New Font("Arial", 16, FontStyle.Bold)
-                ' "/" yields a Double that is rounded into the Integer. A width of 594 gives 297,
-                ' and DrawString places the top-left corner of the title at (297, 10).
-                Dim iTitlePos As Integer = myPicBoxVar.Width / 2
+                ' Left edge of the centred title: half the box width less half the title width.
+                Dim iTitlePos As Integer = CInt((myPicBoxVar.Width - Grafice.g.MeasureString(frmRNC.ListBox1.Items(i).ToString, myFont).Width) / 2)
 
                 If appSettings.GetSetting("CuloareTitlu") = "" Then
                     Grafice.g.DrawString(frmRNC.ListBox1.Items(i).ToString, myFont, _

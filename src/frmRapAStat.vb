@@ -78,9 +78,8 @@ Public Class frmRapAStat
 
                 'titlu 
                 Dim SFont As Font = New Font("Arial", 16, FontStyle.Bold)
-                ' For the 594-pixel box this is 297. The title text starts at x = 297, 10 pixels
-                ' from the top.
-                Dim TitleX As Integer = myPicbox.Width / 2
+                ' Left edge of the centred title: half the box width less half the title width.
+                Dim TitleX As Integer = CInt((myPicbox.Width - g.MeasureString(frmRapA.ListBox1.Items(index).ToString, SFont).Width) / 2)
                 If mySettings.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmRapA.ListBox1.Items(index).ToString, SFont, Brushes.Black, TitleX, 10)
                 Else

@@ -61,9 +61,8 @@ Public Class frmRapObsStat
                 End If
                 g = GetGraphics(mypic)
                 myFontTilu = New Font("Arial", 16, FontStyle.Bold)
-                ' This is the left edge of the title, not its centre. With the 594-pixel box it is
-                ' 297, so the title starts at x 297, y 10.
-                iLocX = (mypic.Width / 2)
+                ' Left edge of the centred title: half the box width less half the title width.
+                iLocX = CInt((mypic.Width - g.MeasureString(frmRapObs.ListBox1.Items(i).ToString, myFontTilu).Width) / 2)
                 If osettings.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmRapObs.ListBox1.Items(i).ToString, myFontTilu, Brushes.Black, iLocX, 10)
                 Else

@@ -84,10 +84,8 @@ Public Class frmRegApStat
                 ' Scriere titlu
                 Dim _font As New System.Drawing.Font("Arial", 16, FontStyle.Bold)
                 Dim DrawPoint As Integer
-                ' The title starts at the horizontal middle of the picture box, 594 / 2 = 297 px,
-                ' and 10 px from the top. The division yields a Double that is stored into an
-                ' Integer.
-                DrawPoint = PictureBox1.Width / 2
+                ' Left edge of the centred title: half the box width less half the title width.
+                DrawPoint = CInt((PictureBox1.Width - g.MeasureString(frmRegAp.ListBox1.Items(i).ToString, _font).Width) / 2)
                 ' Preiau culoarea titlului
                 If myAppSettings.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmRegAp.ListBox1.Items(i).ToString, _font, Brushes.Black, DrawPoint, 10)

@@ -86,9 +86,8 @@ Public Class frmRegCOPStat
 
                 MyFont = New Font("Arial", 16, FontStyle.Bold)
 
-                ' 594 / 2 = 297. DrawString with a point puts the left edge of the text at x=297,
-                ' y=10.
-                xpos = CInt(myPictureBox.Width / 2)
+                ' Left edge of the centred title: half the box width less half the title width.
+                xpos = CInt((myPictureBox.Width - g.MeasureString(frmRegCOP.ListBox1.Items(i).ToString, MyFont).Width) / 2)
 
                 If mySettings.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmRegCOP.ListBox1.Items(i).ToString, MyFont, Brushes.Black, xpos, 10)

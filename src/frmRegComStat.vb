@@ -59,9 +59,8 @@ Public Class frmRegComStat
 
                 g = GetGraphics(PictureBox)
                 Dim myFont As New Font("Arial", 16, FontStyle.Bold)
-                ' The title starts at half the box width, 594 / 2 = 297, so its left edge sits at
-                ' the middle rather than the text being centred.
-                Dim x As Integer = CInt(PictureBox.Width / 2)
+                ' Left edge of the centred title: half the box width less half the title width.
+                Dim x As Integer = CInt((PictureBox.Width - g.MeasureString(frmRegCom.ListBox1.Items(index).ToString, myFont).Width) / 2)
                 If myGrafSettings.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmRegCom.ListBox1.Items(index).ToString, myFont, Brushes.Black, x, 10)
                 Else

@@ -67,8 +67,8 @@ Public Class frmRegDCStat
                 Dim normalFont As New System.Drawing.Font("Arial", 16, _
                     System.Drawing.FontStyle.Bold)
 
-                ' This is the x of the string's left edge, not of its centre: 594 / 2 gives 297.
-                Dim loc As Integer = CInt(newPictureBox.Width / 2)
+                ' Left edge of the centred title: half the box width less half the title width.
+                Dim loc As Integer = CInt((newPictureBox.Width - g.MeasureString(frmRegDC.ListBox1.Items(Count).ToString, normalFont).Width) / 2)
                 Dim BrushCuloareTitlu As SolidBrush
                 If myiso.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmRegDC.ListBox1.Items(Count).ToString, normalFont, Brushes.Black, loc, 10)

@@ -81,9 +81,8 @@ Public Class frmRegDIStat
                 g = GetGraphics(objPicBox)
 
                 myFont = New Font("Arial", 16, FontStyle.Bold)
-                ' 594 / 2 = 297. DrawString at a point puts the left edge of the text there, so
-                ' the title's left edge, not its centre, is at x = 297.
-                X = objPicBox.Width / 2
+                ' Left edge of the centred title: half the box width less half the title width.
+                X = CInt((objPicBox.Width - g.MeasureString(frmRegDI.ListBox1.Items(i).ToString, myFont).Width) / 2)
 
                 If objAppSettings.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmRegDI.ListBox1.Items(i).ToString, myFont, Brushes.Black, X, 10)

@@ -77,10 +77,8 @@ Public Class frmRegINStat
 
                 Dim myFont As New Font("Arial", 16, FontStyle.Bold)
                 Dim x As Integer
-                ' "/" yields a Double, which is rounded into the Integer: 594 / 2 = 297.
-                ' DrawString places the left edge of the title at that x, so the text starts at
-                ' the middle of the box.
-                x = MyPictureBox.Width / 2
+                ' Left edge of the centred title: half the box width less half the title width.
+                x = CInt((MyPictureBox.Width - g.MeasureString(frmRegIN.ListBox1.Items.Item(i).ToString, myFont).Width) / 2)
 
                 If SettingsObj.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmRegIN.ListBox1.Items.Item(i).ToString, myFont, Brushes.Black, x, 10)

@@ -62,10 +62,8 @@ Public Class frmRegOUTStat
                 ' points.
                 Grafice.g = GetGraphics(myPicBox)
                 Dim fntTitlu As New Font("Arial", 16, FontStyle.Bold)
-                ' Integer half of the box width, 594 / 2 = 297. DrawString uses this as the left
-                ' edge, so the title starts at the middle of the box rather than being centred on
-                ' it.
-                Dim newtPoint As Integer = myPicBox.Width / 2
+                ' Left edge of the centred title: half the box width less half the title width.
+                Dim newtPoint As Integer = CInt((myPicBox.Width - Grafice.g.MeasureString(frmRegOUT.ListBox1.Items(i).ToString(), fntTitlu).Width) / 2)
 
                 If ReadSetting.GetSetting("CuloareTitlu") = "" Then
                     Grafice.g.DrawString(frmRegOUT.ListBox1.Items(i).ToString(), fntTitlu, Brushes.Black, newtPoint, 10)

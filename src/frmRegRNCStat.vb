@@ -56,9 +56,8 @@ Public Class frmRegRNCStat
                 End If
                 g = GetGraphics(PictureBox1)
                 Dim Font1 As New Font("Arial", 16, FontStyle.Bold)
-                ' This is half the picture width: 594 / 2 = 297. The title is drawn with its left
-                ' edge at that x and its top at y 10.
-                Dim PozitieBotom As Integer = PictureBox1.Width / 2
+                ' Left edge of the centred title: half the box width less half the title width.
+                Dim PozitieBotom As Integer = CInt((PictureBox1.Width - g.MeasureString(frmRegRNC.ListBox1.Items(i).ToString, Font1).Width) / 2)
 
                 If SetariSTRUCT.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmRegRNC.ListBox1.Items(i).ToString, Font1, Brushes.Black, _
