@@ -189,266 +189,281 @@ Public Class frmMMPTip
 
         ' NoClip lets text longer than its cell run past the border rather than being cut off.
         stringFormat = New StringFormat(StringFormatFlags.NoClip)
+        Try
+            ' Supplies the form code. An empty setting falls back to the built-in code.
+            xmlDeserializer = New AppSettings(AppSettings.Config.PrivateFile)
 
-        ' Supplies the form code. An empty setting falls back to the built-in code.
-        xmlDeserializer = New AppSettings(AppSettings.Config.PrivateFile)
-
-        stringFormat.Alignment = StringAlignment.Center
-        ' Without this, an '&' in the organization name would be hidden and the next letter
-        ' underlined.
-        stringFormat.HotkeyPrefix = Drawing.Text.HotkeyPrefix.None
-        e.Graphics.DrawString(GeneralProc.sDenumireaOrganizatiei, numeOrgFont, Brushes.Black, Rectangle, stringFormat)
-        e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
-
-        Rectangle = New RectangleF(X + 275, Y, 525, 60)
-        ' Fill first, then border, then title text, so the gray does not cover what is drawn on
-        ' top.
-        e.Graphics.FillRectangle(Brushes.LightGray, Drawing.Rectangle.Truncate(Rectangle))
-        e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
-
-        ' Print page header info
-        Rectangle = New RectangleF(X + 275, Y + 20, 525, 40)
-        e.Graphics.DrawString("MATRICEA DE MONITORIZARE A PROCESELOR", titluFont, Brushes.Black, Rectangle, stringFormat)
-
-        Rectangle = New RectangleF(X + 800, Y, 200, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
-        Rectangle = New RectangleF(X + 800, Y + 8, 200, 22)
-        e.Graphics.DrawString("Pagina " & CStr(pageCount + 1) & " din " & CStr(pageTotal), bodyFont, Brushes.Black, Rectangle, stringFormat)
-
-        Rectangle = New RectangleF(X + 800, Y + 30, 200, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
-        Rectangle = New RectangleF(X + 800, Y + 38, 200, 22)
-        If xmlDeserializer.GetSetting("CFMatriceaMP") = "" Then
-            e.Graphics.DrawString("Formular Cod: F-8.2.3-01/1.1", bodyFont, Brushes.Black, Rectangle, stringFormat)
-        Else
-            e.Graphics.DrawString("Formular Cod: " & xmlDeserializer.GetSetting("CFMatriceaMP"), bodyFont, Brushes.Black, Rectangle, stringFormat)
-        End If
-
-
-        'draw grid header
-        rectangleHOffs = 30
-        Rectangle = New RectangleF(X, Y + 60, 1000, rectangleHOffs)
-        ' The gray fill for the header row is drawn before the column borders and labels, for the
-        ' same layering reason.
-        e.Graphics.FillRectangle(Brushes.LightGray, Drawing.Rectangle.Truncate(Rectangle))
-        e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
-
-        Rectangle = New RectangleF(X, Y + 60, 50, rectangleHOffs)
-        e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
-        e.Graphics.DrawString("Nr. crt.", bodyFont, Brushes.Black, Rectangle, stringFormat)
-
-        Rectangle = New RectangleF(X + 50, Y + 60, 170, rectangleHOffs)
-        e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
-        e.Graphics.DrawString("Denumire proces", bodyFont, Brushes.Black, Rectangle, stringFormat)
-
-        Rectangle = New RectangleF(X + 220, Y + 60, 155, rectangleHOffs)
-        e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
-        e.Graphics.DrawString("Tip proces", bodyFont, Brushes.Black, Rectangle, stringFormat)
-
-        Rectangle = New RectangleF(X + 375, Y + 60, 85, rectangleHOffs)
-        e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
-        e.Graphics.DrawString("Document SMC", bodyFont, Brushes.Black, Rectangle, stringFormat)
-
-        Rectangle = New RectangleF(X + 460, Y + 60, 85, rectangleHOffs)
-        e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
-        e.Graphics.DrawString("Capitol ISO 9001", bodyFont, Brushes.Black, Rectangle, stringFormat)
-
-        Rectangle = New RectangleF(X + 545, Y + 60, 85, rectangleHOffs)
-        e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
-        e.Graphics.DrawString("Proprietar proces", bodyFont, Brushes.Black, Rectangle, stringFormat)
-
-        Rectangle = New RectangleF(X + 630, Y + 60, 85, rectangleHOffs)
-        e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
-        e.Graphics.DrawString("Colaboratori", bodyFont, Brushes.Black, Rectangle, stringFormat)
-
-        Rectangle = New RectangleF(X + 715, Y + 60, 85, rectangleHOffs)
-        e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
-        e.Graphics.DrawString("Client intern/extern", bodyFont, Brushes.Black, Rectangle, stringFormat)
-
-        Rectangle = New RectangleF(X + 800, Y + 60, 200, rectangleHOffs)
-        e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
-        e.Graphics.DrawString("Indicatori de performantã", bodyFont, Brushes.Black, Rectangle, stringFormat)
-
-        ' draw grid rows
-        rectangleHeigth = 115
-        ' Draws linesPerPage + 1 rows, which is six. Each row top is Y + nR*115 + 90; for example,
-        ' nR = 5 gives 700, so the last row ends at 815.
-        For nR = 0 To linesPerPage
-            posrow = Y + (nR * rectangleHeigth) + 60 + rectangleHOffs
-            Rectangle = New RectangleF(X, posrow, 1000, rectangleHeigth)
+            stringFormat.Alignment = StringAlignment.Center
+            ' Without this, an '&' in the organization name would be hidden and the next letter
+            ' underlined.
+            stringFormat.HotkeyPrefix = Drawing.Text.HotkeyPrefix.None
+            e.Graphics.DrawString(GeneralProc.sDenumireaOrganizatiei, numeOrgFont, Brushes.Black, Rectangle, stringFormat)
             e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
-            Rectangle = New RectangleF(X, posrow, 50, rectangleHeigth)
+
+            Rectangle = New RectangleF(X + 275, Y, 525, 60)
+            ' Fill first, then border, then title text, so the gray does not cover what is drawn on
+            ' top.
+            e.Graphics.FillRectangle(Brushes.LightGray, Drawing.Rectangle.Truncate(Rectangle))
             e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
-            Rectangle = New RectangleF(X + 50, posrow, 170, rectangleHeigth)
+
+            ' Print page header info
+            Rectangle = New RectangleF(X + 275, Y + 20, 525, 40)
+            e.Graphics.DrawString("MATRICEA DE MONITORIZARE A PROCESELOR", titluFont, Brushes.Black, Rectangle, stringFormat)
+
+            Rectangle = New RectangleF(X + 800, Y, 200, 30)
             e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
-            Rectangle = New RectangleF(X + 220, posrow, 155, rectangleHeigth)
+            Rectangle = New RectangleF(X + 800, Y + 8, 200, 22)
+            e.Graphics.DrawString("Pagina " & CStr(pageCount + 1) & " din " & CStr(pageTotal), bodyFont, Brushes.Black, Rectangle, stringFormat)
+
+            Rectangle = New RectangleF(X + 800, Y + 30, 200, 30)
             e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
-            Rectangle = New RectangleF(X + 375, posrow, 85, rectangleHeigth)
+            Rectangle = New RectangleF(X + 800, Y + 38, 200, 22)
+            If xmlDeserializer.GetSetting("CFMatriceaMP") = "" Then
+                e.Graphics.DrawString("Formular Cod: F-8.2.3-01/1.1", bodyFont, Brushes.Black, Rectangle, stringFormat)
+            Else
+                e.Graphics.DrawString("Formular Cod: " & xmlDeserializer.GetSetting("CFMatriceaMP"), bodyFont, Brushes.Black, Rectangle, stringFormat)
+            End If
+
+
+            'draw grid header
+            rectangleHOffs = 30
+            Rectangle = New RectangleF(X, Y + 60, 1000, rectangleHOffs)
+            ' The gray fill for the header row is drawn before the column borders and labels, for the
+            ' same layering reason.
+            e.Graphics.FillRectangle(Brushes.LightGray, Drawing.Rectangle.Truncate(Rectangle))
             e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
-            Rectangle = New RectangleF(X + 460, posrow, 85, rectangleHeigth)
+
+            Rectangle = New RectangleF(X, Y + 60, 50, rectangleHOffs)
             e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
-            Rectangle = New RectangleF(X + 545, posrow, 85, rectangleHeigth)
+            e.Graphics.DrawString("Nr. crt.", bodyFont, Brushes.Black, Rectangle, stringFormat)
+
+            Rectangle = New RectangleF(X + 50, Y + 60, 170, rectangleHOffs)
             e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
-            Rectangle = New RectangleF(X + 630, posrow, 85, rectangleHeigth)
+            e.Graphics.DrawString("Denumire proces", bodyFont, Brushes.Black, Rectangle, stringFormat)
+
+            Rectangle = New RectangleF(X + 220, Y + 60, 155, rectangleHOffs)
             e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
-            Rectangle = New RectangleF(X + 715, posrow, 85, rectangleHeigth)
+            e.Graphics.DrawString("Tip proces", bodyFont, Brushes.Black, Rectangle, stringFormat)
+
+            Rectangle = New RectangleF(X + 375, Y + 60, 85, rectangleHOffs)
             e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
-            Rectangle = New RectangleF(X + 800, posrow, 200, rectangleHeigth)
+            e.Graphics.DrawString("Document SMC", bodyFont, Brushes.Black, Rectangle, stringFormat)
+
+            Rectangle = New RectangleF(X + 460, Y + 60, 85, rectangleHOffs)
             e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
-        Next nR
+            e.Graphics.DrawString("Capitol ISO 9001", bodyFont, Brushes.Black, Rectangle, stringFormat)
 
-        ' True when the page's first index equals the item count, meaning no items are left. The
-        ' header and empty grid are already drawn, and the run ends here.
-        If (pageCount * (linesPerPage + 1)) + countline = frmMMP.ListView1.Items.Count + 1 Then
-            pageCount = 0
-            pageTotal = 0
-            countline = 1
-            e.HasMorePages = False
-            Return
-        End If
+            Rectangle = New RectangleF(X + 545, Y + 60, 85, rectangleHOffs)
+            e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
+            e.Graphics.DrawString("Proprietar proces", bodyFont, Brushes.Black, Rectangle, stringFormat)
 
+            Rectangle = New RectangleF(X + 630, Y + 60, 85, rectangleHOffs)
+            e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
+            e.Graphics.DrawString("Colaboratori", bodyFont, Brushes.Black, Rectangle, stringFormat)
 
-        'fill the grid with data
-        posrow = Y + 90
-        ' first, do the first line
-        Rectangle = New RectangleF(X, posrow, 50, rectangleHeigth)
-        ' The first row of the page is drawn outside the loop at Y + 90, which matches grid row 0.
-        txt = frmMMP.ListView1.Items(pageCount * (linesPerPage + 1)).Text
-        e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
+            Rectangle = New RectangleF(X + 715, Y + 60, 85, rectangleHOffs)
+            e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
+            e.Graphics.DrawString("Client intern/extern", bodyFont, Brushes.Black, Rectangle, stringFormat)
 
-        ' Alignment alternates by column: centered for the number, left for name and type,
-        ' centered for the middle columns, and left for the indicators.
-        stringFormat = New StringFormat(StringFormatFlags.NoClip)
-        stringFormat.Alignment = StringAlignment.Near
+            Rectangle = New RectangleF(X + 800, Y + 60, 200, rectangleHOffs)
+            e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
+            e.Graphics.DrawString("Indicatori de performantã", bodyFont, Brushes.Black, Rectangle, stringFormat)
 
-        Rectangle = New RectangleF(X + 50, posrow, 170, rectangleHeigth)
-        txt = frmMMP.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(1).Text
-        e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
+            ' draw grid rows
+            rectangleHeigth = 115
+            ' Draws linesPerPage + 1 rows, which is six. Each row top is Y + nR*115 + 90; for example,
+            ' nR = 5 gives 700, so the last row ends at 815.
+            For nR = 0 To linesPerPage
+                posrow = Y + (nR * rectangleHeigth) + 60 + rectangleHOffs
+                Rectangle = New RectangleF(X, posrow, 1000, rectangleHeigth)
+                e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
+                Rectangle = New RectangleF(X, posrow, 50, rectangleHeigth)
+                e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
+                Rectangle = New RectangleF(X + 50, posrow, 170, rectangleHeigth)
+                e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
+                Rectangle = New RectangleF(X + 220, posrow, 155, rectangleHeigth)
+                e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
+                Rectangle = New RectangleF(X + 375, posrow, 85, rectangleHeigth)
+                e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
+                Rectangle = New RectangleF(X + 460, posrow, 85, rectangleHeigth)
+                e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
+                Rectangle = New RectangleF(X + 545, posrow, 85, rectangleHeigth)
+                e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
+                Rectangle = New RectangleF(X + 630, posrow, 85, rectangleHeigth)
+                e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
+                Rectangle = New RectangleF(X + 715, posrow, 85, rectangleHeigth)
+                e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
+                Rectangle = New RectangleF(X + 800, posrow, 200, rectangleHeigth)
+                e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
+            Next nR
 
-        Rectangle = New RectangleF(X + 220, posrow, 155, rectangleHeigth)
-        txt = frmMMP.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(2).Text
-        e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
-
-        stringFormat = New StringFormat(StringFormatFlags.NoClip)
-        stringFormat.Alignment = StringAlignment.Center
-
-        Rectangle = New RectangleF(X + 375, posrow, 85, rectangleHeigth)
-        txt = frmMMP.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(3).Text
-        e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
-
-        Rectangle = New RectangleF(X + 460, posrow, 85, rectangleHeigth)
-        txt = frmMMP.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(4).Text
-        e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
-
-        Rectangle = New RectangleF(X + 545, posrow, 85, rectangleHeigth)
-        txt = frmMMP.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(5).Text
-        e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
-
-        Rectangle = New RectangleF(X + 630, posrow, 85, rectangleHeigth)
-        txt = frmMMP.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(6).Text
-        e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
-
-        Rectangle = New RectangleF(X + 715, posrow, 85, rectangleHeigth)
-        txt = frmMMP.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(7).Text
-        e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
-
-        stringFormat = New StringFormat(StringFormatFlags.NoClip)
-        stringFormat.Alignment = StringAlignment.Near
-
-        Rectangle = New RectangleF(X + 800, posrow, 200, rectangleHeigth)
-        txt = frmMMP.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(8).Text
-        e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
-
-        ' Restore centered alignment so the next row's number column starts centered.
-        stringFormat = New StringFormat(StringFormatFlags.NoClip)
-        stringFormat.Alignment = StringAlignment.Center
-
-        While countline <= linesPerPage
-            ' Ends the run as soon as the next index would be past the last item, so a short final
-            ' page stops without reading beyond the list.
-            If (pageCount * (linesPerPage + 1)) + countline = frmMMP.ListView1.Items.Count Then
+            ' True when the page's first index equals the item count, meaning no items are left. The
+            ' header and empty grid are already drawn, and the run ends here.
+            If (pageCount * (linesPerPage + 1)) + countline = frmMMP.ListView1.Items.Count + 1 Then
                 pageCount = 0
                 pageTotal = 0
                 countline = 1
                 e.HasMorePages = False
                 Return
             End If
-            ' Matches the grid row for the same index. For example, countline 3 gives 35 + 345 +
-            ' 90 = 470.
-            posrow = Y + (countline * rectangleHeigth) + 90
+
+
+            'fill the grid with data
+            posrow = Y + 90
+            ' first, do the first line
             Rectangle = New RectangleF(X, posrow, 50, rectangleHeigth)
-            txt = frmMMP.ListView1.Items((pageCount * (linesPerPage + 1)) + countline).Text
+            ' The first row of the page is drawn outside the loop at Y + 90, which matches grid row 0.
+            txt = frmMMP.ListView1.Items(pageCount * (linesPerPage + 1)).Text
             e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
 
+            ' Alignment alternates by column: centered for the number, left for name and type,
+            ' centered for the middle columns, and left for the indicators.
+            stringFormat.Dispose()
             stringFormat = New StringFormat(StringFormatFlags.NoClip)
             stringFormat.Alignment = StringAlignment.Near
+
             Rectangle = New RectangleF(X + 50, posrow, 170, rectangleHeigth)
-            txt = frmMMP.ListView1.Items((pageCount * (linesPerPage + 1)) + countline).SubItems(1).Text
-            e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
-            Rectangle = New RectangleF(X + 220, posrow, 155, rectangleHeigth)
-            txt = frmMMP.ListView1.Items((pageCount * (linesPerPage + 1)) + countline).SubItems(2).Text
+            txt = frmMMP.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(1).Text
             e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
 
+            Rectangle = New RectangleF(X + 220, posrow, 155, rectangleHeigth)
+            txt = frmMMP.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(2).Text
+            e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
+
+            stringFormat.Dispose()
             stringFormat = New StringFormat(StringFormatFlags.NoClip)
             stringFormat.Alignment = StringAlignment.Center
+
             Rectangle = New RectangleF(X + 375, posrow, 85, rectangleHeigth)
-            txt = frmMMP.ListView1.Items((pageCount * (linesPerPage + 1)) + countline).SubItems(3).Text
-            e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
-            Rectangle = New RectangleF(X + 460, posrow, 85, rectangleHeigth)
-            txt = frmMMP.ListView1.Items((pageCount * (linesPerPage + 1)) + countline).SubItems(4).Text
-            e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
-            Rectangle = New RectangleF(X + 545, posrow, 85, rectangleHeigth)
-            txt = frmMMP.ListView1.Items((pageCount * (linesPerPage + 1)) + countline).SubItems(5).Text
-            e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
-            Rectangle = New RectangleF(X + 630, posrow, 85, rectangleHeigth)
-            txt = frmMMP.ListView1.Items((pageCount * (linesPerPage + 1)) + countline).SubItems(6).Text
-            e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
-            Rectangle = New RectangleF(X + 715, posrow, 85, rectangleHeigth)
-            txt = frmMMP.ListView1.Items((pageCount * (linesPerPage + 1)) + countline).SubItems(7).Text
+            txt = frmMMP.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(3).Text
             e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
 
+            Rectangle = New RectangleF(X + 460, posrow, 85, rectangleHeigth)
+            txt = frmMMP.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(4).Text
+            e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
+
+            Rectangle = New RectangleF(X + 545, posrow, 85, rectangleHeigth)
+            txt = frmMMP.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(5).Text
+            e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
+
+            Rectangle = New RectangleF(X + 630, posrow, 85, rectangleHeigth)
+            txt = frmMMP.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(6).Text
+            e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
+
+            Rectangle = New RectangleF(X + 715, posrow, 85, rectangleHeigth)
+            txt = frmMMP.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(7).Text
+            e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
+
+            stringFormat.Dispose()
             stringFormat = New StringFormat(StringFormatFlags.NoClip)
             stringFormat.Alignment = StringAlignment.Near
+
             Rectangle = New RectangleF(X + 800, posrow, 200, rectangleHeigth)
-            txt = frmMMP.ListView1.Items((pageCount * (linesPerPage + 1)) + countline).SubItems(8).Text
+            txt = frmMMP.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(8).Text
             e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
 
-            ' Reset to centered for the next row's number column.
+            ' Restore centered alignment so the next row's number column starts centered.
+            stringFormat.Dispose()
             stringFormat = New StringFormat(StringFormatFlags.NoClip)
             stringFormat.Alignment = StringAlignment.Center
 
-            countline += 1
-        End While
+            While countline <= linesPerPage
+                ' Ends the run as soon as the next index would be past the last item, so a short final
+                ' page stops without reading beyond the list.
+                If (pageCount * (linesPerPage + 1)) + countline = frmMMP.ListView1.Items.Count Then
+                    pageCount = 0
+                    pageTotal = 0
+                    countline = 1
+                    e.HasMorePages = False
+                    Return
+                End If
+                ' Matches the grid row for the same index. For example, countline 3 gives 35 + 345 +
+                ' 90 = 470.
+                posrow = Y + (countline * rectangleHeigth) + 90
+                Rectangle = New RectangleF(X, posrow, 50, rectangleHeigth)
+                txt = frmMMP.ListView1.Items((pageCount * (linesPerPage + 1)) + countline).Text
+                e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
 
-        ' increase current page index
-        pageCount += 1
-        ' should check to see if there are more pages to print
-        If bStartPrinting Then
-            ' pageCount now counts pages finished, so it is compared directly with the one-based
-            ' ToPage.
-            If pageCount < PrintDocument1.PrinterSettings.ToPage Then
-                ' print another page
-                e.HasMorePages = True
+                stringFormat.Dispose()
+                stringFormat = New StringFormat(StringFormatFlags.NoClip)
+                stringFormat.Alignment = StringAlignment.Near
+                Rectangle = New RectangleF(X + 50, posrow, 170, rectangleHeigth)
+                txt = frmMMP.ListView1.Items((pageCount * (linesPerPage + 1)) + countline).SubItems(1).Text
+                e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
+                Rectangle = New RectangleF(X + 220, posrow, 155, rectangleHeigth)
+                txt = frmMMP.ListView1.Items((pageCount * (linesPerPage + 1)) + countline).SubItems(2).Text
+                e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
+
+                stringFormat.Dispose()
+                stringFormat = New StringFormat(StringFormatFlags.NoClip)
+                stringFormat.Alignment = StringAlignment.Center
+                Rectangle = New RectangleF(X + 375, posrow, 85, rectangleHeigth)
+                txt = frmMMP.ListView1.Items((pageCount * (linesPerPage + 1)) + countline).SubItems(3).Text
+                e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
+                Rectangle = New RectangleF(X + 460, posrow, 85, rectangleHeigth)
+                txt = frmMMP.ListView1.Items((pageCount * (linesPerPage + 1)) + countline).SubItems(4).Text
+                e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
+                Rectangle = New RectangleF(X + 545, posrow, 85, rectangleHeigth)
+                txt = frmMMP.ListView1.Items((pageCount * (linesPerPage + 1)) + countline).SubItems(5).Text
+                e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
+                Rectangle = New RectangleF(X + 630, posrow, 85, rectangleHeigth)
+                txt = frmMMP.ListView1.Items((pageCount * (linesPerPage + 1)) + countline).SubItems(6).Text
+                e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
+                Rectangle = New RectangleF(X + 715, posrow, 85, rectangleHeigth)
+                txt = frmMMP.ListView1.Items((pageCount * (linesPerPage + 1)) + countline).SubItems(7).Text
+                e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
+
+                stringFormat.Dispose()
+                stringFormat = New StringFormat(StringFormatFlags.NoClip)
+                stringFormat.Alignment = StringAlignment.Near
+                Rectangle = New RectangleF(X + 800, posrow, 200, rectangleHeigth)
+                txt = frmMMP.ListView1.Items((pageCount * (linesPerPage + 1)) + countline).SubItems(8).Text
+                e.Graphics.DrawString(txt, tableFont, Brushes.Black, Rectangle, stringFormat)
+
+                ' Reset to centered for the next row's number column.
+                stringFormat.Dispose()
+                stringFormat = New StringFormat(StringFormatFlags.NoClip)
+                stringFormat.Alignment = StringAlignment.Center
+
+                countline += 1
+            End While
+
+            ' increase current page index
+            pageCount += 1
+            ' should check to see if there are more pages to print
+            If bStartPrinting Then
+                ' pageCount now counts pages finished, so it is compared directly with the one-based
+                ' ToPage.
+                If pageCount < PrintDocument1.PrinterSettings.ToPage Then
+                    ' print another page
+                    e.HasMorePages = True
+                Else
+                    pageCount = 0
+                    pageTotal = 0
+                    countline = 1
+                    ' Cleared so later preview renders go back to using pageTotal.
+                    bStartPrinting = False
+                    e.HasMorePages = False
+                End If
             Else
-                pageCount = 0
-                pageTotal = 0
-                countline = 1
-                ' Cleared so later preview renders go back to using pageTotal.
-                bStartPrinting = False
-                e.HasMorePages = False
+                ' Preview and the default print path stop after pageTotal pages.
+                If pageCount < pageTotal Then
+                    ' print another page
+                    e.HasMorePages = True
+                Else
+                    pageCount = 0
+                    pageTotal = 0
+                    countline = 1
+                    e.HasMorePages = False
+                End If
             End If
-        Else
-            ' Preview and the default print path stop after pageTotal pages.
-            If pageCount < pageTotal Then
-                ' print another page
-                e.HasMorePages = True
-            Else
-                pageCount = 0
-                pageTotal = 0
-                countline = 1
-                e.HasMorePages = False
-            End If
-        End If
+        Finally
+            titluFont.Dispose()
+            numeOrgFont.Dispose()
+            bodyFont.Dispose()
+            tableFont.Dispose()
+            stringFormat.Dispose()
+        End Try
     End Sub
 
 

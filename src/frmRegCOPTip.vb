@@ -185,201 +185,144 @@ Public Class frmRegCOPTip
         ' NoClip lets text that is longer than its cell run past the cell instead of being cut.
         ' HotkeyPrefix.None draws "&" literally.
         sf = New StringFormat(StringFormatFlags.NoClip)
-        Dim oAppSettings As AppSettings
-        oAppSettings = New AppSettings(AppSettings.Config.PrivateFile)
-        sf.Alignment = StringAlignment.Center
-        sf.HotkeyPrefix = Drawing.Text.HotkeyPrefix.None
+        Try
+            Dim oAppSettings As AppSettings
+            oAppSettings = New AppSettings(AppSettings.Config.PrivateFile)
+            sf.Alignment = StringAlignment.Center
+            sf.HotkeyPrefix = Drawing.Text.HotkeyPrefix.None
 
-        e.Graphics.DrawString(GeneralProc.sDenumireaOrganizatiei, fontHead1, Brushes.Black, printRectF, sf)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(printRectF))
+            e.Graphics.DrawString(GeneralProc.sDenumireaOrganizatiei, fontHead1, Brushes.Black, printRectF, sf)
+            e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(printRectF))
 
-        ' Ruled rectangle around the Denumire formular
-        printRectF = New RectangleF(xSetup + 275, ySetup, 275, 60)
-        ' The grey fill is painted before the border and the title so it does not cover them.
-        e.Graphics.FillRectangle(Brushes.LightGray, Rectangle.Truncate(printRectF))
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(printRectF))
-
-
-        ' TITLU formular
-
-        printRectF = New RectangleF(xSetup + 275, ySetup + 8, 275, 60)
-        e.Graphics.DrawString("REGISTRU CERERI DE OFERTÃ PRIMITE", fontHead, Brushes.Black, printRectF, sf)
+            ' Ruled rectangle around the Denumire formular
+            printRectF = New RectangleF(xSetup + 275, ySetup, 275, 60)
+            ' The grey fill is painted before the border and the title so it does not cover them.
+            e.Graphics.FillRectangle(Brushes.LightGray, Rectangle.Truncate(printRectF))
+            e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(printRectF))
 
 
-        ' Ruled rectangle around PAGINA
-        printRectF = New RectangleF(xSetup + 550, ySetup, 200, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(printRectF))
-        ' TEXT PAGINA
+            ' TITLU formular
 
-        ' Draw from position of first cell.
-        printRectF = New RectangleF(xSetup + 550, ySetup + 8, 200, 22)
-        e.Graphics.DrawString("Pagina " & pageCount + 1 & " din " & pageTotal, fontHead2, Brushes.Black, printRectF, sf)
-
-        ' Ruled rectangle around Formular Cod
-        printRectF = New RectangleF(xSetup + 550, ySetup + 30, 200, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(printRectF))
-
-        ' Draw from position of first cell.
-        printRectF = New RectangleF(xSetup + 550, ySetup + 30 + 8, 200, 22)
-        ' An empty setting falls back to the built-in form code.
-        If oAppSettings.GetSetting("CFRegCerOfPrim") = "" Then
-            e.Graphics.DrawString("Formular Cod: F-7.2-04/1.1", fontHead2, Brushes.Black, printRectF, sf)
-        Else
-            e.Graphics.DrawString("Formular Cod: " & oAppSettings.GetSetting("CFRegCerOfPrim"), fontHead2, Brushes.Black, printRectF, sf)
-        End If
-
-        'END HEADER
+            printRectF = New RectangleF(xSetup + 275, ySetup + 8, 275, 60)
+            e.Graphics.DrawString("REGISTRU CERERI DE OFERTÃ PRIMITE", fontHead, Brushes.Black, printRectF, sf)
 
 
-
-        'DRAW THE TABLE TITLE
-        '======================
-        printRectF = New RectangleF(xSetup, ySetup + 60, 750, 30)
-        ' The header row is filled first; the cell borders and captions are drawn on top of it.
-        e.Graphics.FillRectangle(Brushes.LightGray, Rectangle.Truncate(printRectF))
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(printRectF))
-
-        ' Nr. crt.
-        'draw the first cell
-        printRectF = New RectangleF(xSetup, ySetup + 60, 50, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(printRectF))
-        ' Draw from position of first cell.
-        e.Graphics.DrawString("Nr. crt.", fontHead2, Brushes.Black, printRectF, sf)
-
-
-        ' Data primire
-        'draw the second cell
-        printRectF = New RectangleF(xSetup + 50, ySetup + 60, 80, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(printRectF))
-        ' Draw from position of second cell.
-        e.Graphics.DrawString("Data primire", fontHead2, Brushes.Black, printRectF, sf)
-
-
-        ' Nr. / data cerere de ofertã
-        'draw the third cell
-        printRectF = New RectangleF(xSetup + 130, ySetup + 60, 130, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(printRectF))
-        ' Draw from position of third cell.
-        e.Graphics.DrawString("Nr. / data cerere de ofertã", fontHead2, Brushes.Black, printRectF, sf)
-
-        ' Descriere cerere de ofertã
-        'draw the fourth cell
-        printRectF = New RectangleF(xSetup + 260, ySetup + 60, 250, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(printRectF))
-        ' Draw from position of fourth cell.
-        e.Graphics.DrawString("Descriere cerere de ofertã", fontHead2, Brushes.Black, printRectF, sf)
-
-        ' Primita de
-        'draw the fifth cell
-        printRectF = New RectangleF(xSetup + 510, ySetup + 60, 120, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(printRectF))
-        ' Draw from position of fifth cell.
-        e.Graphics.DrawString("Primitã de", fontHead2, Brushes.Black, printRectF, sf)
-
-        ' Observatii
-        'draw the sixth cell
-        printRectF = New RectangleF(xSetup + 630, ySetup + 60, 120, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(printRectF))
-        ' Draw from position of sixth cell.
-        e.Graphics.DrawString("Observatii", fontHead2, Brushes.Black, printRectF, sf)
-
-
-        ' Draw
-        For i = 0 To linesPerPage
-            ' i runs from 0 to linesPerPage inclusive, giving 31 ruled rows. Row 30 starts at y =
-            ' 35 + 900 + 90 = 1025.
-            ypos = ySetup + i * 30 + 90
+            ' Ruled rectangle around PAGINA
+            printRectF = New RectangleF(xSetup + 550, ySetup, 200, 30)
+            e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(printRectF))
+            ' TEXT PAGINA
 
             ' Draw from position of first cell.
-            printRectF = New RectangleF(xSetup, ypos, 750, 30)
+            printRectF = New RectangleF(xSetup + 550, ySetup + 8, 200, 22)
+            e.Graphics.DrawString("Pagina " & pageCount + 1 & " din " & pageTotal, fontHead2, Brushes.Black, printRectF, sf)
+
+            ' Ruled rectangle around Formular Cod
+            printRectF = New RectangleF(xSetup + 550, ySetup + 30, 200, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(printRectF))
 
+            ' Draw from position of first cell.
+            printRectF = New RectangleF(xSetup + 550, ySetup + 30 + 8, 200, 22)
+            ' An empty setting falls back to the built-in form code.
+            If oAppSettings.GetSetting("CFRegCerOfPrim") = "" Then
+                e.Graphics.DrawString("Formular Cod: F-7.2-04/1.1", fontHead2, Brushes.Black, printRectF, sf)
+            Else
+                e.Graphics.DrawString("Formular Cod: " & oAppSettings.GetSetting("CFRegCerOfPrim"), fontHead2, Brushes.Black, printRectF, sf)
+            End If
 
-            ' Draw the first cell
-            printRectF = New RectangleF(xSetup, ypos, 50, 30)
+            'END HEADER
+
+
+
+            'DRAW THE TABLE TITLE
+            '======================
+            printRectF = New RectangleF(xSetup, ySetup + 60, 750, 30)
+            ' The header row is filled first; the cell borders and captions are drawn on top of it.
+            e.Graphics.FillRectangle(Brushes.LightGray, Rectangle.Truncate(printRectF))
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(printRectF))
 
-            ' Draw the second cell
-            printRectF = New RectangleF(xSetup + 50, ypos, 80, 30)
+            ' Nr. crt.
+            'draw the first cell
+            printRectF = New RectangleF(xSetup, ySetup + 60, 50, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(printRectF))
-            ' Draw the third cell
-            printRectF = New RectangleF(xSetup + 130, ypos, 130, 30)
+            ' Draw from position of first cell.
+            e.Graphics.DrawString("Nr. crt.", fontHead2, Brushes.Black, printRectF, sf)
+
+
+            ' Data primire
+            'draw the second cell
+            printRectF = New RectangleF(xSetup + 50, ySetup + 60, 80, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(printRectF))
-            ' Draw the fourth cell
-            printRectF = New RectangleF(xSetup + 260, ypos, 250, 30)
+            ' Draw from position of second cell.
+            e.Graphics.DrawString("Data primire", fontHead2, Brushes.Black, printRectF, sf)
+
+
+            ' Nr. / data cerere de ofertã
+            'draw the third cell
+            printRectF = New RectangleF(xSetup + 130, ySetup + 60, 130, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(printRectF))
-            ' Draw the fifth cell
-            printRectF = New RectangleF(xSetup + 510, ypos, 120, 30)
+            ' Draw from position of third cell.
+            e.Graphics.DrawString("Nr. / data cerere de ofertã", fontHead2, Brushes.Black, printRectF, sf)
+
+            ' Descriere cerere de ofertã
+            'draw the fourth cell
+            printRectF = New RectangleF(xSetup + 260, ySetup + 60, 250, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(printRectF))
-            ' Draw the sixth cell
-            printRectF = New RectangleF(xSetup + 630, ypos, 120, 30)
+            ' Draw from position of fourth cell.
+            e.Graphics.DrawString("Descriere cerere de ofertã", fontHead2, Brushes.Black, printRectF, sf)
+
+            ' Primita de
+            'draw the fifth cell
+            printRectF = New RectangleF(xSetup + 510, ySetup + 60, 120, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(printRectF))
-        Next
+            ' Draw from position of fifth cell.
+            e.Graphics.DrawString("Primitã de", fontHead2, Brushes.Black, printRectF, sf)
 
-        ' Each page takes linesPerPage + 1 (31) items, starting at index pageCount * 31. When that
-        ' start index equals the item count, this page has no items. Only the ruled table is drawn
-        ' and the run ends. With 0 items on page 0, 0 * 31 + 1 = 0 + 1, so an empty form is
-        ' printed.
-        If pageCount * (linesPerPage + 1) + printLine = frmRegCOP.ListView1.Items.Count + 1 Then
-            ' Print now the last page only with the ruled table
-            pageCount = 0
-            pageTotal = 0
-            printLine = 1
-            e.HasMorePages = False
-            Exit Sub
-        End If
-
-        ypos = CInt(ySetup + 90)
-
-        ' Draw the first cell
-        printRectF = New RectangleF(xSetup, ypos, 50, 30)
-        ' The first row of a page (index pageCount * 31) is drawn outside the loop at ypos 125.
-        ' The loop then fills rows 1 to 30, so each page holds 31 items.
-        strPrint = frmRegCOP.ListView1.Items(pageCount * (linesPerPage + 1)).Text
-        e.Graphics.DrawString(strPrint, fontTable, Brushes.Black, printRectF, sf)
-
-        ' Draw the second cell
-        printRectF = New RectangleF(xSetup + 50, ypos, 80, 30)
-        strPrint = frmRegCOP.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(1).Text
-        e.Graphics.DrawString(strPrint, fontTable, Brushes.Black, printRectF, sf)
-
-        ' Draw the third cell
-        printRectF = New RectangleF(xSetup + 130, ypos, 130, 30)
-        strPrint = frmRegCOP.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(2).Text
-        e.Graphics.DrawString(strPrint, fontTable, Brushes.Black, printRectF, sf)
-
-        ' Draw the fourth cell
-        sf = New StringFormat(StringFormatFlags.NoClip)
-        ' The description column is left-aligned. sf stays Near for the fifth and sixth cells as
-        ' well.
-        sf.Alignment = StringAlignment.Near
-        printRectF = New RectangleF(xSetup + 260, ypos, 250, 30)
-        strPrint = frmRegCOP.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(3).Text
-        e.Graphics.DrawString(strPrint, fontTable, Brushes.Black, printRectF, sf)
-
-        ' Draw the fifth cell
-        printRectF = New RectangleF(xSetup + 510, ypos, 120, 30)
-        strPrint = frmRegCOP.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(4).Text
-        e.Graphics.DrawString(strPrint, fontTable, Brushes.Black, printRectF, sf)
-
-        ' Draw the sixth cell
-        printRectF = New RectangleF(xSetup + 630, ypos, 120, 30)
-        strPrint = frmRegCOP.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(5).Text
-        e.Graphics.DrawString(strPrint, fontTable, Brushes.Black, printRectF, sf)
+            ' Observatii
+            'draw the sixth cell
+            printRectF = New RectangleF(xSetup + 630, ySetup + 60, 120, 30)
+            e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(printRectF))
+            ' Draw from position of sixth cell.
+            e.Graphics.DrawString("Observatii", fontHead2, Brushes.Black, printRectF, sf)
 
 
-        'Printing Body
-        'define and display the alignment
-        sf = New StringFormat(StringFormatFlags.NoClip)
-        ' Restore centred alignment, because the body rows start with centred cells.
-        sf.Alignment = StringAlignment.Center
+            ' Draw
+            For i = 0 To linesPerPage
+                ' i runs from 0 to linesPerPage inclusive, giving 31 ruled rows. Row 30 starts at y =
+                ' 35 + 900 + 90 = 1025.
+                ypos = ySetup + i * 30 + 90
 
-        While printLine <= linesPerPage
+                ' Draw from position of first cell.
+                printRectF = New RectangleF(xSetup, ypos, 750, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(printRectF))
 
-            ' The next index, pageCount * 31 + printLine, would be one past the last item, so the
-            ' run ends here. For example, 40 items on page 1 stop at printLine 9 (31 + 9 = 40).
-            If pageCount * (linesPerPage + 1) + printLine = frmRegCOP.ListView1.Items.Count Then
-                ' No more items to print
+
+                ' Draw the first cell
+                printRectF = New RectangleF(xSetup, ypos, 50, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(printRectF))
+
+                ' Draw the second cell
+                printRectF = New RectangleF(xSetup + 50, ypos, 80, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(printRectF))
+                ' Draw the third cell
+                printRectF = New RectangleF(xSetup + 130, ypos, 130, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(printRectF))
+                ' Draw the fourth cell
+                printRectF = New RectangleF(xSetup + 260, ypos, 250, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(printRectF))
+                ' Draw the fifth cell
+                printRectF = New RectangleF(xSetup + 510, ypos, 120, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(printRectF))
+                ' Draw the sixth cell
+                printRectF = New RectangleF(xSetup + 630, ypos, 120, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(printRectF))
+            Next
+
+            ' Each page takes linesPerPage + 1 (31) items, starting at index pageCount * 31. When that
+            ' start index equals the item count, this page has no items. Only the ruled table is drawn
+            ' and the run ends. With 0 items on page 0, 0 * 31 + 1 = 0 + 1, so an empty form is
+            ' printed.
+            If pageCount * (linesPerPage + 1) + printLine = frmRegCOP.ListView1.Items.Count + 1 Then
+                ' Print now the last page only with the ruled table
                 pageCount = 0
                 pageTotal = 0
                 printLine = 1
@@ -387,77 +330,146 @@ Public Class frmRegCOPTip
                 Exit Sub
             End If
 
-
-            ' Body rows sit 30 units apart below the first row. printLine 1 gives ypos 155.
-            ypos = CInt(ySetup + printLine * 30 + 90)
+            ypos = CInt(ySetup + 90)
 
             ' Draw the first cell
             printRectF = New RectangleF(xSetup, ypos, 50, 30)
-            strPrint = frmRegCOP.ListView1.Items(pageCount * (linesPerPage + 1) + printLine).Text
+            ' The first row of a page (index pageCount * 31) is drawn outside the loop at ypos 125.
+            ' The loop then fills rows 1 to 30, so each page holds 31 items.
+            strPrint = frmRegCOP.ListView1.Items(pageCount * (linesPerPage + 1)).Text
             e.Graphics.DrawString(strPrint, fontTable, Brushes.Black, printRectF, sf)
 
             ' Draw the second cell
             printRectF = New RectangleF(xSetup + 50, ypos, 80, 30)
-            strPrint = frmRegCOP.ListView1.Items(pageCount * (linesPerPage + 1) + printLine).SubItems(1).Text
+            strPrint = frmRegCOP.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(1).Text
             e.Graphics.DrawString(strPrint, fontTable, Brushes.Black, printRectF, sf)
 
             ' Draw the third cell
             printRectF = New RectangleF(xSetup + 130, ypos, 130, 30)
-            strPrint = frmRegCOP.ListView1.Items(pageCount * (linesPerPage + 1) + printLine).SubItems(2).Text
+            strPrint = frmRegCOP.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(2).Text
             e.Graphics.DrawString(strPrint, fontTable, Brushes.Black, printRectF, sf)
 
             ' Draw the fourth cell
+            sf.Dispose()
             sf = New StringFormat(StringFormatFlags.NoClip)
+            ' The description column is left-aligned. sf stays Near for the fifth and sixth cells as
+            ' well.
             sf.Alignment = StringAlignment.Near
             printRectF = New RectangleF(xSetup + 260, ypos, 250, 30)
-            strPrint = frmRegCOP.ListView1.Items(pageCount * (linesPerPage + 1) + printLine).SubItems(3).Text
+            strPrint = frmRegCOP.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(3).Text
             e.Graphics.DrawString(strPrint, fontTable, Brushes.Black, printRectF, sf)
 
             ' Draw the fifth cell
             printRectF = New RectangleF(xSetup + 510, ypos, 120, 30)
-            strPrint = frmRegCOP.ListView1.Items(pageCount * (linesPerPage + 1) + printLine).SubItems(4).Text
+            strPrint = frmRegCOP.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(4).Text
             e.Graphics.DrawString(strPrint, fontTable, Brushes.Black, printRectF, sf)
 
             ' Draw the sixth cell
             printRectF = New RectangleF(xSetup + 630, ypos, 120, 30)
-            strPrint = frmRegCOP.ListView1.Items(pageCount * (linesPerPage + 1) + printLine).SubItems(5).Text
+            strPrint = frmRegCOP.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(5).Text
             e.Graphics.DrawString(strPrint, fontTable, Brushes.Black, printRectF, sf)
 
-            ' Draw the alignment
+
+            'Printing Body
+            'define and display the alignment
+            sf.Dispose()
             sf = New StringFormat(StringFormatFlags.NoClip)
-            ' The next row's first three cells need centred text again.
+            ' Restore centred alignment, because the body rows start with centred cells.
             sf.Alignment = StringAlignment.Center
 
-            printLine = printLine + 1
+            While printLine <= linesPerPage
 
-        End While
+                ' The next index, pageCount * 31 + printLine, would be one past the last item, so the
+                ' run ends here. For example, 40 items on page 1 stop at printLine 9 (31 + 9 = 40).
+                If pageCount * (linesPerPage + 1) + printLine = frmRegCOP.ListView1.Items.Count Then
+                    ' No more items to print
+                    pageCount = 0
+                    pageTotal = 0
+                    printLine = 1
+                    e.HasMorePages = False
+                    Exit Sub
+                End If
 
-        pageCount = pageCount + 1
 
-        ' Printing stops after ToPage and previewing stops after pageTotal. pageCount now counts
-        ' finished pages, so ToPage 3 stops once page index 2 is done.
-        If bStartPrinting Then
-            If pageCount < PrintDocument1.PrinterSettings.ToPage Then
-                e.HasMorePages = True
+                ' Body rows sit 30 units apart below the first row. printLine 1 gives ypos 155.
+                ypos = CInt(ySetup + printLine * 30 + 90)
+
+                ' Draw the first cell
+                printRectF = New RectangleF(xSetup, ypos, 50, 30)
+                strPrint = frmRegCOP.ListView1.Items(pageCount * (linesPerPage + 1) + printLine).Text
+                e.Graphics.DrawString(strPrint, fontTable, Brushes.Black, printRectF, sf)
+
+                ' Draw the second cell
+                printRectF = New RectangleF(xSetup + 50, ypos, 80, 30)
+                strPrint = frmRegCOP.ListView1.Items(pageCount * (linesPerPage + 1) + printLine).SubItems(1).Text
+                e.Graphics.DrawString(strPrint, fontTable, Brushes.Black, printRectF, sf)
+
+                ' Draw the third cell
+                printRectF = New RectangleF(xSetup + 130, ypos, 130, 30)
+                strPrint = frmRegCOP.ListView1.Items(pageCount * (linesPerPage + 1) + printLine).SubItems(2).Text
+                e.Graphics.DrawString(strPrint, fontTable, Brushes.Black, printRectF, sf)
+
+                ' Draw the fourth cell
+                sf.Dispose()
+                sf = New StringFormat(StringFormatFlags.NoClip)
+                sf.Alignment = StringAlignment.Near
+                printRectF = New RectangleF(xSetup + 260, ypos, 250, 30)
+                strPrint = frmRegCOP.ListView1.Items(pageCount * (linesPerPage + 1) + printLine).SubItems(3).Text
+                e.Graphics.DrawString(strPrint, fontTable, Brushes.Black, printRectF, sf)
+
+                ' Draw the fifth cell
+                printRectF = New RectangleF(xSetup + 510, ypos, 120, 30)
+                strPrint = frmRegCOP.ListView1.Items(pageCount * (linesPerPage + 1) + printLine).SubItems(4).Text
+                e.Graphics.DrawString(strPrint, fontTable, Brushes.Black, printRectF, sf)
+
+                ' Draw the sixth cell
+                printRectF = New RectangleF(xSetup + 630, ypos, 120, 30)
+                strPrint = frmRegCOP.ListView1.Items(pageCount * (linesPerPage + 1) + printLine).SubItems(5).Text
+                e.Graphics.DrawString(strPrint, fontTable, Brushes.Black, printRectF, sf)
+
+                ' Draw the alignment
+                sf.Dispose()
+                sf = New StringFormat(StringFormatFlags.NoClip)
+                ' The next row's first three cells need centred text again.
+                sf.Alignment = StringAlignment.Center
+
+                printLine = printLine + 1
+
+            End While
+
+            pageCount = pageCount + 1
+
+            ' Printing stops after ToPage and previewing stops after pageTotal. pageCount now counts
+            ' finished pages, so ToPage 3 stops once page index 2 is done.
+            If bStartPrinting Then
+                If pageCount < PrintDocument1.PrinterSettings.ToPage Then
+                    e.HasMorePages = True
+                Else
+                    pageCount = 0
+                    pageTotal = 0
+                    printLine = 1
+                    ' Clearing the flag means later preview renders fall back to the pageTotal limit.
+                    bStartPrinting = False
+                    e.HasMorePages = False
+
+                End If
             Else
-                pageCount = 0
-                pageTotal = 0
-                printLine = 1
-                ' Clearing the flag means later preview renders fall back to the pageTotal limit.
-                bStartPrinting = False
-                e.HasMorePages = False
-
+                If pageCount < pageTotal Then
+                    e.HasMorePages = True
+                Else
+                    pageCount = 0
+                    pageTotal = 0
+                    printLine = 1
+                    e.HasMorePages = False
+                End If
             End If
-        Else
-            If pageCount < pageTotal Then
-                e.HasMorePages = True
-            Else
-                pageCount = 0
-                pageTotal = 0
-                printLine = 1
-                e.HasMorePages = False
-            End If
-        End If
+        Finally
+            fontHead.Dispose()
+            fontHead1.Dispose()
+            fontHead2.Dispose()
+            fontTable.Dispose()
+            sf.Dispose()
+        End Try
 
     End Sub
 

@@ -166,175 +166,125 @@ Public Class frmRegComTip
         'Talon mare
         Dim myRectangleF As New RectangleF(leftMargin, topMargin, 275, 60)
         Dim format As New StringFormat(StringFormatFlags.NoClip)
+        Try
+            ' The settings are read again on every page, so a changed form code appears on the next
+            ' render.
+            Dim currentSettings = New AppSettings(AppSettings.Config.PrivateFile)
 
-        ' The settings are read again on every page, so a changed form code appears on the next
-        ' render.
-        Dim currentSettings = New AppSettings(AppSettings.Config.PrivateFile)
+            format.Alignment = StringAlignment.Center
+            format.HotkeyPrefix = Drawing.Text.HotkeyPrefix.None
 
-        format.Alignment = StringAlignment.Center
-        format.HotkeyPrefix = Drawing.Text.HotkeyPrefix.None
+            'Denumirea organizatiei
+            e.Graphics.DrawString(GeneralProc.sDenumireaOrganizatiei, printFontBold11, Brushes.Black, myRectangleF, format)
+            e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(myRectangleF))
 
-        'Denumirea organizatiei
-        e.Graphics.DrawString(GeneralProc.sDenumireaOrganizatiei, printFontBold11, Brushes.Black, myRectangleF, format)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(myRectangleF))
+            'Subtalon FS
+            myRectangleF = New RectangleF(leftMargin + 275, topMargin, 275, 60)
+            e.Graphics.FillRectangle(Brushes.LightGray, Rectangle.Truncate(myRectangleF))
+            e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(myRectangleF))
 
-        'Subtalon FS
-        myRectangleF = New RectangleF(leftMargin + 275, topMargin, 275, 60)
-        e.Graphics.FillRectangle(Brushes.LightGray, Rectangle.Truncate(myRectangleF))
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(myRectangleF))
-
-        'Scriere FS
-        myRectangleF = New RectangleF(leftMargin + 275, topMargin + 8, 275, 60)
-        e.Graphics.DrawString("REGISTRU COMENZI DE LA CLIENTI", printFontBold14, Brushes.Black, myRectangleF, format)
-
-
-        'Subtalon Pagina
-        myRectangleF = New RectangleF(leftMargin + 550, topMargin, 200, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(myRectangleF))
-
-        'Pagina din
-        myRectangleF = New RectangleF(leftMargin + 550, topMargin + 8, 200, 22)
-        ' pageCount is zero-based, hence the + 1. pageTotal is the recount made at the start of
-        ' this run.
-        e.Graphics.DrawString("Pagina " & pageCount + 1 & " din " & pageTotal, printFont, Brushes.Black, myRectangleF, format)
-
-        'Subtalon Cod Formular
-        myRectangleF = New RectangleF(leftMargin + 550, topMargin + 30, 200, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(myRectangleF))
-
-        'Cod Formular
-        myRectangleF = New RectangleF(leftMargin + 550, topMargin + 38, 200, 22)
-        ' An empty setting falls back to the built-in form code.
-        If currentSettings.GetSetting("CFRegComDLC") = "" Then
-            e.Graphics.DrawString("Formular Cod: F-7.2-02/1.1", printFont, Brushes.Black, myRectangleF, format)
-        Else
-            e.Graphics.DrawString("Formular Cod: " & currentSettings.GetSetting("CFRegComDLC"), printFont, Brushes.Black, myRectangleF, format)
-        End If
+            'Scriere FS
+            myRectangleF = New RectangleF(leftMargin + 275, topMargin + 8, 275, 60)
+            e.Graphics.DrawString("REGISTRU COMENZI DE LA CLIENTI", printFontBold14, Brushes.Black, myRectangleF, format)
 
 
-        'Detalii client mare
-        myRectangleF = New RectangleF(leftMargin, topMargin + 60, 750, 30)
-        e.Graphics.FillRectangle(Brushes.LightGray, Rectangle.Truncate(myRectangleF))
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(myRectangleF))
+            'Subtalon Pagina
+            myRectangleF = New RectangleF(leftMargin + 550, topMargin, 200, 30)
+            e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(myRectangleF))
 
-        'Detalii client - dreptunghi mic nr crt
-        myRectangleF = New RectangleF(leftMargin, topMargin + 60, 50, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(myRectangleF))
-        e.Graphics.DrawString("Nr. crt.", printFont, Brushes.Black, myRectangleF, format)
+            'Pagina din
+            myRectangleF = New RectangleF(leftMargin + 550, topMargin + 8, 200, 22)
+            ' pageCount is zero-based, hence the + 1. pageTotal is the recount made at the start of
+            ' this run.
+            e.Graphics.DrawString("Pagina " & pageCount + 1 & " din " & pageTotal, printFont, Brushes.Black, myRectangleF, format)
 
-        'Detalii client - dreptunghi mic data
-        myRectangleF = New RectangleF(leftMargin + 50, topMargin + 60, 80, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(myRectangleF))
-        e.Graphics.DrawString("Data", printFont, Brushes.Black, myRectangleF, format)
+            'Subtalon Cod Formular
+            myRectangleF = New RectangleF(leftMargin + 550, topMargin + 30, 200, 30)
+            e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(myRectangleF))
 
-        'Detalii client - dreptunghi mic nr. comanda
-        myRectangleF = New RectangleF(leftMargin + 130, topMargin + 60, 120, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(myRectangleF))
-        e.Graphics.DrawString("Nr. / data comandã", printFont, Brushes.Black, myRectangleF, format)
+            'Cod Formular
+            myRectangleF = New RectangleF(leftMargin + 550, topMargin + 38, 200, 22)
+            ' An empty setting falls back to the built-in form code.
+            If currentSettings.GetSetting("CFRegComDLC") = "" Then
+                e.Graphics.DrawString("Formular Cod: F-7.2-02/1.1", printFont, Brushes.Black, myRectangleF, format)
+            Else
+                e.Graphics.DrawString("Formular Cod: " & currentSettings.GetSetting("CFRegComDLC"), printFont, Brushes.Black, myRectangleF, format)
+            End If
 
-        'Detalii client - dreptunghi mic client
-        myRectangleF = New RectangleF(leftMargin + 250, topMargin + 60, 180, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(myRectangleF))
-        e.Graphics.DrawString("Client", printFont, Brushes.Black, myRectangleF, format)
 
-        'Detalii client - dreptunghi mic descriere comanda
-        myRectangleF = New RectangleF(leftMargin + 430, topMargin + 60, 200, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(myRectangleF))
-        e.Graphics.DrawString("Descriere comandã", printFont, Brushes.Black, myRectangleF, format)
-
-        'Detalii client - dreptunghi mic observatii
-        myRectangleF = New RectangleF(leftMargin + 630, topMargin + 60, 120, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(myRectangleF))
-        e.Graphics.DrawString("Observatii", printFont, Brushes.Black, myRectangleF, format)
-
-        ' The loop runs from 0 to linesPerPage inclusive, so it draws 31 row boxes, one for each
-        ' item on a page. Rows start 90 below topMargin, under the 60-high title band and the
-        ' 30-high column header. The last row ends at 35 + 90 + 31 * 30 = 1055.
-        For j As Integer = 0 To linesPerPage
-            Dim lineindex As Integer = CInt(topMargin + j * 30 + 90)
-
-            myRectangleF = New RectangleF(leftMargin, lineindex, 750, 30)
+            'Detalii client mare
+            myRectangleF = New RectangleF(leftMargin, topMargin + 60, 750, 30)
+            e.Graphics.FillRectangle(Brushes.LightGray, Rectangle.Truncate(myRectangleF))
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(myRectangleF))
 
             'Detalii client - dreptunghi mic nr crt
-            myRectangleF = New RectangleF(leftMargin, lineindex, 50, 30)
+            myRectangleF = New RectangleF(leftMargin, topMargin + 60, 50, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(myRectangleF))
+            e.Graphics.DrawString("Nr. crt.", printFont, Brushes.Black, myRectangleF, format)
 
             'Detalii client - dreptunghi mic data
-            myRectangleF = New RectangleF(leftMargin + 50, lineindex, 80, 30)
+            myRectangleF = New RectangleF(leftMargin + 50, topMargin + 60, 80, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(myRectangleF))
+            e.Graphics.DrawString("Data", printFont, Brushes.Black, myRectangleF, format)
 
             'Detalii client - dreptunghi mic nr. comanda
-            myRectangleF = New RectangleF(leftMargin + 130, lineindex, 120, 30)
+            myRectangleF = New RectangleF(leftMargin + 130, topMargin + 60, 120, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(myRectangleF))
+            e.Graphics.DrawString("Nr. / data comandã", printFont, Brushes.Black, myRectangleF, format)
 
             'Detalii client - dreptunghi mic client
-            myRectangleF = New RectangleF(leftMargin + 250, lineindex, 180, 30)
+            myRectangleF = New RectangleF(leftMargin + 250, topMargin + 60, 180, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(myRectangleF))
+            e.Graphics.DrawString("Client", printFont, Brushes.Black, myRectangleF, format)
 
             'Detalii client - dreptunghi mic descriere comanda
-            myRectangleF = New RectangleF(leftMargin + 430, lineindex, 200, 30)
+            myRectangleF = New RectangleF(leftMargin + 430, topMargin + 60, 200, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(myRectangleF))
+            e.Graphics.DrawString("Descriere comandã", printFont, Brushes.Black, myRectangleF, format)
 
             'Detalii client - dreptunghi mic observatii
-            myRectangleF = New RectangleF(leftMargin + 630, lineindex, 120, 30)
+            myRectangleF = New RectangleF(leftMargin + 630, topMargin + 60, 120, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(myRectangleF))
+            e.Graphics.DrawString("Observatii", printFont, Brushes.Black, myRectangleF, format)
 
-        Next j
+            ' The loop runs from 0 to linesPerPage inclusive, so it draws 31 row boxes, one for each
+            ' item on a page. Rows start 90 below topMargin, under the 60-high title band and the
+            ' 30-high column header. The last row ends at 35 + 90 + 31 * 30 = 1055.
+            For j As Integer = 0 To linesPerPage
+                Dim lineindex As Integer = CInt(topMargin + j * 30 + 90)
 
+                myRectangleF = New RectangleF(leftMargin, lineindex, 750, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(myRectangleF))
 
-        'Verificare pagina curenta
-        If pageCount * (linesPerPage + 1) + i = frmRegCom.ListView1.Items.Count + 1 Then
-            pageCount = 0
-            pageTotal = 0
+                'Detalii client - dreptunghi mic nr crt
+                myRectangleF = New RectangleF(leftMargin, lineindex, 50, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(myRectangleF))
 
-            i = 1
+                'Detalii client - dreptunghi mic data
+                myRectangleF = New RectangleF(leftMargin + 50, lineindex, 80, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(myRectangleF))
 
-            e.HasMorePages = False
-            Exit Sub
-        End If
+                'Detalii client - dreptunghi mic nr. comanda
+                myRectangleF = New RectangleF(leftMargin + 130, lineindex, 120, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(myRectangleF))
 
-        Dim lineindexCurrent As Integer = CInt(topMargin + 90)
+                'Detalii client - dreptunghi mic client
+                myRectangleF = New RectangleF(leftMargin + 250, lineindex, 180, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(myRectangleF))
 
-        myRectangleF = New RectangleF(leftMargin, lineindexCurrent, 50, 30)
-        ' Each page starts at item pageCount * (linesPerPage + 1), so one page holds 31 items:
-        ' this first row plus rows i = 1 to 30. For example, page index 2 starts at item 62.
-        strCurrent = frmRegCom.ListView1.Items(pageCount * (linesPerPage + 1)).Text
-        e.Graphics.DrawString(strCurrent, printFont9, Brushes.Black, myRectangleF, format)             'nr crt
+                'Detalii client - dreptunghi mic descriere comanda
+                myRectangleF = New RectangleF(leftMargin + 430, lineindex, 200, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(myRectangleF))
 
-        myRectangleF = New RectangleF(leftMargin + 50, lineindexCurrent, 80, 30)
-        strCurrent = frmRegCom.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(1).Text
-        e.Graphics.DrawString(strCurrent, printFont9, Brushes.Black, myRectangleF, format)              'data
+                'Detalii client - dreptunghi mic observatii
+                myRectangleF = New RectangleF(leftMargin + 630, lineindex, 120, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(myRectangleF))
 
-        myRectangleF = New RectangleF(leftMargin + 130, lineindexCurrent, 120, 30)
-        strCurrent = frmRegCom.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(2).Text
-        e.Graphics.DrawString(strCurrent, printFont9, Brushes.Black, myRectangleF, format)              'nr/data comanda
+            Next j
 
-        ' The first three columns are centred. Client, description and remarks are left-aligned.
-        format = New StringFormat(StringFormatFlags.NoClip)
-        format.Alignment = StringAlignment.Near
-
-        myRectangleF = New RectangleF(leftMargin + 250, lineindexCurrent, 180, 30)
-        strCurrent = frmRegCom.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(3).Text
-        e.Graphics.DrawString(strCurrent, printFont9, Brushes.Black, myRectangleF, format)               'client
-
-        myRectangleF = New RectangleF(leftMargin + 430, lineindexCurrent, 200, 30)
-        strCurrent = frmRegCom.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(4).Text
-        e.Graphics.DrawString(strCurrent, printFont9, Brushes.Black, myRectangleF, format)                'descriere comanda
-
-        myRectangleF = New RectangleF(leftMargin + 630, lineindexCurrent, 120, 30)
-        strCurrent = frmRegCom.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(5).Text
-        e.Graphics.DrawString(strCurrent, printFont9, Brushes.Black, myRectangleF, format)                'observatii
-
-
-        format = New StringFormat(StringFormatFlags.NoClip)
-        format.Alignment = StringAlignment.Center
-
-
-        For i = 1 To linesPerPage
 
             'Verificare pagina curenta
-            If pageCount * (linesPerPage + 1) + i = frmRegCom.ListView1.Items.Count Then
+            If pageCount * (linesPerPage + 1) + i = frmRegCom.ListView1.Items.Count + 1 Then
                 pageCount = 0
                 pageTotal = 0
 
@@ -342,74 +292,135 @@ Public Class frmRegComTip
 
                 e.HasMorePages = False
                 Exit Sub
-
             End If
 
-            Dim lineindex As Integer = CInt(topMargin + i * 30 + 90)
+            Dim lineindexCurrent As Integer = CInt(topMargin + 90)
 
-            myRectangleF = New RectangleF(leftMargin, lineindex, 50, 30)
-            strCurrent = frmRegCom.ListView1.Items(pageCount * (linesPerPage + 1) + i).Text
-            e.Graphics.DrawString(strCurrent, printFont9, Brushes.Black, myRectangleF, format)
+            myRectangleF = New RectangleF(leftMargin, lineindexCurrent, 50, 30)
+            ' Each page starts at item pageCount * (linesPerPage + 1), so one page holds 31 items:
+            ' this first row plus rows i = 1 to 30. For example, page index 2 starts at item 62.
+            strCurrent = frmRegCom.ListView1.Items(pageCount * (linesPerPage + 1)).Text
+            e.Graphics.DrawString(strCurrent, printFont9, Brushes.Black, myRectangleF, format)             'nr crt
 
-            myRectangleF = New RectangleF(leftMargin + 50, lineindex, 80, 30)
-            strCurrent = frmRegCom.ListView1.Items(pageCount * (linesPerPage + 1) + i).SubItems(1).Text
-            e.Graphics.DrawString(strCurrent, printFont9, Brushes.Black, myRectangleF, format)
+            myRectangleF = New RectangleF(leftMargin + 50, lineindexCurrent, 80, 30)
+            strCurrent = frmRegCom.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(1).Text
+            e.Graphics.DrawString(strCurrent, printFont9, Brushes.Black, myRectangleF, format)              'data
 
-            myRectangleF = New RectangleF(leftMargin + 130, lineindex, 120, 30)
-            strCurrent = frmRegCom.ListView1.Items(pageCount * (linesPerPage + 1) + i).SubItems(2).Text
-            e.Graphics.DrawString(strCurrent, printFont9, Brushes.Black, myRectangleF, format)
+            myRectangleF = New RectangleF(leftMargin + 130, lineindexCurrent, 120, 30)
+            strCurrent = frmRegCom.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(2).Text
+            e.Graphics.DrawString(strCurrent, printFont9, Brushes.Black, myRectangleF, format)              'nr/data comanda
 
+            ' The first three columns are centred. Client, description and remarks are left-aligned.
+            format.Dispose()
             format = New StringFormat(StringFormatFlags.NoClip)
             format.Alignment = StringAlignment.Near
 
-            myRectangleF = New RectangleF(leftMargin + 250, lineindex, 180, 30)
-            strCurrent = frmRegCom.ListView1.Items(pageCount * (linesPerPage + 1) + i).SubItems(3).Text
-            e.Graphics.DrawString(strCurrent, printFont9, Brushes.Black, myRectangleF, format)
+            myRectangleF = New RectangleF(leftMargin + 250, lineindexCurrent, 180, 30)
+            strCurrent = frmRegCom.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(3).Text
+            e.Graphics.DrawString(strCurrent, printFont9, Brushes.Black, myRectangleF, format)               'client
 
-            myRectangleF = New RectangleF(leftMargin + 430, lineindex, 200, 30)
-            strCurrent = frmRegCom.ListView1.Items(pageCount * (linesPerPage + 1) + i).SubItems(4).Text
-            e.Graphics.DrawString(strCurrent, printFont9, Brushes.Black, myRectangleF, format)
+            myRectangleF = New RectangleF(leftMargin + 430, lineindexCurrent, 200, 30)
+            strCurrent = frmRegCom.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(4).Text
+            e.Graphics.DrawString(strCurrent, printFont9, Brushes.Black, myRectangleF, format)                'descriere comanda
 
-            myRectangleF = New RectangleF(leftMargin + 630, lineindex, 120, 30)
-            strCurrent = frmRegCom.ListView1.Items(pageCount * (linesPerPage + 1) + i).SubItems(5).Text
-            e.Graphics.DrawString(strCurrent, printFont9, Brushes.Black, myRectangleF, format)
+            myRectangleF = New RectangleF(leftMargin + 630, lineindexCurrent, 120, 30)
+            strCurrent = frmRegCom.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(5).Text
+            e.Graphics.DrawString(strCurrent, printFont9, Brushes.Black, myRectangleF, format)                'observatii
 
-            ' Centring is restored because the next row's first three cells use format as it
-            ' stands.
+
+            format.Dispose()
             format = New StringFormat(StringFormatFlags.NoClip)
             format.Alignment = StringAlignment.Center
 
-        Next i
 
-        pageCount = pageCount + 1
+            For i = 1 To linesPerPage
 
-        If bStartPrinting = True Then
-            ' ToPage is 1-based, and pageCount is now the zero-based index of the next page. For
-            ' pages 2 to 3, BeginPrint sets pageCount to 1. After two pages it is 3, and printing
-            ' stops.
-            If pageCount < PrintDocument1.PrinterSettings.ToPage Then
-                e.HasMorePages = True
+                'Verificare pagina curenta
+                If pageCount * (linesPerPage + 1) + i = frmRegCom.ListView1.Items.Count Then
+                    pageCount = 0
+                    pageTotal = 0
+
+                    i = 1
+
+                    e.HasMorePages = False
+                    Exit Sub
+
+                End If
+
+                Dim lineindex As Integer = CInt(topMargin + i * 30 + 90)
+
+                myRectangleF = New RectangleF(leftMargin, lineindex, 50, 30)
+                strCurrent = frmRegCom.ListView1.Items(pageCount * (linesPerPage + 1) + i).Text
+                e.Graphics.DrawString(strCurrent, printFont9, Brushes.Black, myRectangleF, format)
+
+                myRectangleF = New RectangleF(leftMargin + 50, lineindex, 80, 30)
+                strCurrent = frmRegCom.ListView1.Items(pageCount * (linesPerPage + 1) + i).SubItems(1).Text
+                e.Graphics.DrawString(strCurrent, printFont9, Brushes.Black, myRectangleF, format)
+
+                myRectangleF = New RectangleF(leftMargin + 130, lineindex, 120, 30)
+                strCurrent = frmRegCom.ListView1.Items(pageCount * (linesPerPage + 1) + i).SubItems(2).Text
+                e.Graphics.DrawString(strCurrent, printFont9, Brushes.Black, myRectangleF, format)
+
+                format.Dispose()
+                format = New StringFormat(StringFormatFlags.NoClip)
+                format.Alignment = StringAlignment.Near
+
+                myRectangleF = New RectangleF(leftMargin + 250, lineindex, 180, 30)
+                strCurrent = frmRegCom.ListView1.Items(pageCount * (linesPerPage + 1) + i).SubItems(3).Text
+                e.Graphics.DrawString(strCurrent, printFont9, Brushes.Black, myRectangleF, format)
+
+                myRectangleF = New RectangleF(leftMargin + 430, lineindex, 200, 30)
+                strCurrent = frmRegCom.ListView1.Items(pageCount * (linesPerPage + 1) + i).SubItems(4).Text
+                e.Graphics.DrawString(strCurrent, printFont9, Brushes.Black, myRectangleF, format)
+
+                myRectangleF = New RectangleF(leftMargin + 630, lineindex, 120, 30)
+                strCurrent = frmRegCom.ListView1.Items(pageCount * (linesPerPage + 1) + i).SubItems(5).Text
+                e.Graphics.DrawString(strCurrent, printFont9, Brushes.Black, myRectangleF, format)
+
+                ' Centring is restored because the next row's first three cells use format as it
+                ' stands.
+                format.Dispose()
+                format = New StringFormat(StringFormatFlags.NoClip)
+                format.Alignment = StringAlignment.Center
+
+            Next i
+
+            pageCount = pageCount + 1
+
+            If bStartPrinting = True Then
+                ' ToPage is 1-based, and pageCount is now the zero-based index of the next page. For
+                ' pages 2 to 3, BeginPrint sets pageCount to 1. After two pages it is 3, and printing
+                ' stops.
+                If pageCount < PrintDocument1.PrinterSettings.ToPage Then
+                    e.HasMorePages = True
+                Else
+                    pageCount = 0
+                    pageTotal = 0
+                    i = 1
+                    ' Clearing the flag makes the next preview render ignore the print range.
+                    bStartPrinting = False
+                    e.HasMorePages = False
+                End If
             Else
-                pageCount = 0
-                pageTotal = 0
-                i = 1
-                ' Clearing the flag makes the next preview render ignore the print range.
-                bStartPrinting = False
-                e.HasMorePages = False
-            End If
-        Else
-            If pageCount < pageTotal Then
-                e.HasMorePages = True
-            Else
-                ' Resetting to 0 makes the next render start again from the first page and recount
-                ' pages.
-                pageCount = 0
-                pageTotal = 0
-                i = 1
-                e.HasMorePages = False
-            End If
+                If pageCount < pageTotal Then
+                    e.HasMorePages = True
+                Else
+                    ' Resetting to 0 makes the next render start again from the first page and recount
+                    ' pages.
+                    pageCount = 0
+                    pageTotal = 0
+                    i = 1
+                    e.HasMorePages = False
+                End If
 
-        End If
+            End If
+        Finally
+            printFontBold14.Dispose()
+            printFontBold11.Dispose()
+            printFont.Dispose()
+            printFont9.Dispose()
+            format.Dispose()
+        End Try
 
     End Sub
 End Class

@@ -125,202 +125,214 @@ Public Class frmRegConTip
         rectSquareTitlePage = New RectangleF(nLeftMargin, nTopMargin, 275, 60)
         ' NoClip lets long text spill past its cell instead of being cut off.
         strFormat = New StringFormat(StringFormatFlags.NoClip)
-        sConfigKey = New AppSettings(AppSettings.Config.PrivateFile)
+        Try
+            sConfigKey = New AppSettings(AppSettings.Config.PrivateFile)
 
-        strFormat.Alignment = StringAlignment.Center
-        strFormat.HotkeyPrefix = Drawing.Text.HotkeyPrefix.None
-        e.Graphics.DrawString(sDenumireaOrganizatiei, fontSubTitle, Brushes.Black, rectSquareTitlePage, strFormat)
-        ' DrawRectangle takes a Rectangle rather than a RectangleF here, so the float cell is
-        ' truncated to whole units.
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquareTitlePage))
+            strFormat.Alignment = StringAlignment.Center
+            strFormat.HotkeyPrefix = Drawing.Text.HotkeyPrefix.None
+            e.Graphics.DrawString(sDenumireaOrganizatiei, fontSubTitle, Brushes.Black, rectSquareTitlePage, strFormat)
+            ' DrawRectangle takes a Rectangle rather than a RectangleF here, so the float cell is
+            ' truncated to whole units.
+            e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquareTitlePage))
 
-        rectSquareSubTitlePage = New RectangleF(nLeftMargin + 275, nTopMargin, 275, 60)
-        ' The gray fill is painted before the border and the title, so it does not cover them.
-        e.Graphics.FillRectangle(Brushes.LightGray, Rectangle.Truncate(rectSquareSubTitlePage))
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquareSubTitlePage))
+            rectSquareSubTitlePage = New RectangleF(nLeftMargin + 275, nTopMargin, 275, 60)
+            ' The gray fill is painted before the border and the title, so it does not cover them.
+            e.Graphics.FillRectangle(Brushes.LightGray, Rectangle.Truncate(rectSquareSubTitlePage))
+            e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquareSubTitlePage))
 
-        rectSquareSubTitlePage = New RectangleF(nLeftMargin + 275, nTopMargin + 20, 275, 40)
-        e.Graphics.DrawString("REGISTRU CONTRACTE", fontTitle, Brushes.Black, rectSquareSubTitlePage, strFormat)
-        ' Cod document
-        rectSquareTitlePage = New RectangleF(nLeftMargin + 550, nTopMargin, 200, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquareTitlePage))
-        rectSquareTitlePage = New RectangleF(nLeftMargin + 550, nTopMargin + 8, 200, 22)
-        ' The page number is shown one-based against the computed total.
-        e.Graphics.DrawString("Pagina " & (pageCount + 1) & " din " & pageTotal, fontText, Brushes.Black, rectSquareTitlePage, strFormat)
+            rectSquareSubTitlePage = New RectangleF(nLeftMargin + 275, nTopMargin + 20, 275, 40)
+            e.Graphics.DrawString("REGISTRU CONTRACTE", fontTitle, Brushes.Black, rectSquareSubTitlePage, strFormat)
+            ' Cod document
+            rectSquareTitlePage = New RectangleF(nLeftMargin + 550, nTopMargin, 200, 30)
+            e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquareTitlePage))
+            rectSquareTitlePage = New RectangleF(nLeftMargin + 550, nTopMargin + 8, 200, 22)
+            ' The page number is shown one-based against the computed total.
+            e.Graphics.DrawString("Pagina " & (pageCount + 1) & " din " & pageTotal, fontText, Brushes.Black, rectSquareTitlePage, strFormat)
 
-        rectSquareTitlePage = New RectangleF(nLeftMargin + 550, nTopMargin + 30, 200, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquareTitlePage))
-        rectSquareTitlePage = New RectangleF(nLeftMargin + 550, nTopMargin + 38, 200, 22)
-        ' An empty CFRegCon setting prints the built-in form code instead.
-        If sConfigKey.GetSetting("CFRegCon") = "" Then
-            e.Graphics.DrawString("Formular Cod: F-7.2-01/1.1", fontText, Brushes.Black, rectSquareTitlePage, strFormat)
-        Else
-            e.Graphics.DrawString("Formular Cod: " & sConfigKey.GetSetting("CFRegCon"), fontText, Brushes.Black, rectSquareTitlePage, strFormat)
-        End If
+            rectSquareTitlePage = New RectangleF(nLeftMargin + 550, nTopMargin + 30, 200, 30)
+            e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquareTitlePage))
+            rectSquareTitlePage = New RectangleF(nLeftMargin + 550, nTopMargin + 38, 200, 22)
+            ' An empty CFRegCon setting prints the built-in form code instead.
+            If sConfigKey.GetSetting("CFRegCon") = "" Then
+                e.Graphics.DrawString("Formular Cod: F-7.2-01/1.1", fontText, Brushes.Black, rectSquareTitlePage, strFormat)
+            Else
+                e.Graphics.DrawString("Formular Cod: " & sConfigKey.GetSetting("CFRegCon"), fontText, Brushes.Black, rectSquareTitlePage, strFormat)
+            End If
 
-        ' Anteturile
-        rectSquare = New RectangleF(nLeftMargin, nTopMargin + 60, 750, 30)
-        ' The header band is filled first. The cell borders and labels drawn next lie on top of
-        ' it.
-        e.Graphics.FillRectangle(Brushes.LightGray, Rectangle.Truncate(rectSquare))
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquare))
-        ' Column offsets are running sums of the widths 60, 80, 130, 130, 120, 120 and 110, which
-        ' total 750. These offsets must match the grid loop and the text cells below.
-        rectSquare = New RectangleF(nLeftMargin, nTopMargin + 60, 60, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquare))
-        e.Graphics.DrawString("Nr. contract", fontText, Brushes.Black, rectSquare, strFormat)
-        rectSquare = New RectangleF(nLeftMargin + 60, nTopMargin + 60, 80, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquare))
-        e.Graphics.DrawString("Data", fontText, Brushes.Black, rectSquare, strFormat)
-        rectSquare = New RectangleF(nLeftMargin + 140, nTopMargin + 60, 130, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquare))
-        e.Graphics.DrawString("Societate", fontText, Brushes.Black, rectSquare, strFormat)
-        rectSquare = New RectangleF(nLeftMargin + 270, nTopMargin + 60, 130, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquare))
-        e.Graphics.DrawString("Descriere contract", fontText, Brushes.Black, rectSquare, strFormat)
-        rectSquare = New RectangleF(nLeftMargin + 400, nTopMargin + 60, 120, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquare))
-        e.Graphics.DrawString("Faza de finalizare a contractului", fontText, Brushes.Black, rectSquare, strFormat)
-        rectSquare = New RectangleF(nLeftMargin + 520, nTopMargin + 60, 120, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquare))
-        e.Graphics.DrawString("Termene", fontText, Brushes.Black, rectSquare, strFormat)
-        rectSquare = New RectangleF(nLeftMargin + 640, nTopMargin + 60, 110, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquare))
-        e.Graphics.DrawString("Observatii", fontText, Brushes.Black, rectSquare, strFormat)
-
-        ' Liniile
-        For I = 0 To linesPerPage
-            nLine = nTopMargin + I * 30 + 90
-            rectSquare = New RectangleF(nLeftMargin, nLine, 750, 30)
+            ' Anteturile
+            rectSquare = New RectangleF(nLeftMargin, nTopMargin + 60, 750, 30)
+            ' The header band is filled first. The cell borders and labels drawn next lie on top of
+            ' it.
+            e.Graphics.FillRectangle(Brushes.LightGray, Rectangle.Truncate(rectSquare))
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquare))
-            rectSquare = New RectangleF(nLeftMargin, nLine, 60, 30)
+            ' Column offsets are running sums of the widths 60, 80, 130, 130, 120, 120 and 110, which
+            ' total 750. These offsets must match the grid loop and the text cells below.
+            rectSquare = New RectangleF(nLeftMargin, nTopMargin + 60, 60, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquare))
-            rectSquare = New RectangleF(nLeftMargin + 60, nLine, 80, 30)
+            e.Graphics.DrawString("Nr. contract", fontText, Brushes.Black, rectSquare, strFormat)
+            rectSquare = New RectangleF(nLeftMargin + 60, nTopMargin + 60, 80, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquare))
-            rectSquare = New RectangleF(nLeftMargin + 140, nLine, 130, 30)
+            e.Graphics.DrawString("Data", fontText, Brushes.Black, rectSquare, strFormat)
+            rectSquare = New RectangleF(nLeftMargin + 140, nTopMargin + 60, 130, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquare))
-            rectSquare = New RectangleF(nLeftMargin + 270, nLine, 130, 30)
+            e.Graphics.DrawString("Societate", fontText, Brushes.Black, rectSquare, strFormat)
+            rectSquare = New RectangleF(nLeftMargin + 270, nTopMargin + 60, 130, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquare))
-            rectSquare = New RectangleF(nLeftMargin + 400, nLine, 120, 30)
+            e.Graphics.DrawString("Descriere contract", fontText, Brushes.Black, rectSquare, strFormat)
+            rectSquare = New RectangleF(nLeftMargin + 400, nTopMargin + 60, 120, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquare))
-            rectSquare = New RectangleF(nLeftMargin + 520, nLine, 120, 30)
+            e.Graphics.DrawString("Faza de finalizare a contractului", fontText, Brushes.Black, rectSquare, strFormat)
+            rectSquare = New RectangleF(nLeftMargin + 520, nTopMargin + 60, 120, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquare))
-            rectSquare = New RectangleF(nLeftMargin + 640, nLine, 110, 30)
+            e.Graphics.DrawString("Termene", fontText, Brushes.Black, rectSquare, strFormat)
+            rectSquare = New RectangleF(nLeftMargin + 640, nTopMargin + 60, 110, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquare))
-        Next
+            e.Graphics.DrawString("Observatii", fontText, Brushes.Black, rectSquare, strFormat)
 
-        ' Each page shows linesPerPage + 1 rows, so page n starts at item n * 31. The test holds
-        ' when that first item index equals the item count, meaning no item is left for this page.
-        ' The state is then reset so the next preview or print run starts again from the first
-        ' page.
-        If (pageCount * (linesPerPage + 1) + nLineNr = frmRegCon.ListView1.Items.Count + 1) Then
-            pageCount = 0
-            pageTotal = 0
-            nLineNr = 1
-            e.HasMorePages = False
-            Exit Sub
-        End If
-        nLine = nTopMargin + 90
-        rectSquare = New RectangleF(nLeftMargin, nLine, 60, 30)
-        ' Row 0 of the page is drawn here, outside the loop. The loop below fills rows 1 to
-        ' linesPerPage. For example, pageCount 1 reads item 31 here and items 32 to 61 in the
-        ' loop.
-        sCurLine = frmRegCon.ListView1.Items(pageCount * (linesPerPage + 1)).Text
-        e.Graphics.DrawString(sCurLine, FontTextMic, Brushes.Black, rectSquare, strFormat)
-        rectSquare = New RectangleF(nLeftMargin + 60, nLine, 80, 30)
-        sCurLine = frmRegCon.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(1).Text
-        e.Graphics.DrawString(sCurLine, FontTextMic, Brushes.Black, rectSquare, strFormat)
-        ' The text columns from Societate onward are left-aligned. The format is set back to
-        ' Center afterwards, so the number and date of the next row stay centered.
-        strFormat = New StringFormat(StringFormatFlags.NoClip)
-        strFormat.Alignment = StringAlignment.Near
-        rectSquare = New RectangleF(nLeftMargin + 140, nLine, 130, 30)
-        sCurLine = frmRegCon.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(2).Text
-        e.Graphics.DrawString(sCurLine, FontTextMic, Brushes.Black, rectSquare, strFormat)
-        rectSquare = New RectangleF(nLeftMargin + 270, nLine, 130, 30)
-        sCurLine = frmRegCon.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(3).Text
-        e.Graphics.DrawString(sCurLine, FontTextMic, Brushes.Black, rectSquare, strFormat)
-        rectSquare = New RectangleF(nLeftMargin + 400, nLine, 120, 30)
-        sCurLine = frmRegCon.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(4).Text
-        e.Graphics.DrawString(sCurLine, FontTextMic, Brushes.Black, rectSquare, strFormat)
-        rectSquare = New RectangleF(nLeftMargin + 520, nLine, 120, 30)
-        sCurLine = frmRegCon.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(5).Text
-        e.Graphics.DrawString(sCurLine, FontTextMic, Brushes.Black, rectSquare, strFormat)
-        rectSquare = New RectangleF(nLeftMargin + 640, nLine, 110, 30)
-        sCurLine = frmRegCon.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(6).Text
-        e.Graphics.DrawString(sCurLine, FontTextMic, Brushes.Black, rectSquare, strFormat)
+            ' Liniile
+            For I = 0 To linesPerPage
+                nLine = nTopMargin + I * 30 + 90
+                rectSquare = New RectangleF(nLeftMargin, nLine, 750, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquare))
+                rectSquare = New RectangleF(nLeftMargin, nLine, 60, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquare))
+                rectSquare = New RectangleF(nLeftMargin + 60, nLine, 80, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquare))
+                rectSquare = New RectangleF(nLeftMargin + 140, nLine, 130, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquare))
+                rectSquare = New RectangleF(nLeftMargin + 270, nLine, 130, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquare))
+                rectSquare = New RectangleF(nLeftMargin + 400, nLine, 120, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquare))
+                rectSquare = New RectangleF(nLeftMargin + 520, nLine, 120, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquare))
+                rectSquare = New RectangleF(nLeftMargin + 640, nLine, 110, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectSquare))
+            Next
 
-        strFormat = New StringFormat(StringFormatFlags.NoClip)
-        strFormat.Alignment = StringAlignment.Center
-
-        While nLineNr <= linesPerPage
-            ' The index has reached the item count, so the last item is already drawn. The
-            ' counters are cleared so the next run recomputes pageTotal and starts at page 0.
-            If pageCount * (linesPerPage + 1) + nLineNr = frmRegCon.ListView1.Items.Count Then
+            ' Each page shows linesPerPage + 1 rows, so page n starts at item n * 31. The test holds
+            ' when that first item index equals the item count, meaning no item is left for this page.
+            ' The state is then reset so the next preview or print run starts again from the first
+            ' page.
+            If (pageCount * (linesPerPage + 1) + nLineNr = frmRegCon.ListView1.Items.Count + 1) Then
                 pageCount = 0
                 pageTotal = 0
                 nLineNr = 1
                 e.HasMorePages = False
                 Exit Sub
             End If
-
-            nLine = nTopMargin + nLineNr * 30 + 90
+            nLine = nTopMargin + 90
             rectSquare = New RectangleF(nLeftMargin, nLine, 60, 30)
-            sCurLine = frmRegCon.ListView1.Items(pageCount * (linesPerPage + 1) + nLineNr).Text
+            ' Row 0 of the page is drawn here, outside the loop. The loop below fills rows 1 to
+            ' linesPerPage. For example, pageCount 1 reads item 31 here and items 32 to 61 in the
+            ' loop.
+            sCurLine = frmRegCon.ListView1.Items(pageCount * (linesPerPage + 1)).Text
             e.Graphics.DrawString(sCurLine, FontTextMic, Brushes.Black, rectSquare, strFormat)
             rectSquare = New RectangleF(nLeftMargin + 60, nLine, 80, 30)
-            sCurLine = frmRegCon.ListView1.Items(pageCount * (linesPerPage + 1) + nLineNr).SubItems(1).Text
+            sCurLine = frmRegCon.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(1).Text
             e.Graphics.DrawString(sCurLine, FontTextMic, Brushes.Black, rectSquare, strFormat)
+            ' The text columns from Societate onward are left-aligned. The format is set back to
+            ' Center afterwards, so the number and date of the next row stay centered.
+            strFormat.Dispose()
             strFormat = New StringFormat(StringFormatFlags.NoClip)
             strFormat.Alignment = StringAlignment.Near
             rectSquare = New RectangleF(nLeftMargin + 140, nLine, 130, 30)
-            sCurLine = frmRegCon.ListView1.Items(pageCount * (linesPerPage + 1) + nLineNr).SubItems(2).Text
+            sCurLine = frmRegCon.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(2).Text
             e.Graphics.DrawString(sCurLine, FontTextMic, Brushes.Black, rectSquare, strFormat)
             rectSquare = New RectangleF(nLeftMargin + 270, nLine, 130, 30)
-            sCurLine = frmRegCon.ListView1.Items(pageCount * (linesPerPage + 1) + nLineNr).SubItems(3).Text
+            sCurLine = frmRegCon.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(3).Text
             e.Graphics.DrawString(sCurLine, FontTextMic, Brushes.Black, rectSquare, strFormat)
             rectSquare = New RectangleF(nLeftMargin + 400, nLine, 120, 30)
-            sCurLine = frmRegCon.ListView1.Items(pageCount * (linesPerPage + 1) + nLineNr).SubItems(4).Text
+            sCurLine = frmRegCon.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(4).Text
             e.Graphics.DrawString(sCurLine, FontTextMic, Brushes.Black, rectSquare, strFormat)
             rectSquare = New RectangleF(nLeftMargin + 520, nLine, 120, 30)
-            sCurLine = frmRegCon.ListView1.Items(pageCount * (linesPerPage + 1) + nLineNr).SubItems(5).Text
+            sCurLine = frmRegCon.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(5).Text
             e.Graphics.DrawString(sCurLine, FontTextMic, Brushes.Black, rectSquare, strFormat)
             rectSquare = New RectangleF(nLeftMargin + 640, nLine, 110, 30)
-            sCurLine = frmRegCon.ListView1.Items(pageCount * (linesPerPage + 1) + nLineNr).SubItems(6).Text
+            sCurLine = frmRegCon.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(6).Text
             e.Graphics.DrawString(sCurLine, FontTextMic, Brushes.Black, rectSquare, strFormat)
 
-            ' Centered alignment is restored for the first two columns of the next row.
+            strFormat.Dispose()
             strFormat = New StringFormat(StringFormatFlags.NoClip)
             strFormat.Alignment = StringAlignment.Center
-            nLineNr = nLineNr + 1
-        End While
 
-        pageCount = pageCount + 1
+            While nLineNr <= linesPerPage
+                ' The index has reached the item count, so the last item is already drawn. The
+                ' counters are cleared so the next run recomputes pageTotal and starts at page 0.
+                If pageCount * (linesPerPage + 1) + nLineNr = frmRegCon.ListView1.Items.Count Then
+                    pageCount = 0
+                    pageTotal = 0
+                    nLineNr = 1
+                    e.HasMorePages = False
+                    Exit Sub
+                End If
 
-        ' When printing, the stop point is the dialog's ToPage, not pageTotal. pageCount is the
-        ' zero-based index of the next page and ToPage is one-based. With From 2 To 3, BeginPrint
-        ' sets pageCount to 1, and printing stops once pageCount reaches 3.
-        If bStartPrinting = True Then
-            If pageCount < PrintDocument1.PrinterSettings.ToPage Then
-                e.HasMorePages = True
+                nLine = nTopMargin + nLineNr * 30 + 90
+                rectSquare = New RectangleF(nLeftMargin, nLine, 60, 30)
+                sCurLine = frmRegCon.ListView1.Items(pageCount * (linesPerPage + 1) + nLineNr).Text
+                e.Graphics.DrawString(sCurLine, FontTextMic, Brushes.Black, rectSquare, strFormat)
+                rectSquare = New RectangleF(nLeftMargin + 60, nLine, 80, 30)
+                sCurLine = frmRegCon.ListView1.Items(pageCount * (linesPerPage + 1) + nLineNr).SubItems(1).Text
+                e.Graphics.DrawString(sCurLine, FontTextMic, Brushes.Black, rectSquare, strFormat)
+                strFormat.Dispose()
+                strFormat = New StringFormat(StringFormatFlags.NoClip)
+                strFormat.Alignment = StringAlignment.Near
+                rectSquare = New RectangleF(nLeftMargin + 140, nLine, 130, 30)
+                sCurLine = frmRegCon.ListView1.Items(pageCount * (linesPerPage + 1) + nLineNr).SubItems(2).Text
+                e.Graphics.DrawString(sCurLine, FontTextMic, Brushes.Black, rectSquare, strFormat)
+                rectSquare = New RectangleF(nLeftMargin + 270, nLine, 130, 30)
+                sCurLine = frmRegCon.ListView1.Items(pageCount * (linesPerPage + 1) + nLineNr).SubItems(3).Text
+                e.Graphics.DrawString(sCurLine, FontTextMic, Brushes.Black, rectSquare, strFormat)
+                rectSquare = New RectangleF(nLeftMargin + 400, nLine, 120, 30)
+                sCurLine = frmRegCon.ListView1.Items(pageCount * (linesPerPage + 1) + nLineNr).SubItems(4).Text
+                e.Graphics.DrawString(sCurLine, FontTextMic, Brushes.Black, rectSquare, strFormat)
+                rectSquare = New RectangleF(nLeftMargin + 520, nLine, 120, 30)
+                sCurLine = frmRegCon.ListView1.Items(pageCount * (linesPerPage + 1) + nLineNr).SubItems(5).Text
+                e.Graphics.DrawString(sCurLine, FontTextMic, Brushes.Black, rectSquare, strFormat)
+                rectSquare = New RectangleF(nLeftMargin + 640, nLine, 110, 30)
+                sCurLine = frmRegCon.ListView1.Items(pageCount * (linesPerPage + 1) + nLineNr).SubItems(6).Text
+                e.Graphics.DrawString(sCurLine, FontTextMic, Brushes.Black, rectSquare, strFormat)
+
+                ' Centered alignment is restored for the first two columns of the next row.
+                strFormat.Dispose()
+                strFormat = New StringFormat(StringFormatFlags.NoClip)
+                strFormat.Alignment = StringAlignment.Center
+                nLineNr = nLineNr + 1
+            End While
+
+            pageCount = pageCount + 1
+
+            ' When printing, the stop point is the dialog's ToPage, not pageTotal. pageCount is the
+            ' zero-based index of the next page and ToPage is one-based. With From 2 To 3, BeginPrint
+            ' sets pageCount to 1, and printing stops once pageCount reaches 3.
+            If bStartPrinting = True Then
+                If pageCount < PrintDocument1.PrinterSettings.ToPage Then
+                    e.HasMorePages = True
+                Else
+                    pageCount = 0
+                    pageTotal = 0
+                    nLineNr = 1
+                    bStartPrinting = False
+                    e.HasMorePages = False
+                End If
             Else
-                pageCount = 0
-                pageTotal = 0
-                nLineNr = 1
-                bStartPrinting = False
-                e.HasMorePages = False
+                If pageCount < pageTotal Then
+                    e.HasMorePages = True
+                Else
+                    pageCount = 0
+                    pageTotal = 0
+                    nLineNr = 1
+                    e.HasMorePages = False
+                End If
             End If
-        Else
-            If pageCount < pageTotal Then
-                e.HasMorePages = True
-            Else
-                pageCount = 0
-                pageTotal = 0
-                nLineNr = 1
-                e.HasMorePages = False
-            End If
-        End If
-        Exit Sub
+            Exit Sub
+        Finally
+            fontTitle.Dispose()
+            fontSubTitle.Dispose()
+            fontText.Dispose()
+            FontTextMic.Dispose()
+            strFormat.Dispose()
+        End Try
     End Sub
 
     Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click

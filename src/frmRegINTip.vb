@@ -174,161 +174,113 @@ Public Class frmRegINTip
         Dim padRectf As New RectangleF(dLeft, dTop, 275, 60)
 
         Dim padFormat As New StringFormat(StringFormatFlags.NoClip)
-        Dim fsString As New AppSettings(AppSettings.Config.PrivateFile)
+        Try
+            Dim fsString As New AppSettings(AppSettings.Config.PrivateFile)
 
-        padFormat.Alignment = StringAlignment.Center
-        padFormat.HotkeyPrefix = Drawing.Text.HotkeyPrefix.None
+            padFormat.Alignment = StringAlignment.Center
+            padFormat.HotkeyPrefix = Drawing.Text.HotkeyPrefix.None
 
-        e.Graphics.DrawString(sDenumireaOrganizatiei, padSubTitleFont, Brushes.Black, padRectf, padFormat)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
-
-        padRectf.Offset(275, 0)
-        e.Graphics.FillRectangle(Brushes.LightGray, Rectangle.Truncate(padRectf))
-        e.Graphics.DrawString("REGISTRU DE INTRÃRI", padTitleFont, Brushes.Black, padRectf, padFormat)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
-
-        padRectf = New RectangleF(dLeft + 550, dTop, 200, 60)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
-        ' The format sets no line alignment, so this text sits at the top of the box, 60 high. The
-        ' form code box is drawn over its lower half.
-        e.Graphics.DrawString("Pagina " & pageCount + 1 & " din " & pageTotal, padHeaderFont, Brushes.Black, padRectf, padFormat)
-
-        padRectf = New RectangleF(dLeft + 550, dTop + 30, 200, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
-        ' An empty setting falls back to the built-in form code.
-        If fsString.GetSetting("CFRegIntrari") = "" Then
-            e.Graphics.DrawString("Formular Cod: F-4.2.3-01/1.1", padHeaderFont, Brushes.Black, padRectf, padFormat)
-        Else
-            e.Graphics.DrawString("Formular Cod: " & fsString.GetSetting("CFRegIntrari"), padHeaderFont, Brushes.Black, padRectf, padFormat)
-        End If
-
-        ' This gray band is the background for the column headings, and the column boxes are drawn
-        ' over it.
-        padRectf = New RectangleF(dLeft, dTop + 60, 750, 30)
-        e.Graphics.FillRectangle(Brushes.LightGray, Rectangle.Truncate(padRectf))
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
-
-        padRectf = New RectangleF(dLeft, dTop + 60, 50, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
-        e.Graphics.DrawString("Nr. crt.", padHeaderFont, Brushes.Black, padRectf, padFormat)
-
-        padRectf = New RectangleF(dLeft + 50, dTop + 60, 80, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
-        e.Graphics.DrawString("Data", padHeaderFont, Brushes.Black, padRectf, padFormat)
-
-        padRectf = New RectangleF(dLeft + 130, dTop + 60, 120, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
-        e.Graphics.DrawString("Numãr si datã document", padHeaderFont, Brushes.Black, padRectf, padFormat)
-
-        padRectf = New RectangleF(dLeft + 250, dTop + 60, 100, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
-        e.Graphics.DrawString("Emitentul documentului", padHeaderFont, Brushes.Black, padRectf, padFormat)
-
-        padRectf = New RectangleF(dLeft + 350, dTop + 60, 100, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
-        e.Graphics.DrawString("Continutul pe scurt al doc.", padHeaderFont, Brushes.Black, padRectf, padFormat)
-
-        padRectf = New RectangleF(dLeft + 450, dTop + 60, 100, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
-        e.Graphics.DrawString("Completat de", padHeaderFont, Brushes.Black, padRectf, padFormat)
-
-        padRectf = New RectangleF(dLeft + 550, dTop + 60, 100, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
-        e.Graphics.DrawString("Locatia documentului", padHeaderFont, Brushes.Black, padRectf, padFormat)
-
-        padRectf = New RectangleF(dLeft + 650, dTop + 60, 100, 30)
-        e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
-        e.Graphics.DrawString("Observatii", padHeaderFont, Brushes.Black, padRectf, padFormat)
-
-
-        ' The ruled grid is drawn for rows 0 to linesPerPage, 31 rows, whether or not there is
-        ' data, so a short last page still shows empty rows.
-        For nRow = 0 To linesPerPage
-            ' PrintPage coordinates are in hundredths of an inch by default. Row 2 starts at 35 +
-            ' 60 + 90 = 185, and the last row ends at 1055, 10.55 inches down.
-            Dim z As Integer = dTop + nRow * 30 + 90
-            padRectf = New RectangleF(dLeft, z, 750, 30)
+            e.Graphics.DrawString(sDenumireaOrganizatiei, padSubTitleFont, Brushes.Black, padRectf, padFormat)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
 
-            padRectf = New RectangleF(dLeft, z, 50, 30)
+            padRectf.Offset(275, 0)
+            e.Graphics.FillRectangle(Brushes.LightGray, Rectangle.Truncate(padRectf))
+            e.Graphics.DrawString("REGISTRU DE INTRÃRI", padTitleFont, Brushes.Black, padRectf, padFormat)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
 
-            padRectf = New RectangleF(dLeft + 50, z, 80, 30)
+            padRectf = New RectangleF(dLeft + 550, dTop, 200, 60)
+            e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
+            ' The format sets no line alignment, so this text sits at the top of the box, 60 high. The
+            ' form code box is drawn over its lower half.
+            e.Graphics.DrawString("Pagina " & pageCount + 1 & " din " & pageTotal, padHeaderFont, Brushes.Black, padRectf, padFormat)
+
+            padRectf = New RectangleF(dLeft + 550, dTop + 30, 200, 30)
+            e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
+            ' An empty setting falls back to the built-in form code.
+            If fsString.GetSetting("CFRegIntrari") = "" Then
+                e.Graphics.DrawString("Formular Cod: F-4.2.3-01/1.1", padHeaderFont, Brushes.Black, padRectf, padFormat)
+            Else
+                e.Graphics.DrawString("Formular Cod: " & fsString.GetSetting("CFRegIntrari"), padHeaderFont, Brushes.Black, padRectf, padFormat)
+            End If
+
+            ' This gray band is the background for the column headings, and the column boxes are drawn
+            ' over it.
+            padRectf = New RectangleF(dLeft, dTop + 60, 750, 30)
+            e.Graphics.FillRectangle(Brushes.LightGray, Rectangle.Truncate(padRectf))
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
 
-            padRectf = New RectangleF(dLeft + 130, z, 120, 30)
+            padRectf = New RectangleF(dLeft, dTop + 60, 50, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
+            e.Graphics.DrawString("Nr. crt.", padHeaderFont, Brushes.Black, padRectf, padFormat)
 
-            padRectf = New RectangleF(dLeft + 250, z, 100, 30)
+            padRectf = New RectangleF(dLeft + 50, dTop + 60, 80, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
+            e.Graphics.DrawString("Data", padHeaderFont, Brushes.Black, padRectf, padFormat)
 
-            padRectf = New RectangleF(dLeft + 350, z, 100, 30)
+            padRectf = New RectangleF(dLeft + 130, dTop + 60, 120, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
+            e.Graphics.DrawString("Numãr si datã document", padHeaderFont, Brushes.Black, padRectf, padFormat)
 
-            padRectf = New RectangleF(dLeft + 450, z, 100, 30)
+            padRectf = New RectangleF(dLeft + 250, dTop + 60, 100, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
+            e.Graphics.DrawString("Emitentul documentului", padHeaderFont, Brushes.Black, padRectf, padFormat)
 
-            padRectf = New RectangleF(dLeft + 550, z, 100, 30)
+            padRectf = New RectangleF(dLeft + 350, dTop + 60, 100, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
+            e.Graphics.DrawString("Continutul pe scurt al doc.", padHeaderFont, Brushes.Black, padRectf, padFormat)
 
-            padRectf = New RectangleF(dLeft + 650, z, 100, 30)
+            padRectf = New RectangleF(dLeft + 450, dTop + 60, 100, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
+            e.Graphics.DrawString("Completat de", padHeaderFont, Brushes.Black, padRectf, padFormat)
 
-        Next
+            padRectf = New RectangleF(dLeft + 550, dTop + 60, 100, 30)
+            e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
+            e.Graphics.DrawString("Locatia documentului", padHeaderFont, Brushes.Black, padRectf, padFormat)
 
-        ' With i still 1 this tests whether this page's first item index, pageCount *
-        ' (linesPerPage + 1), equals the item count, so nothing is left to draw. An empty list
-        ' stops here after one page with the header and a blank grid.
-        If pageCount * (linesPerPage + 1) + i = frmRegIN.ListView1.Items.Count + 1 Then
-            pageCount = 0
-            pageTotal = 0
-            i = 1
-            e.HasMorePages = False
-            Exit Sub
-        End If
+            padRectf = New RectangleF(dLeft + 650, dTop + 60, 100, 30)
+            e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
+            e.Graphics.DrawString("Observatii", padHeaderFont, Brushes.Black, padRectf, padFormat)
 
-        Dim y As Integer = dTop + 90
 
-        ' The first row of the page, i = 0, is drawn here, and the loop below continues from i =
-        ' 1.
-        padRectf = New RectangleF(dLeft, y, 50, 30)
-        ' Each page takes linesPerPage + 1 items, 31 with the value set above, so page 2
-        ' (pageCount 1) starts at item 31. Every item needs subitems 1 to 7 or these reads throw.
-        sString = CType(frmRegIN.ListView1.Items.Item(pageCount * (linesPerPage + 1)).Text, String)
-        e.Graphics.DrawString(sString, padBodyFont, Brushes.Black, padRectf, padFormat)
+            ' The ruled grid is drawn for rows 0 to linesPerPage, 31 rows, whether or not there is
+            ' data, so a short last page still shows empty rows.
+            For nRow = 0 To linesPerPage
+                ' PrintPage coordinates are in hundredths of an inch by default. Row 2 starts at 35 +
+                ' 60 + 90 = 185, and the last row ends at 1055, 10.55 inches down.
+                Dim z As Integer = dTop + nRow * 30 + 90
+                padRectf = New RectangleF(dLeft, z, 750, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
 
-        padRectf = New RectangleF(dLeft + 50, y, 80, 30)
-        sString = CType(frmRegIN.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(1).Text, String)
-        e.Graphics.DrawString(sString, padBodyFont, Brushes.Black, padRectf, padFormat)
+                padRectf = New RectangleF(dLeft, z, 50, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
 
-        padRectf = New RectangleF(dLeft + 130, y, 120, 30)
-        sString = CType(frmRegIN.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(2).Text, String)
-        e.Graphics.DrawString(sString, padBodyFont, Brushes.Black, padRectf, padFormat)
+                padRectf = New RectangleF(dLeft + 50, z, 80, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
 
-        padRectf = New RectangleF(dLeft + 250, y, 100, 30)
-        sString = CType(frmRegIN.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(3).Text, String)
-        e.Graphics.DrawString(sString, padBodyFont, Brushes.Black, padRectf, padFormat)
+                padRectf = New RectangleF(dLeft + 130, z, 120, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
 
-        padRectf = New RectangleF(dLeft + 350, y, 100, 30)
-        sString = CType(frmRegIN.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(4).Text, String)
-        e.Graphics.DrawString(sString, padBodyFont, Brushes.Black, padRectf, padFormat)
+                padRectf = New RectangleF(dLeft + 250, z, 100, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
 
-        padRectf = New RectangleF(dLeft + 450, y, 100, 30)
-        sString = CType(frmRegIN.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(5).Text, String)
-        e.Graphics.DrawString(sString, padBodyFont, Brushes.Black, padRectf, padFormat)
+                padRectf = New RectangleF(dLeft + 350, z, 100, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
 
-        padRectf = New RectangleF(dLeft + 550, y, 100, 30)
-        sString = CType(frmRegIN.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(6).Text, String)
-        e.Graphics.DrawString(sString, padBodyFont, Brushes.Black, padRectf, padFormat)
+                padRectf = New RectangleF(dLeft + 450, z, 100, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
 
-        padRectf = New RectangleF(dLeft + 650, y, 100, 30)
-        sString = CType(frmRegIN.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(7).Text, String)
-        e.Graphics.DrawString(sString, padBodyFont, Brushes.Black, padRectf, padFormat)
+                padRectf = New RectangleF(dLeft + 550, z, 100, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
 
-        While i <= linesPerPage
-            ' Reaching the item count means every item has been drawn. The counters reset so the
-            ' next preview or print run starts again from the first page.
-            If pageCount * (linesPerPage + 1) + i = frmRegIN.ListView1.Items.Count Then
+                padRectf = New RectangleF(dLeft + 650, z, 100, 30)
+                e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
+
+            Next
+
+            ' With i still 1 this tests whether this page's first item index, pageCount *
+            ' (linesPerPage + 1), equals the item count, so nothing is left to draw. An empty list
+            ' stops here after one page with the header and a blank grid.
+            If pageCount * (linesPerPage + 1) + i = frmRegIN.ListView1.Items.Count + 1 Then
                 pageCount = 0
                 pageTotal = 0
                 i = 1
@@ -336,68 +288,124 @@ Public Class frmRegINTip
                 Exit Sub
             End If
 
-            y = dTop + i * 30 + 90
+            Dim y As Integer = dTop + 90
 
+            ' The first row of the page, i = 0, is drawn here, and the loop below continues from i =
+            ' 1.
             padRectf = New RectangleF(dLeft, y, 50, 30)
-            sString = CType(frmRegIN.ListView1.Items.Item(pageCount * (linesPerPage + 1) + i).Text, String)
+            ' Each page takes linesPerPage + 1 items, 31 with the value set above, so page 2
+            ' (pageCount 1) starts at item 31. Every item needs subitems 1 to 7 or these reads throw.
+            sString = CType(frmRegIN.ListView1.Items.Item(pageCount * (linesPerPage + 1)).Text, String)
             e.Graphics.DrawString(sString, padBodyFont, Brushes.Black, padRectf, padFormat)
 
             padRectf = New RectangleF(dLeft + 50, y, 80, 30)
-            sString = CType(frmRegIN.ListView1.Items(pageCount * (linesPerPage + 1) + i).SubItems(1).Text, String)
+            sString = CType(frmRegIN.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(1).Text, String)
             e.Graphics.DrawString(sString, padBodyFont, Brushes.Black, padRectf, padFormat)
 
             padRectf = New RectangleF(dLeft + 130, y, 120, 30)
-            sString = CType(frmRegIN.ListView1.Items(pageCount * (linesPerPage + 1) + i).SubItems(2).Text, String)
+            sString = CType(frmRegIN.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(2).Text, String)
             e.Graphics.DrawString(sString, padBodyFont, Brushes.Black, padRectf, padFormat)
 
             padRectf = New RectangleF(dLeft + 250, y, 100, 30)
-            sString = CType(frmRegIN.ListView1.Items(pageCount * (linesPerPage + 1) + i).SubItems(3).Text, String)
+            sString = CType(frmRegIN.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(3).Text, String)
             e.Graphics.DrawString(sString, padBodyFont, Brushes.Black, padRectf, padFormat)
 
             padRectf = New RectangleF(dLeft + 350, y, 100, 30)
-            sString = CType(frmRegIN.ListView1.Items(pageCount * (linesPerPage + 1) + i).SubItems(4).Text, String)
+            sString = CType(frmRegIN.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(4).Text, String)
             e.Graphics.DrawString(sString, padBodyFont, Brushes.Black, padRectf, padFormat)
 
             padRectf = New RectangleF(dLeft + 450, y, 100, 30)
-            sString = CType(frmRegIN.ListView1.Items(pageCount * (linesPerPage + 1) + i).SubItems(5).Text, String)
+            sString = CType(frmRegIN.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(5).Text, String)
             e.Graphics.DrawString(sString, padBodyFont, Brushes.Black, padRectf, padFormat)
 
             padRectf = New RectangleF(dLeft + 550, y, 100, 30)
-            sString = CType(frmRegIN.ListView1.Items(pageCount * (linesPerPage + 1) + i).SubItems(6).Text, String)
+            sString = CType(frmRegIN.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(6).Text, String)
             e.Graphics.DrawString(sString, padBodyFont, Brushes.Black, padRectf, padFormat)
 
             padRectf = New RectangleF(dLeft + 650, y, 100, 30)
-            sString = CType(frmRegIN.ListView1.Items(pageCount * (linesPerPage + 1) + i).SubItems(7).Text, String)
+            sString = CType(frmRegIN.ListView1.Items(pageCount * (linesPerPage + 1)).SubItems(7).Text, String)
             e.Graphics.DrawString(sString, padBodyFont, Brushes.Black, padRectf, padFormat)
 
-            i += 1
-        End While
+            While i <= linesPerPage
+                ' Reaching the item count means every item has been drawn. The counters reset so the
+                ' next preview or print run starts again from the first page.
+                If pageCount * (linesPerPage + 1) + i = frmRegIN.ListView1.Items.Count Then
+                    pageCount = 0
+                    pageTotal = 0
+                    i = 1
+                    e.HasMorePages = False
+                    Exit Sub
+                End If
 
-        pageCount += 1
+                y = dTop + i * 30 + 90
 
-        If bStartPrinting Then
-            ' pageCount now counts finished pages. With FromPage 2 and ToPage 3 it starts at 1,
-            ' becomes 2 after page 2 and 3 after page 3, which ends the job.
-            If pageCount < PrintDocument1.PrinterSettings.ToPage Then
-                e.HasMorePages = True
+                padRectf = New RectangleF(dLeft, y, 50, 30)
+                sString = CType(frmRegIN.ListView1.Items.Item(pageCount * (linesPerPage + 1) + i).Text, String)
+                e.Graphics.DrawString(sString, padBodyFont, Brushes.Black, padRectf, padFormat)
+
+                padRectf = New RectangleF(dLeft + 50, y, 80, 30)
+                sString = CType(frmRegIN.ListView1.Items(pageCount * (linesPerPage + 1) + i).SubItems(1).Text, String)
+                e.Graphics.DrawString(sString, padBodyFont, Brushes.Black, padRectf, padFormat)
+
+                padRectf = New RectangleF(dLeft + 130, y, 120, 30)
+                sString = CType(frmRegIN.ListView1.Items(pageCount * (linesPerPage + 1) + i).SubItems(2).Text, String)
+                e.Graphics.DrawString(sString, padBodyFont, Brushes.Black, padRectf, padFormat)
+
+                padRectf = New RectangleF(dLeft + 250, y, 100, 30)
+                sString = CType(frmRegIN.ListView1.Items(pageCount * (linesPerPage + 1) + i).SubItems(3).Text, String)
+                e.Graphics.DrawString(sString, padBodyFont, Brushes.Black, padRectf, padFormat)
+
+                padRectf = New RectangleF(dLeft + 350, y, 100, 30)
+                sString = CType(frmRegIN.ListView1.Items(pageCount * (linesPerPage + 1) + i).SubItems(4).Text, String)
+                e.Graphics.DrawString(sString, padBodyFont, Brushes.Black, padRectf, padFormat)
+
+                padRectf = New RectangleF(dLeft + 450, y, 100, 30)
+                sString = CType(frmRegIN.ListView1.Items(pageCount * (linesPerPage + 1) + i).SubItems(5).Text, String)
+                e.Graphics.DrawString(sString, padBodyFont, Brushes.Black, padRectf, padFormat)
+
+                padRectf = New RectangleF(dLeft + 550, y, 100, 30)
+                sString = CType(frmRegIN.ListView1.Items(pageCount * (linesPerPage + 1) + i).SubItems(6).Text, String)
+                e.Graphics.DrawString(sString, padBodyFont, Brushes.Black, padRectf, padFormat)
+
+                padRectf = New RectangleF(dLeft + 650, y, 100, 30)
+                sString = CType(frmRegIN.ListView1.Items(pageCount * (linesPerPage + 1) + i).SubItems(7).Text, String)
+                e.Graphics.DrawString(sString, padBodyFont, Brushes.Black, padRectf, padFormat)
+
+                i += 1
+            End While
+
+            pageCount += 1
+
+            If bStartPrinting Then
+                ' pageCount now counts finished pages. With FromPage 2 and ToPage 3 it starts at 1,
+                ' becomes 2 after page 2 and 3 after page 3, which ends the job.
+                If pageCount < PrintDocument1.PrinterSettings.ToPage Then
+                    e.HasMorePages = True
+                Else
+                    pageCount = 0
+                    pageTotal = 0
+                    i = 1
+                    ' Clearing the flag sends later preview renders to the pageTotal branch below.
+                    bStartPrinting = False
+                    e.HasMorePages = False
+                End If
             Else
-                pageCount = 0
-                pageTotal = 0
-                i = 1
-                ' Clearing the flag sends later preview renders to the pageTotal branch below.
-                bStartPrinting = False
-                e.HasMorePages = False
+                If pageCount < pageTotal Then
+                    e.HasMorePages = True
+                Else
+                    pageCount = 0
+                    pageTotal = 0
+                    i = 1
+                    e.HasMorePages = False
+                End If
             End If
-        Else
-            If pageCount < pageTotal Then
-                e.HasMorePages = True
-            Else
-                pageCount = 0
-                pageTotal = 0
-                i = 1
-                e.HasMorePages = False
-            End If
-        End If
+        Finally
+            padTitleFont.Dispose()
+            padSubTitleFont.Dispose()
+            padHeaderFont.Dispose()
+            padBodyFont.Dispose()
+            padFormat.Dispose()
+        End Try
 
     End Sub
 End Class

@@ -37,7 +37,9 @@ Public Class frmStatTip
 
     Protected Overrides Sub DeseneazaPagina(ByVal e As PrintPageEventArgs, ByVal nPagina As Integer)
         If imgGrafic Is Nothing Then
-            e.Graphics.DrawString("Nu existã niciun grafic de tipãrit.", New Font("Arial", 12), Brushes.Black, e.MarginBounds.Location)
+            Using fontText As New Font("Arial", 12)
+                e.Graphics.DrawString("Nu existã niciun grafic de tipãrit.", fontText, Brushes.Black, e.MarginBounds.Location)
+            End Using
             Exit Sub
         End If
         Dim r As Rectangle = e.MarginBounds

@@ -180,7 +180,9 @@ Public Class frmTiparire
         If sAnul <> "" Then titlu = titlu & vbCrLf & "Anul: " & sAnul
         ' Un titlu lung se scrie mai mic, pânã încape în chenarul lui.
         While fontTitle.Size > 7 AndAlso g.MeasureString(titlu, fontTitle, CInt(rect.Width)).Height >= rect.Height
+            Dim fontVechi As Font = fontTitle
             fontTitle = New Font("Arial", fontTitle.Size - 1, FontStyle.Bold, GraphicsUnit.Point)
+            fontVechi.Dispose()
         End While
         g.DrawString(titlu, fontTitle, Brushes.Black, rect, strFormat)
         rect = New RectangleF(nLeftMargin + 550, nTopMargin, 200, 30)
@@ -189,6 +191,10 @@ Public Class frmTiparire
         rect = New RectangleF(nLeftMargin + 550, nTopMargin + 30, 200, 30)
         g.DrawRectangle(Pens.Black, Rectangle.Truncate(rect))
         g.DrawString("Formular Cod: " & CodFormular(), fontText, Brushes.Black, rect, strFormat)
+        fontTitle.Dispose()
+        fontSubTitle.Dispose()
+        fontText.Dispose()
+        strFormat.Dispose()
     End Sub
 
     Protected Friend Function CodFormular() As String
@@ -248,6 +254,9 @@ Public Class frmTiparire
                 x += w(j)
             Next
         Next
+        fontText.Dispose()
+        fontTextMic.Dispose()
+        strFormat.Dispose()
     End Sub
 
     ''' <summary>O înregistrare: pentru fiecare coloanã, numele ei si textul, unul sub altul.</summary>
@@ -270,6 +279,8 @@ Public Class frmTiparire
             g.DrawString(s, fontValoare, Brushes.Black, New RectangleF(rect.X + 4, rect.Y + 4, rect.Width - 8, rect.Height - 8))
             y += h
         Next
+        fontText.Dispose()
+        fontValoare.Dispose()
     End Sub
 
     Private Function InaltimeSubsol() As Single
@@ -290,6 +301,8 @@ Public Class frmTiparire
             g.DrawRectangle(Pens.Black, Rectangle.Truncate(rect))
             g.DrawString(texte(i), fontText, Brushes.Black, rect, strFormat)
         Next
+        fontText.Dispose()
+        strFormat.Dispose()
     End Sub
 #End Region
 
