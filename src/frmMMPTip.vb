@@ -19,9 +19,9 @@ Public Class frmMMPTip
         ' only a landscape page: a sheet wider than it is tall, which Mono's preview follows as its
         ' print does (the preview ignores Landscape). It must be set before the preview first renders.
         PrintDocument1.DefaultPageSettings.PaperSize = New Printing.PaperSize("A4", 1169, 827)
-        ' Page count shown as the document name, computed as the item count over 5, rounded up.
-        ' For example, 12 items give "3".
-        PrintDocument1.DocumentName = CStr(CInt(Math.Ceiling(frmMMP.ListView1.Items.Count / 5)))
+        ' Page count shown as the document name, computed as the item count over 6, rounded up.
+        ' For example, 13 items give "3".
+        PrintDocument1.DocumentName = CStr(CInt(Math.Ceiling(frmMMP.ListView1.Items.Count / 6)))
 
     End Sub
 

@@ -29,7 +29,7 @@ Public Class frmRegCOPTip
         ToolStripStatusLabel3.Text = "Zoom: 100%"
 
         ToolStripStatusLabel1.Text = "Pagina curentã: 1"
-        PrintDocument1.DocumentName = CInt(Math.Ceiling(frmRegCOP.ListView1.Items.Count / 30))
+        PrintDocument1.DocumentName = CInt(Math.Ceiling(frmRegCOP.ListView1.Items.Count / 31))
     End Sub
 
     Private Sub frmRegCOPTip_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize

@@ -20,7 +20,7 @@ Public Class frmRegComTip
         PrintPreviewControl1.Zoom = 1.0
         ToolStripStatusLabel3.Text = "Zoom: 100%"
         ToolStripStatusLabel1.Text = "Pagina curentã: 1"
-        PrintDocument1.DocumentName = CInt(Math.Ceiling(frmRegCom.ListView1.Items.Count / 30))
+        PrintDocument1.DocumentName = CInt(Math.Ceiling(frmRegCom.ListView1.Items.Count / 31))
     End Sub
 
     Private Sub frmRegComTip_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize

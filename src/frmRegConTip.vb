@@ -83,7 +83,7 @@ Public Class frmRegConTip
         PrintPreviewControl1.Zoom = 1
         ToolStripStatusLabel3.Text = "Zoom: 100%"
         ToolStripStatusLabel1.Text = "Pagina curentã: 1"
-        PrintDocument1.DocumentName = CStr(CInt(Math.Ceiling(frmRegCon.ListView1.Items.Count / 30)))
+        PrintDocument1.DocumentName = CStr(CInt(Math.Ceiling(frmRegCon.ListView1.Items.Count / 31)))
 
     End Sub
 

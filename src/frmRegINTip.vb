@@ -32,9 +32,9 @@ Public Class frmRegINTip
         PrintPreviewControl1.Zoom = 1
         ToolStripStatusLabel3.Text = "Zoom: 100%"
         ToolStripStatusLabel1.Text = "Pagina curentã: 1"
-        ' This sets the document name to the page count at 30 items a page. For example, 61 items
+        ' This sets the document name to the page count at 31 items a page. For example, 63 items
         ' give "3".
-        PrintDocument1.DocumentName = CInt(Math.Ceiling(frmRegIN.ListView1.Items.Count / 30))
+        PrintDocument1.DocumentName = CInt(Math.Ceiling(frmRegIN.ListView1.Items.Count / 31))
     End Sub
 
     Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
