@@ -329,6 +329,7 @@ Public Class frmLstAITip
                 ' advanced, and the reset lets the next preview or print start again from page one.
                 If ((pageCount * (linesPerPage + 1) + p) = frmLstAI.ListView1.Items.Count) Then
                     pageCount = 0
+                    bStartPrinting = False
                     pageTotal = 0
                     p = 1
                     ev.HasMorePages = False

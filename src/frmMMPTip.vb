@@ -372,6 +372,7 @@ Public Class frmMMPTip
                 ' page stops without reading beyond the list.
                 If (pageCount * (linesPerPage + 1)) + countline = frmMMP.ListView1.Items.Count Then
                     pageCount = 0
+                    bStartPrinting = False
                     pageTotal = 0
                     countline = 1
                     e.HasMorePages = False

@@ -384,6 +384,7 @@ Public Class frmRegCOPTip
                 If pageCount * (linesPerPage + 1) + printLine = frmRegCOP.ListView1.Items.Count Then
                     ' No more items to print
                     pageCount = 0
+                    bStartPrinting = False
                     pageTotal = 0
                     printLine = 1
                     e.HasMorePages = False

@@ -338,6 +338,7 @@ Public Class frmRegComTip
                 'Verificare pagina curenta
                 If pageCount * (linesPerPage + 1) + i = frmRegCom.ListView1.Items.Count Then
                     pageCount = 0
+                    bStartPrinting = False
                     pageTotal = 0
 
                     i = 1

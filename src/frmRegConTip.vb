@@ -261,6 +261,7 @@ Public Class frmRegConTip
                 ' counters are cleared so the next run recomputes pageTotal and starts at page 0.
                 If pageCount * (linesPerPage + 1) + nLineNr = frmRegCon.ListView1.Items.Count Then
                     pageCount = 0
+                    bStartPrinting = False
                     pageTotal = 0
                     nLineNr = 1
                     e.HasMorePages = False

@@ -331,6 +331,7 @@ Public Class frmRegINTip
                 ' next preview or print run starts again from the first page.
                 If pageCount * (linesPerPage + 1) + i = frmRegIN.ListView1.Items.Count Then
                     pageCount = 0
+                    bStartPrinting = False
                     pageTotal = 0
                     i = 1
                     e.HasMorePages = False
