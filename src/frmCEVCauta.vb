@@ -226,12 +226,12 @@ Public Class frmCEVCauta
                 ' A name with none of the three endings writes nothing and shows no message.
                 If Microsoft.VisualBasic.Right(Me.SaveFileDialog1.FileName, 4) = ".cev" Then
                     Dim formatter As New Runtime.Serialization.Formatters.Binary.BinaryFormatter()
-                    Dim stream As New IO.FileStream(Me.SaveFileDialog1.FileName, IO.FileMode.Create)
+                    Using stream As New IO.FileStream(Me.SaveFileDialog1.FileName, IO.FileMode.Create)
 
-                    ' Serializes a snapshot ArrayList of this form's result items, not the rows of
-                    ' the source register.
-                    formatter.Serialize(stream, New ArrayList(Me.ListView1.Items))
-                    stream.Close()
+                        ' Serializes a snapshot ArrayList of this form's result items, not the rows of
+                        ' the source register.
+                        formatter.Serialize(stream, New ArrayList(Me.ListView1.Items))
+                    End Using
                 End If
 
                 If Microsoft.VisualBasic.Right(Me.SaveFileDialog1.FileName, 5) = ".html" Then

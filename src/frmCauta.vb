@@ -183,10 +183,10 @@ Public Class frmCauta
             Try
                 Dim sExt As String = sTipFisier.Substring(sTipFisier.LastIndexOf("*") + 1)
                 If SaveFileDialog1.FileName.EndsWith(sExt) Then
-                    Dim BinaryWriteStream As New FileStream(SaveFileDialog1.FileName, FileMode.Create)
-                    Dim bin As New BinaryFormatter
-                    bin.Serialize(BinaryWriteStream, New ArrayList(ListView1.Items))
-                    BinaryWriteStream.Close()
+                    Using BinaryWriteStream As New FileStream(SaveFileDialog1.FileName, FileMode.Create)
+                        Dim bin As New BinaryFormatter
+                        bin.Serialize(BinaryWriteStream, New ArrayList(ListView1.Items))
+                    End Using
                 End If
                 If SaveFileDialog1.FileName.EndsWith(".html") Then
                     ExportaHTML(SaveFileDialog1.FileName, ListView1, "Rezultate cãutare")

@@ -243,14 +243,14 @@ Public Class frmLstCS
                 Try
                     Dim binForm As New BinaryFormatter
                     'Creates an instance of BinaryFormatter.
-                    Dim binStr As FileStream = New FileStream(.FileName, FileMode.Create)
-                    'Creates a FileStream object on the selected file.
-                    binForm.Serialize(binStr, New ArrayList(Me.ListView1.Items))
-                    'Serializes Listview1.Items and assigns to output the Stream 
-                    'object. The method accepts as its first input argument 
-                    'a Stream object. The FileStream object is widened to a Stream 
-                    'object when passed as an argument to the serialize method. 
-                    binStr.Close()
+                    Using binStr As FileStream = New FileStream(.FileName, FileMode.Create)
+                        'Creates a FileStream object on the selected file.
+                        binForm.Serialize(binStr, New ArrayList(Me.ListView1.Items))
+                        'Serializes Listview1.Items and assigns to output the Stream 
+                        'object. The method accepts as its first input argument 
+                        'a Stream object. The FileStream object is widened to a Stream 
+                        'object when passed as an argument to the serialize method. 
+                    End Using
                     'Closes the stream after its object is serialized.
                 Catch ex As Exception
                     MessageBox.Show("A apãrut o eroare în timp ce încercam sã salvez fisierul.", "Eroare la salvare", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)

@@ -243,10 +243,10 @@ Public Class frmModFisUL
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
                 Dim objStreamWriter As New BinaryFormatter()
-                Dim objFileStream As New FileStream(SaveFileDialog1.FileName, FileMode.Create)
-                ' The items are copied into an ArrayList, the same shape the loader expects.
-                objStreamWriter.Serialize(objFileStream, New ArrayList(ListView1.Items))
-                objFileStream.Close()
+                Using objFileStream As New FileStream(SaveFileDialog1.FileName, FileMode.Create)
+                    ' The items are copied into an ArrayList, the same shape the loader expects.
+                    objStreamWriter.Serialize(objFileStream, New ArrayList(ListView1.Items))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã salvez fisierul.", "Eroare la salvare", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try

@@ -215,12 +215,12 @@ Public Class frmPropCauta
                     'write arraylist
                     Dim Formatter As BinaryFormatter = New BinaryFormatter() 'form - serializer.
                     ' FileMode.Create overwrites an existing file of the same name.
-                    Dim Stream As FileStream = New FileStream(SaveFileDialog1.FileName, FileMode.Create) 'create a file stream for writing into the file.
+                    Using Stream As FileStream = New FileStream(SaveFileDialog1.FileName, FileMode.Create) 'create a file stream for writing into the file.
 
-                    ' convert our listview.items into arraylist, before serializing it.
-                    Dim listiems As New System.Collections.ArrayList(ListView1.Items)
-                    Formatter.Serialize(Stream, listiems) 'this is where the writing to the file happens.
-                    Stream.Close()                      'close the file.
+                        ' convert our listview.items into arraylist, before serializing it.
+                        Dim listiems As New System.Collections.ArrayList(ListView1.Items)
+                        Formatter.Serialize(Stream, listiems) 'this is where the writing to the file happens.
+                    End Using                           'close the file.
                     'write arraylist
                 End If
 

@@ -153,11 +153,11 @@ Public Class frmRegApCauta
                 ' the three writes nothing and shows no message.
                 If Microsoft.VisualBasic.Strings.Right(SaveFileDialog1.FileName, 4) = ".rap" Then
                     Dim serializer As New BinaryFormatter
-                    Dim fs As New FileStream(SaveFileDialog1.FileName, FileMode.Create)
-                    ' The .rap file holds the result items as an ArrayList of ListViewItem, so
-                    ' whatever reads it must deserialize that same type.
-                    serializer.Serialize(fs, New ArrayList(ListView1.Items))
-                    fs.Close()
+                    Using fs As New FileStream(SaveFileDialog1.FileName, FileMode.Create)
+                        ' The .rap file holds the result items as an ArrayList of ListViewItem, so
+                        ' whatever reads it must deserialize that same type.
+                        serializer.Serialize(fs, New ArrayList(ListView1.Items))
+                    End Using
                 End If
                 If Microsoft.VisualBasic.Strings.Right(SaveFileDialog1.FileName, 5) = ".html" Then
                     ExportaHTML(SaveFileDialog1.FileName, ListView1, "Rezultate cãutare")

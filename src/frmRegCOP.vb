@@ -237,9 +237,9 @@ Public Class frmRegCOP
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
                 Dim serializer As New BinaryFormatter
-                Dim fs = New FileStream(SaveFileDialog1.FileName, FileMode.Create)
-                serializer.Serialize(fs, New ArrayList(ListView1.Items))
-                fs.Close()
+                Using fs = New FileStream(SaveFileDialog1.FileName, FileMode.Create)
+                    serializer.Serialize(fs, New ArrayList(ListView1.Items))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã salvez fisierul.", "Eroare la salvare", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try

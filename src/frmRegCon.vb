@@ -264,10 +264,10 @@ Public Class frmRegCon
             ' Salveaza
             Try
                 Dim objWriter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-                Dim sWriter As New System.IO.FileStream(SaveFileDialog1.FileName, System.IO.FileMode.Create)
+                Using sWriter As New System.IO.FileStream(SaveFileDialog1.FileName, System.IO.FileMode.Create)
 
-                objWriter.Serialize(sWriter, New ArrayList(ListView1.Items))
-                sWriter.Close()
+                    objWriter.Serialize(sWriter, New ArrayList(ListView1.Items))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã salvez fisierul.", "Eroare la salvare", _
                 MessageBoxButtons.OK, MessageBoxIcon.Error, _

@@ -312,10 +312,10 @@ Public Class frmRegOT
         If SaveFileDialog1.ShowDialog = DialogResult.OK Then
             Try
                 Dim binaryWriter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-                Dim Ourfile As New FileStream(SaveFileDialog1.FileName, FileMode.Create)
+                Using Ourfile As New FileStream(SaveFileDialog1.FileName, FileMode.Create)
 
-                binaryWriter.Serialize(Ourfile, New ArrayList(ListView1.Items))
-                Ourfile.Close()
+                    binaryWriter.Serialize(Ourfile, New ArrayList(ListView1.Items))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã salvez fisierul.", "Eroare la salvare", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try

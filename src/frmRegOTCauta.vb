@@ -453,10 +453,13 @@ Public Class frmRegOTCauta
                     Dim BinaryWriteStream As System.IO.FileStream
                     Dim bin As BinaryFormatter = New BinaryFormatter
                     BinaryWriteStream = New FileStream(SaveFileDialog1.FileName, FileMode.Create)
-                    ' The file holds an ArrayList of ListViewItem objects, so whatever reads .rtr
-                    ' files must deserialize that same type.
-                    bin.Serialize(BinaryWriteStream, New ArrayList(ListView1.Items))
-                    BinaryWriteStream.Close()
+                    Try
+                        ' The file holds an ArrayList of ListViewItem objects, so whatever reads .rtr
+                        ' files must deserialize that same type.
+                        bin.Serialize(BinaryWriteStream, New ArrayList(ListView1.Items))
+                    Finally
+                        BinaryWriteStream.Close()
+                    End Try
                 End If ' End RTR
 
                 If Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 5) = ".html" Then

@@ -266,11 +266,11 @@ Public Class frmRegRNC
             Try
                 Dim mBinary As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
                 ' FileMode.Create overwrites an existing file of the same name.
-                Dim mFile As New IO.FileStream(SaveFileDialog1.FileName, IO.FileMode.Create)
-                ' The on-disk format is an ArrayList of ListViewItem in current display order,
-                ' including any column sort. Open and Add expect exactly this root.
-                mBinary.Serialize(mFile, New ArrayList(ListView1.Items))
-                mFile.Close()
+                Using mFile As New IO.FileStream(SaveFileDialog1.FileName, IO.FileMode.Create)
+                    ' The on-disk format is an ArrayList of ListViewItem in current display order,
+                    ' including any column sort. Open and Add expect exactly this root.
+                    mBinary.Serialize(mFile, New ArrayList(ListView1.Items))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã salvez fisierul.", _
                                 "Eroare la salvare", MessageBoxButtons.OK, _

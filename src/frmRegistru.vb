@@ -231,9 +231,10 @@ Public Class frmRegistru
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
                 Dim objReader As New BinaryFormatter
-                Dim sReader As New System.IO.FileStream(OpenFileDialog1.FileName, System.IO.FileMode.Open)
-                Dim randuri As ArrayList = CType(objReader.Deserialize(sReader), ArrayList)
-                sReader.Close()
+                Dim randuri As ArrayList
+                Using sReader As New System.IO.FileStream(OpenFileDialog1.FileName, System.IO.FileMode.Open)
+                    randuri = CType(objReader.Deserialize(sReader), ArrayList)
+                End Using
                 If bInlocuieste Then ListView1.Items.Clear()
                 ListView1.Items.AddRange(CType(randuri.ToArray(GetType(ListViewItem)), ListViewItem()))
             Catch ex As Exception
@@ -253,9 +254,9 @@ Public Class frmRegistru
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
                 Dim objWriter As New BinaryFormatter
-                Dim sWriter As New System.IO.FileStream(SaveFileDialog1.FileName, System.IO.FileMode.Create)
-                objWriter.Serialize(sWriter, New ArrayList(ListView1.Items))
-                sWriter.Close()
+                Using sWriter As New System.IO.FileStream(SaveFileDialog1.FileName, System.IO.FileMode.Create)
+                    objWriter.Serialize(sWriter, New ArrayList(ListView1.Items))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã salvez fisierul.", "Eroare la salvare", _
                 MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
