@@ -46,7 +46,7 @@ Public Class frmAddFLUP
                 Exit Sub
             End If
             For i As Integer = 0 To frmFLUP.ListView1.Items.Count - 1
-                If CInt(TextBox13.Text) = CInt(frmFLUP.ListView1.Items.Item(i).Text) Then
+                If IsNumeric(frmFLUP.ListView1.Items.Item(i).Text) AndAlso CInt(TextBox13.Text) = CInt(frmFLUP.ListView1.Items.Item(i).Text) Then
                     MsgBox("Numãrul curent existã! Vã rog sã introduceti un numãr unic!", MsgBoxStyle.Exclamation, "Eroare")
                     Exit Sub
                 End If

@@ -25,8 +25,13 @@ Public Class frmAddFisUL
             Exit Sub
         End If
         If bNrCrtUnice = True Then
+            If Not IsNumeric(TextBox1.Text) Then
+                TextBox1.Select()
+                MsgBox("Vã rog introduceti un numãr curent valid!", MsgBoxStyle.Exclamation, "Eroare")
+                Exit Sub
+            End If
             For i As Integer = 0 To frmFisUL.ListView1.Items.Count - 1
-                If CInt(TextBox1.Text) = CInt(frmFisUL.ListView1.Items(i).Text) Then
+                If IsNumeric(frmFisUL.ListView1.Items(i).Text) AndAlso CInt(TextBox1.Text) = CInt(frmFisUL.ListView1.Items(i).Text) Then
                     MsgBox("Numãrul curent existã! Vã rog sã introduceti un numãr unic!", MsgBoxStyle.Exclamation, "Eroare")
                     Exit Sub
                 End If

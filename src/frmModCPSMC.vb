@@ -34,15 +34,15 @@ Public Class frmModCPSMC
                 MsgBox("Vã rog introduceti un numãr curent valid!", MsgBoxStyle.Exclamation, "Eroare")
                 Exit Sub
             End Try
-            ' The number must be numeric, as CInt throws otherwise. An unchanged number skips the
-            ' scan, because the scan would find the selected entry itself and reject it.
-            If CInt(frmCPSMC.ListView1.SelectedItems.Item(0).Text) = CInt(TextBox1.Text) Then
+            ' Rows that are not numbers never match. An unchanged number skips the scan, because
+            ' the scan would find the selected entry itself and reject it.
+            If IsNumeric(frmCPSMC.ListView1.SelectedItems.Item(0).Text) AndAlso CInt(frmCPSMC.ListView1.SelectedItems.Item(0).Text) = CInt(TextBox1.Text) Then
                 GoTo am
             Else
                 ' The scan also covers the selected entry, which cannot match here since its
                 ' number differs from the new one.
                 For i As Integer = 0 To frmCPSMC.ListView1.Items.Count - 1
-                    If CInt(TextBox1.Text) = CInt(frmCPSMC.ListView1.Items.Item(i).Text) Then
+                    If IsNumeric(frmCPSMC.ListView1.Items.Item(i).Text) AndAlso CInt(TextBox1.Text) = CInt(frmCPSMC.ListView1.Items.Item(i).Text) Then
                         MsgBox("Numãrul curent existã! Vã rog introduceti un numãr unic!", MsgBoxStyle.Exclamation, "Eroare")
                         Exit Sub
                     End If

@@ -32,9 +32,14 @@ Public Class frmModFIns
             MsgBox("Vã rog introduceti un numãr curent!", MsgBoxStyle.Exclamation, "Eroare")
             Exit Sub
         End If
-        If bNrCrtUnice AndAlso CInt(frmFIns.ListView1.SelectedItems(0).Text) <> CInt(TextBox1.Text) Then
+        If bNrCrtUnice AndAlso Not IsNumeric(TextBox1.Text) Then
+            TextBox1.Select()
+            MsgBox("Vã rog introduceti un numãr curent valid!", MsgBoxStyle.Exclamation, "Eroare")
+            Exit Sub
+        End If
+        If bNrCrtUnice AndAlso (Not IsNumeric(frmFIns.ListView1.SelectedItems(0).Text) OrElse CInt(frmFIns.ListView1.SelectedItems(0).Text) <> CInt(TextBox1.Text)) Then
             For i As Integer = 0 To frmFIns.ListView1.Items.Count - 1
-                If CInt(TextBox1.Text) = CInt(frmFIns.ListView1.Items(i).Text) Then
+                If IsNumeric(frmFIns.ListView1.Items(i).Text) AndAlso CInt(TextBox1.Text) = CInt(frmFIns.ListView1.Items(i).Text) Then
                     MsgBox("Numãrul curent existã! Vã rog introduceti un numãr unic!", MsgBoxStyle.Exclamation, "Eroare")
                     Exit Sub
                 End If

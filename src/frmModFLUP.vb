@@ -98,18 +98,18 @@ Public Class frmModFLUP
         Else
             If bNrCrtUnice Then
                 ' The search is skipped when the number is unchanged. The loop also visits the
-                ' selected item itself, and that item would otherwise match its own number. CInt
-                ' needs both texts to be numeric.
+                ' selected item itself, and that item would otherwise match its own number. Rows that
+                ' are not numbers are skipped.
                 If Not IsNumeric(Me.TextBox13.Text) Then
                     Me.TextBox13.Select()
                     MsgBox("Vã rog introduceti un numar curent valid!", MsgBoxStyle.Exclamation, "Eroare")
                     Exit Sub
                 End If
-                If CInt(frmFLUP.ListView1.SelectedItems(0).Text) <> CInt(Me.TextBox13.Text) Then
+                If Not IsNumeric(frmFLUP.ListView1.SelectedItems(0).Text) OrElse CInt(frmFLUP.ListView1.SelectedItems(0).Text) <> CInt(Me.TextBox13.Text) Then
                     'verific daca numarul curent exista
                     Dim x As Integer
                     For x = 0 To frmFLUP.ListView1.Items.Count - 1
-                        If CInt(Me.TextBox13.Text) = CInt(frmFLUP.ListView1.Items(x).Text) Then
+                        If IsNumeric(frmFLUP.ListView1.Items(x).Text) AndAlso CInt(Me.TextBox13.Text) = CInt(frmFLUP.ListView1.Items(x).Text) Then
                             MsgBox("Numãrul curent existã! Vã rog introduceti un numãr unic!", MsgBoxStyle.Exclamation, "Eroare")
                             Exit Sub
                         End If

@@ -27,9 +27,14 @@ Public Class frmModFisEIE
             MsgBox("Vã rog introduceti un numãr curent!", 48, "Eroare")
             Exit Sub
         End If
-        If bNrCrtUnice AndAlso CInt(frmFisEIE.ListView1.SelectedItems(0).Text) <> CInt(TextBox1.Text) Then
+        If bNrCrtUnice AndAlso Not IsNumeric(TextBox1.Text) Then
+            TextBox1.Select()
+            MsgBox("Vã rog introduceti un numãr curent valid!", 48, "Eroare")
+            Exit Sub
+        End If
+        If bNrCrtUnice AndAlso (Not IsNumeric(frmFisEIE.ListView1.SelectedItems(0).Text) OrElse CInt(frmFisEIE.ListView1.SelectedItems(0).Text) <> CInt(TextBox1.Text)) Then
             For i As Integer = 0 To (frmFisEIE.ListView1.Items.Count - 1)
-                If CInt(Me.TextBox1.Text) = CInt(frmFisEIE.ListView1.Items.Item(i).Text) Then
+                If IsNumeric(frmFisEIE.ListView1.Items.Item(i).Text) AndAlso CInt(Me.TextBox1.Text) = CInt(frmFisEIE.ListView1.Items.Item(i).Text) Then
                     MsgBox("Numãrul curent existã! Vã rog introduceti un numãr unic!", 48, "Eroare")
                     Exit Sub
                 End If

@@ -65,17 +65,16 @@ Public Class frmModFisUL
             Exit Sub
         End If
         ' The uniqueness check is skipped when the number is unchanged, so the entry is never
-        ' compared with itself. Both numbers are converted with CInt, so they are expected to be
-        ' numeric.
+        ' compared with itself. Rows that are not numbers are skipped.
         If bNrCrtUnice = True Then
             If Not IsNumeric(TextBox1.Text) Then
                 TextBox1.Select()
                 MsgBox("Vã rog introduceti un numãr curent valid!", MsgBoxStyle.Exclamation, "Eroare")
                 Exit Sub
             End If
-            If CInt(frmFisUL.ListView1.SelectedItems(0).Text) <> CInt(TextBox1.Text) Then
+            If Not IsNumeric(frmFisUL.ListView1.SelectedItems(0).Text) OrElse CInt(frmFisUL.ListView1.SelectedItems(0).Text) <> CInt(TextBox1.Text) Then
                 For i = 0 To frmFisUL.ListView1.Items.Count - 1
-                    If CInt(TextBox1.Text) = CInt(frmFisUL.ListView1.Items(i).Text) Then
+                    If IsNumeric(frmFisUL.ListView1.Items(i).Text) AndAlso CInt(TextBox1.Text) = CInt(frmFisUL.ListView1.Items(i).Text) Then
                         MsgBox("Numãrul curent existã! Vã rog introduceti un numãr unic!", MsgBoxStyle.Exclamation, "Eroare")
                         Exit Sub
                     End If

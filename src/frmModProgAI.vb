@@ -33,9 +33,9 @@ Public Class frmModProgAI
             End Try
             ' The check runs only when the number differs from the selected entry's, so keeping
             ' the same number never reports a clash with the entry itself.
-            If CInt(frmProgAI.ListView1.SelectedItems.Item(0).Text) <> CInt(TextBox1.Text) Then
+            If Not IsNumeric(frmProgAI.ListView1.SelectedItems.Item(0).Text) OrElse CInt(frmProgAI.ListView1.SelectedItems.Item(0).Text) <> CInt(TextBox1.Text) Then
                 For i = 0 To frmProgAI.ListView1.Items.Count - 1
-                    If CInt(TextBox1.Text) = CInt(frmProgAI.ListView1.Items.Item(i).Text) Then
+                    If IsNumeric(frmProgAI.ListView1.Items.Item(i).Text) AndAlso CInt(TextBox1.Text) = CInt(frmProgAI.ListView1.Items.Item(i).Text) Then
                         MsgBox("Numãrul curent existã! Vã rog introduceti un numãr unic!", MsgBoxStyle.Exclamation, "Eroare")
                         Exit Sub
                     End If

@@ -36,9 +36,9 @@ Public Class frmModProp
                 MsgBox("Vã rog introduceti un numãr curent valid!", MsgBoxStyle.Exclamation, "Eroare") : Exit Sub
             End Try
         End If
-        If bNrCrtUnice AndAlso CInt(frmProp.ListView1.SelectedItems(0).Text) <> CInt(TextBox1.Text) Then
+        If bNrCrtUnice AndAlso (Not IsNumeric(frmProp.ListView1.SelectedItems(0).Text) OrElse CInt(frmProp.ListView1.SelectedItems(0).Text) <> CInt(TextBox1.Text)) Then
             For i As Integer = 0 To frmProp.ListView1.Items.Count - 1
-                If CInt(TextBox1.Text) = CInt(frmProp.ListView1.Items(i).Text) Then
+                If IsNumeric(frmProp.ListView1.Items(i).Text) AndAlso CInt(TextBox1.Text) = CInt(frmProp.ListView1.Items(i).Text) Then
                     MsgBox("Numãrul curent existã! Vã rog introduceti un numãr unic!", MsgBoxStyle.Exclamation, "Eroare") : Exit Sub
                 End If
             Next

@@ -37,16 +37,16 @@ Public Class frmModRCTF
         'verificare Nr curent
         If GeneralProc.bNrCrtUnice Then
             ' Only a changed number is checked, so the loop below never matches the row being
-            ' edited. Values compare as integers, so "07" equals "7", and both texts must parse as
-            ' Integer.
+            ' edited. Values compare as integers, so "07" equals "7"; rows that are not numbers are
+            ' skipped.
             If Not IsNumeric(TextBox1.Text) Then
                 TextBox1.Select()
                 MsgBox("Vã rog introduceti un numãr curent valid!", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Eroare")
                 Exit Sub
             End If
-            If CInt(frmRCTF.ListView1.SelectedItems(0).Text) <> CInt(TextBox1.Text) Then
+            If Not IsNumeric(frmRCTF.ListView1.SelectedItems(0).Text) OrElse CInt(frmRCTF.ListView1.SelectedItems(0).Text) <> CInt(TextBox1.Text) Then
                 For i As Integer = 0 To frmRCTF.ListView1.Items.Count - 1
-                    If CInt(TextBox1.Text) = CInt(frmRCTF.ListView1.Items.Item(i).Text) Then
+                    If IsNumeric(frmRCTF.ListView1.Items.Item(i).Text) AndAlso CInt(TextBox1.Text) = CInt(frmRCTF.ListView1.Items.Item(i).Text) Then
                         MsgBox("Numãrul curent existã! Vã rog introduceti un numãr unic!", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Eroare")
                         Exit Sub
                     End If

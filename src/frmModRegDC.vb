@@ -35,11 +35,11 @@ Public Class frmModRegDC
                 Exit Sub
             End If
             ' Skip the scan when the number is unchanged, since the scan would otherwise match the
-            ' edited entry itself. CInt throws on non-numeric text in the list.
-            If CInt(frmRegDC.ListView1.SelectedItems(0).Text) <> CInt(TextBox1.Text) Then
+            ' edited entry itself. Rows that are not numbers are skipped.
+            If Not IsNumeric(frmRegDC.ListView1.SelectedItems(0).Text) OrElse CInt(frmRegDC.ListView1.SelectedItems(0).Text) <> CInt(TextBox1.Text) Then
 
                 For j As Integer = 0 To frmRegDC.ListView1.Items.Count - 1
-                    If CInt(TextBox1.Text) = CInt(frmRegDC.ListView1.Items(j).Text) Then
+                    If IsNumeric(frmRegDC.ListView1.Items(j).Text) AndAlso CInt(TextBox1.Text) = CInt(frmRegDC.ListView1.Items(j).Text) Then
                         MsgBox("Numãrul curent existã! Vã rog introduceti un numãr unic!", MsgBoxStyle.Exclamation, "Eroare")
                         Exit Sub
                     End If
