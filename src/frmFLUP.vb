@@ -263,6 +263,10 @@ Public Class frmFLUP
     Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem2.Click
 
         Dim response As MsgBoxResult
+        If ListView1.SelectedItems.Count = 0 Then
+            MsgBox("Selectati o FLUP mai întâi!", MsgBoxStyle.Exclamation, "Atentie!")
+            Exit Sub
+        End If
 
         response = MsgBox("Sunteti sigur cã doriti sã stergeti FLUP numãrul " + ListView1.SelectedItems(0).Text + " din " + ListView1.SelectedItems(0).SubItems(1).Text + " ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Sterge")
 

@@ -152,6 +152,10 @@ Public Class frmLstCS
     End Sub
     Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem2.Click
         Dim msgboxResult As MsgBoxResult
+        If ListView1.SelectedItems.Count = 0 Then
+            MsgBox("Selectati un contract de service mai întâi!", MsgBoxStyle.Exclamation, "Atentie!")
+            Exit Sub
+        End If
         msgboxResult = MsgBox("Sunteti sigur cã doriti sã stergeti contractul de service " + ListView1.SelectedItems(0).SubItems(1).Text + " ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Sterge")
         If msgboxResult = MsgBoxResult.Yes Then
             ListView1.Items.Remove(ListView1.SelectedItems(0))

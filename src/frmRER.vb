@@ -161,6 +161,10 @@ Public Class frmRER
 
     Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem2.Click
         Dim iAns As MsgBoxResult
+        If ListView1.SelectedItems.Count = 0 Then
+            MsgBox("Selectati o reclamatie mai întâi!", MsgBoxStyle.Exclamation, "Atentie!")
+            Exit Sub
+        End If
         iAns = MsgBox("Sunteti sigur cã doriti sã stergeti reclamatia numãrul " + ListView1.SelectedItems(0).Text + " din " + ListView1.SelectedItems(0).SubItems(1).Text + " ?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Sterge")
         If iAns = MsgBoxResult.Yes Then
             ListView1.Items.Remove(ListView1.SelectedItems(0))
