@@ -310,12 +310,12 @@ Public Class frmCA
         SaveFileDialog1.RestoreDirectory = True
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
-                ' The comparison is case-sensitive. A name ending in ".HTML", or in anything else,
+                ' The comparison ignores case, so ".HTML" exports too. A name ending in anything else
                 ' matches neither branch, and nothing is written and no message is shown.
-                If Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 5) = ".html" Then ' -- export HTML
+                If LCase(Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 5)) = ".html" Then ' -- export HTML
                     ExportaHTML(SaveFileDialog1.FileName, ListView1, "Chestionar de audit")
                 End If
-                If Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 4) = ".txt" Then ' -- export TXT
+                If LCase(Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 4)) = ".txt" Then ' -- export TXT
                     ExportaTXT(SaveFileDialog1.FileName, ListView1, "Chestionar de audit")
                 End If
             Catch ex As Exception

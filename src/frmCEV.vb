@@ -395,10 +395,10 @@ Public Class frmCEV
             Try
                 ' The format is chosen from the end of the file name. A name ending in neither
                 ' ".html" nor ".txt" writes nothing and shows no message.
-                If Strings.Right(SaveFileDialog1.FileName, 5) = ".html" Then
+                If LCase(Strings.Right(SaveFileDialog1.FileName, 5)) = ".html" Then
                     ExportaCa.ExportaHTML(SaveFileDialog1.FileName, ListView1, "Chestionare de evaluare furnizori")
                 End If
-                If Strings.Right(SaveFileDialog1.FileName, 4) = ".txt" Then
+                If LCase(Strings.Right(SaveFileDialog1.FileName, 4)) = ".txt" Then
                     ExportaCa.ExportaTXT(SaveFileDialog1.FileName, ListView1, "Chestionare de evaluare furnizori")
                 End If
             Catch exp As Exception

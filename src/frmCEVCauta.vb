@@ -224,7 +224,7 @@ Public Class frmCEVCauta
             Try
                 ' The format follows the ending of the chosen file name, not the selected filter.
                 ' A name with none of the three endings writes nothing and shows no message.
-                If Microsoft.VisualBasic.Right(Me.SaveFileDialog1.FileName, 4) = ".cev" Then
+                If LCase(Microsoft.VisualBasic.Right(Me.SaveFileDialog1.FileName, 4)) = ".cev" Then
                     Dim formatter As New Runtime.Serialization.Formatters.Binary.BinaryFormatter()
                     Using stream As New IO.FileStream(Me.SaveFileDialog1.FileName, IO.FileMode.Create)
 
@@ -234,11 +234,11 @@ Public Class frmCEVCauta
                     End Using
                 End If
 
-                If Microsoft.VisualBasic.Right(Me.SaveFileDialog1.FileName, 5) = ".html" Then
+                If LCase(Microsoft.VisualBasic.Right(Me.SaveFileDialog1.FileName, 5)) = ".html" Then
                     Call ExportaHTML(Me.SaveFileDialog1.FileName, Me.ListView1, "Rezultate cãutare")
                 End If
 
-                If Microsoft.VisualBasic.Right(Me.SaveFileDialog1.FileName, 4) = ".txt" Then
+                If LCase(Microsoft.VisualBasic.Right(Me.SaveFileDialog1.FileName, 4)) = ".txt" Then
                     Call ExportaTXT(Me.SaveFileDialog1.FileName, Me.ListView1, "Rezultate cãutare")
                 End If
             Catch ex As Exception

@@ -182,16 +182,16 @@ Public Class frmCauta
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
                 Dim sExt As String = sTipFisier.Substring(sTipFisier.LastIndexOf("*") + 1)
-                If SaveFileDialog1.FileName.EndsWith(sExt) Then
+                If SaveFileDialog1.FileName.EndsWith(sExt, StringComparison.OrdinalIgnoreCase) Then
                     Using BinaryWriteStream As New FileStream(SaveFileDialog1.FileName, FileMode.Create)
                         Dim bin As New BinaryFormatter
                         bin.Serialize(BinaryWriteStream, New ArrayList(ListView1.Items))
                     End Using
                 End If
-                If SaveFileDialog1.FileName.EndsWith(".html") Then
+                If SaveFileDialog1.FileName.EndsWith(".html", StringComparison.OrdinalIgnoreCase) Then
                     ExportaHTML(SaveFileDialog1.FileName, ListView1, "Rezultate cãutare")
                 End If
-                If SaveFileDialog1.FileName.EndsWith(".txt") Then
+                If SaveFileDialog1.FileName.EndsWith(".txt", StringComparison.OrdinalIgnoreCase) Then
                     ExportaTXT(SaveFileDialog1.FileName, ListView1, "Rezultate cãutare")
                 End If
             Catch ex As Exception

@@ -423,13 +423,13 @@ Public Class frmFLUP
 
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
-                ' Only names ending in lower-case ".html" or ".txt" trigger an export. Any other
+                ' Only names ending in ".html" or ".txt", in any case, trigger an export. Any other
                 ' ending leaves the dialog closed with nothing written and no message.
-                If Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 5) = ".html" Then
+                If LCase(Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 5)) = ".html" Then
                     Call ExportaCa.ExportaHTML(SaveFileDialog1.FileName, ListView1, "Fise de lansare si urmãrire proiectare")
                 End If
 
-                If Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 4) = ".txt" Then
+                If LCase(Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 4)) = ".txt" Then
                     Call ExportaCa.ExportaTXT(SaveFileDialog1.FileName, ListView1, "Fise de lansare si urmãrire proiectare")
                 End If
             Catch ex As Exception

@@ -366,12 +366,12 @@ Public Class frmFP
         SaveFileDialog1.RestoreDirectory = True
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
-                ' Only names ending exactly in ".html" or ".txt" export anything. Any other ending
+                ' Only names ending in ".html" or ".txt", in any case, export anything. Any other ending
                 ' writes nothing and shows no message.
-                If Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 5) = ".html" Then
+                If LCase(Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 5)) = ".html" Then
                     ExportaHTML(SaveFileDialog1.FileName, ListView1, "Fise personale")
                 End If
-                If Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 4) = ".txt" Then
+                If LCase(Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 4)) = ".txt" Then
                     ExportaTXT(SaveFileDialog1.FileName, ListView1, "Fise personale")
                 End If
             Catch ex As Exception

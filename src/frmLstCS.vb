@@ -272,10 +272,10 @@ Public Class frmLstCS
             .RestoreDirectory = True
             If .ShowDialog() = DialogResult.OK Then
                 Try
-                    If Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 5) = ".html" Then
+                    If LCase(Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 5)) = ".html" Then
                         ExportaHTML(SaveFileDialog1.FileName, ListView1, "Lista contractelor de service")
                     End If
-                    If Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 4) = ".txt" Then
+                    If LCase(Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 4)) = ".txt" Then
                         ExportaTXT(SaveFileDialog1.FileName, ListView1, "Lista contractelor de service")
                     End If
                 Catch ex As Exception

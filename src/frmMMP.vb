@@ -447,10 +447,10 @@ Public Class frmMMP
 
             Try
                 'Select the correct export by extension
-                If Strings.Right(SaveFileDialog1.FileName, 5) = ".html" Then
+                If LCase(Strings.Right(SaveFileDialog1.FileName, 5)) = ".html" Then
                     ExportaCa.ExportaHTML(SaveFileDialog1.FileName, ListView1, "Matrice de monitorizare a proceselor")
                 End If
-                If Strings.Right(SaveFileDialog1.FileName, 4) = ".txt" Then
+                If LCase(Strings.Right(SaveFileDialog1.FileName, 4)) = ".txt" Then
                     'TXT
                     ExportaCa.ExportaTXT(SaveFileDialog1.FileName, ListView1, "Matrice de monitorizare a proceselor")
                 End If

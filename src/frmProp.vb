@@ -297,10 +297,10 @@ Public Class frmProp
 
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
-                If Strings.Right(SaveFileDialog1.FileName, 5) = ".html" Then
+                If LCase(Strings.Right(SaveFileDialog1.FileName, 5)) = ".html" Then
                     Call ExportaHTML(SaveFileDialog1.FileName, ListView1, "Tabel centralizator cu propuneri")
                 End If
-                If Strings.Right(SaveFileDialog1.FileName, 4) = ".txt" Then
+                If LCase(Strings.Right(SaveFileDialog1.FileName, 4)) = ".txt" Then
                     Call ExportaTXT(SaveFileDialog1.FileName, ListView1, "Tabel centralizator cu propuneri")
                 End If
             Catch ex As Exception

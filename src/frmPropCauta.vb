@@ -208,10 +208,10 @@ Public Class frmPropCauta
 
         If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
             Try
-                ' The format is chosen by the file name suffix, compared case-sensitively. A name
+                ' The format is chosen by the file name suffix, compared ignoring case. A name
                 ' ending in anything other than .tcp, .html or .txt writes nothing and shows no
                 ' message.
-                If Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 4) = ".tcp" Then
+                If LCase(Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 4)) = ".tcp" Then
                     'write arraylist
                     Dim Formatter As BinaryFormatter = New BinaryFormatter() 'form - serializer.
                     ' FileMode.Create overwrites an existing file of the same name.
@@ -224,11 +224,11 @@ Public Class frmPropCauta
                     'write arraylist
                 End If
 
-                If Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 5) = ".html" Then
+                If LCase(Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 5)) = ".html" Then
                     Call ExportaHTML(SaveFileDialog1.FileName, ListView1, "Rezultate cãutare")
                 End If
 
-                If Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 4) = ".txt" Then
+                If LCase(Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 4)) = ".txt" Then
                     Call ExportaTXT(SaveFileDialog1.FileName, ListView1, "Rezultate cãutare")
                 End If
 

@@ -276,10 +276,10 @@ Public Class frmRER
         SaveFileDialog1.RestoreDirectory = True
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
-                If Strings.Right(SaveFileDialog1.FileName, 5) = ".html" Then
+                If LCase(Strings.Right(SaveFileDialog1.FileName, 5)) = ".html" Then
                     ExportaCa.ExportaHTML(SaveFileDialog1.FileName, ListView1, "Registru evidentã reclamatii")
                 End If
-                If Strings.Right(SaveFileDialog1.FileName, 4) = ".txt" Then
+                If LCase(Strings.Right(SaveFileDialog1.FileName, 4)) = ".txt" Then
                     ExportaCa.ExportaTXT(SaveFileDialog1.FileName, ListView1, "Registru evidentã reclamatii")
                 End If
             Catch ex As Exception

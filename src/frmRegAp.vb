@@ -244,11 +244,11 @@ Public Class frmRegAp
         SaveFileDialog1.RestoreDirectory = True
         If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
             Try
-                If Strings.Right(SaveFileDialog1.FileName, 5) = ".html" Then
+                If LCase(Strings.Right(SaveFileDialog1.FileName, 5)) = ".html" Then
                     'formatare html
                     ExportaHTML(SaveFileDialog1.FileName, ListView1, "Registru aprovizionare")
                 End If
-                If Strings.Right(SaveFileDialog1.FileName, 4) = ".txt" Then
+                If LCase(Strings.Right(SaveFileDialog1.FileName, 4)) = ".txt" Then
                     'formatare txt
                     ExportaTXT(SaveFileDialog1.FileName, ListView1, "Registru aprovizionare")
                 End If

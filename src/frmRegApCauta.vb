@@ -151,7 +151,7 @@ Public Class frmRegApCauta
             Try
                 ' The format is picked only from the file name's ending. A name ending in none of
                 ' the three writes nothing and shows no message.
-                If Microsoft.VisualBasic.Strings.Right(SaveFileDialog1.FileName, 4) = ".rap" Then
+                If LCase(Microsoft.VisualBasic.Strings.Right(SaveFileDialog1.FileName, 4)) = ".rap" Then
                     Dim serializer As New BinaryFormatter
                     Using fs As New FileStream(SaveFileDialog1.FileName, FileMode.Create)
                         ' The .rap file holds the result items as an ArrayList of ListViewItem, so
@@ -159,10 +159,10 @@ Public Class frmRegApCauta
                         serializer.Serialize(fs, New ArrayList(ListView1.Items))
                     End Using
                 End If
-                If Microsoft.VisualBasic.Strings.Right(SaveFileDialog1.FileName, 5) = ".html" Then
+                If LCase(Microsoft.VisualBasic.Strings.Right(SaveFileDialog1.FileName, 5)) = ".html" Then
                     ExportaHTML(SaveFileDialog1.FileName, ListView1, "Rezultate cãutare")
                 End If
-                If Microsoft.VisualBasic.Strings.Right(SaveFileDialog1.FileName, 4) = ".txt" Then
+                If LCase(Microsoft.VisualBasic.Strings.Right(SaveFileDialog1.FileName, 4)) = ".txt" Then
                     ExportaTXT(SaveFileDialog1.FileName, ListView1, "Rezultate cãutare")
                 End If
             Catch ex As Exception

@@ -332,12 +332,12 @@ Public Class frmRegOT
 
         If SaveFileDialog1.ShowDialog = DialogResult.OK Then
             Try
-                If Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 5) = ".html" Then
+                If LCase(Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 5)) = ".html" Then
                     ' export HTML
                     ExportaCa.ExportaHTML(SaveFileDialog1.FileName, ListView1, "Registru oferte transmise")
                 End If
 
-                If Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 4) = ".txt" Then
+                If LCase(Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 4)) = ".txt" Then
                     ' export TXT
                     ExportaCa.ExportaTXT(SaveFileDialog1.FileName, ListView1, "Registru oferte transmise")
                 End If

@@ -447,9 +447,9 @@ Public Class frmRegOTCauta
 
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
-                ' The format is chosen by a case-sensitive test on the file name's ending. A name
+                ' The format is chosen by a case-insensitive test on the file name's ending. A name
                 ' with any other ending writes no file and shows no error.
-                If Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 4) = ".rtr" Then
+                If LCase(Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 4)) = ".rtr" Then
                     Dim BinaryWriteStream As System.IO.FileStream
                     Dim bin As BinaryFormatter = New BinaryFormatter
                     BinaryWriteStream = New FileStream(SaveFileDialog1.FileName, FileMode.Create)
@@ -462,11 +462,11 @@ Public Class frmRegOTCauta
                     End Try
                 End If ' End RTR
 
-                If Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 5) = ".html" Then
+                If LCase(Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 5)) = ".html" Then
                     ExportaHTML(SaveFileDialog1.FileName, ListView1, "Rezultate cãutare")
                 End If
 
-                If Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 4) = ".txt" Then
+                If LCase(Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 4)) = ".txt" Then
                     ExportaTXT(SaveFileDialog1.FileName, ListView1, "Rezultate cãutare")
                 End If
 

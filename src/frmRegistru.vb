@@ -273,10 +273,10 @@ Public Class frmRegistru
         SaveFileDialog1.RestoreDirectory = True
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
-                If SaveFileDialog1.FileName.EndsWith(".html") Then
+                If SaveFileDialog1.FileName.EndsWith(".html", StringComparison.OrdinalIgnoreCase) Then
                     ExportaHTML(SaveFileDialog1.FileName, ListView1, sTitlu)
                 End If
-                If SaveFileDialog1.FileName.EndsWith(".txt") Then
+                If SaveFileDialog1.FileName.EndsWith(".txt", StringComparison.OrdinalIgnoreCase) Then
                     ExportaTXT(SaveFileDialog1.FileName, ListView1, sTitlu)
                 End If
             Catch ex As Exception
