@@ -15,7 +15,7 @@ Public Class frmAddFisEIE
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         If TextBox1.Text.Length = 0 Then
-            MsgBox("Vã rog introduceti un numãr curent!", 48, "Eroare")
+            MsgBox("Vã rog introduceti un numãr curent!", MsgBoxStyle.Exclamation, "Eroare")
             Exit Sub
         End If
 
@@ -24,10 +24,10 @@ Public Class frmAddFisEIE
             Try
                 nr = CInt(Me.TextBox1.Text)
             Catch ex As InvalidCastException
-                MsgBox("Vã rog introduceti un numãr curent valid!", 48, "Eroare")
+                MsgBox("Vã rog introduceti un numãr curent valid!", MsgBoxStyle.Exclamation, "Eroare")
                 Exit Sub
             Catch ex As OverflowException
-                MsgBox("Vã rog introduceti un numãr curent valid!", 48, "Eroare")
+                MsgBox("Vã rog introduceti un numãr curent valid!", MsgBoxStyle.Exclamation, "Eroare")
                 Exit Sub
             End Try
             For i As Integer = 0 To (frmFisEIE.ListView1.Items.Count - 1)
@@ -42,7 +42,7 @@ Public Class frmAddFisEIE
                     Continue For
                 End Try
                 If nr = nrL Then
-                    MsgBox("Numãrul curent existã! Vã rog sã introduceti un numãr unic!", 48, "Eroare")
+                    MsgBox("Numãrul curent existã! Vã rog sã introduceti un numãr unic!", MsgBoxStyle.Exclamation, "Eroare")
                     Exit Sub
                 End If
             Next
@@ -84,7 +84,7 @@ Public Class frmAddFisEIE
         TextBox7.Text = ""
         ' Style 36 is a question icon with Yes/No buttons, and 48 is the warning icon. The text
         ' fields are cleared whatever the answer; only the list waits for Yes.
-        Dim r As MsgBoxResult = MsgBox("Sunteti sigur cã doriti sã goliti si lista interventiilor?", 36, "Sterge")
+        Dim r As MsgBoxResult = MsgBox("Sunteti sigur cã doriti sã goliti si lista interventiilor?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Sterge")
         If r = vbYes Then
             ListView1.Items.Clear()
         End If
@@ -94,7 +94,7 @@ Public Class frmAddFisEIE
         ' This limits a sheet to eight interventions; Add is refused once the list holds exactly
         ' 8.
         If ListView1.Items.Count = 8 Then
-            MsgBox("Pe o fisã de evidentã pot fi adãugate maxim 8 interventii!" & vbNewLine & "Pentru a adauga mai multe interventii, creati o nouã fisã de evidentã!", 48, "Atentie")
+            MsgBox("Pe o fisã de evidentã pot fi adãugate maxim 8 interventii!" & vbNewLine & "Pentru a adauga mai multe interventii, creati o nouã fisã de evidentã!", MsgBoxStyle.Exclamation, "Atentie")
             Exit Sub
         End If
         frmAddIntE_A.ShowDialog()
@@ -102,11 +102,11 @@ Public Class frmAddFisEIE
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         If ListView1.Items.Count = 0 Then
-            MsgBox("Lista este goalã!", 48, "Atentie!")
+            MsgBox("Lista este goalã!", MsgBoxStyle.Exclamation, "Atentie!")
             Exit Sub
         End If
         If ListView1.SelectedItems.Count = 0 Then
-            MsgBox("Selectati o interventie mai întâi!", 48, "Atentie!")
+            MsgBox("Selectati o interventie mai întâi!", MsgBoxStyle.Exclamation, "Atentie!")
             Exit Sub
         End If
         frmModIntE_A.ShowDialog()
@@ -114,14 +114,14 @@ Public Class frmAddFisEIE
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         If ListView1.Items.Count = 0 Then
-            MsgBox("Lista este goalã!", 48, "Atentie!")
+            MsgBox("Lista este goalã!", MsgBoxStyle.Exclamation, "Atentie!")
             Exit Sub
         End If
         If ListView1.SelectedItems.Count = 0 Then
-            MsgBox("Selectati o interventie mai întâi!", 48, "Atentie!")
+            MsgBox("Selectati o interventie mai întâi!", MsgBoxStyle.Exclamation, "Atentie!")
             Exit Sub
         End If
-        Dim r As MsgBoxResult = MsgBox("Sunteti sigur cã doriti sã stergeti interventia numãrul " & ListView1.SelectedItems.Item(0).Text & " din data " & ListView1.SelectedItems.Item(0).SubItems(1).Text & " ?", 36, "Sterge")
+        Dim r As MsgBoxResult = MsgBox("Sunteti sigur cã doriti sã stergeti interventia numãrul " & ListView1.SelectedItems.Item(0).Text & " din data " & ListView1.SelectedItems.Item(0).SubItems(1).Text & " ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Sterge")
         If r = vbYes Then
             ListView1.Items.Remove(ListView1.SelectedItems.Item(0))
         End If
@@ -129,11 +129,11 @@ Public Class frmAddFisEIE
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         If ListView1.Items.Count = 0 Then
-            MsgBox("Lista este goalã!", 48, "Atentie!")
+            MsgBox("Lista este goalã!", MsgBoxStyle.Exclamation, "Atentie!")
             Exit Sub
         End If
         If ListView1.SelectedItems.Count = 0 Then
-            MsgBox("Selectati o interventie mai întâi!", 48, "Atentie!")
+            MsgBox("Selectati o interventie mai întâi!", MsgBoxStyle.Exclamation, "Atentie!")
             Exit Sub
         End If
         MoveListViewItem(Me.ListView1, True)
@@ -141,11 +141,11 @@ Public Class frmAddFisEIE
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         If ListView1.Items.Count = 0 Then
-            MsgBox("Lista este goalã!", 48, "Atentie!")
+            MsgBox("Lista este goalã!", MsgBoxStyle.Exclamation, "Atentie!")
             Exit Sub
         End If
         If ListView1.SelectedItems.Count = 0 Then
-            MsgBox("Selectati o interventie mai întâi!", 48, "Atentie!")
+            MsgBox("Selectati o interventie mai întâi!", MsgBoxStyle.Exclamation, "Atentie!")
             Exit Sub
         End If
         MoveListViewItem(Me.ListView1, False)
@@ -188,14 +188,14 @@ Public Class frmAddFisEIE
                 MoveListViewItem(Me.ListView1, False)
             Case Keys.Delete
                 If ListView1.Items.Count = 0 Then
-                    MsgBox("Lista este goalã!", 48, "Atentie!")
+                    MsgBox("Lista este goalã!", MsgBoxStyle.Exclamation, "Atentie!")
                     Exit Sub
                 End If
                 If ListView1.SelectedItems.Count = 0 Then
-                    MsgBox("Selectati o interventie mai întâi!", 48, "Atentie!")
+                    MsgBox("Selectati o interventie mai întâi!", MsgBoxStyle.Exclamation, "Atentie!")
                     Exit Sub
                 End If
-                Dim r As MsgBoxResult = MsgBox("Sunteti sigur cã doriti sã stergeti interventia numãrul " & ListView1.SelectedItems.Item(0).Text & " din data " & ListView1.SelectedItems.Item(0).SubItems(1).Text & " ?", 36, "Sterge")
+                Dim r As MsgBoxResult = MsgBox("Sunteti sigur cã doriti sã stergeti interventia numãrul " & ListView1.SelectedItems.Item(0).Text & " din data " & ListView1.SelectedItems.Item(0).SubItems(1).Text & " ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Sterge")
                 If r = vbYes Then
                     ListView1.Items.Remove(ListView1.SelectedItems.Item(0))
                 End If

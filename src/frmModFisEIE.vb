@@ -24,18 +24,18 @@ Public Class frmModFisEIE
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         If TextBox1.Text.Length = 0 Then
             TextBox1.Select()
-            MsgBox("Vã rog introduceti un numãr curent!", 48, "Eroare")
+            MsgBox("Vã rog introduceti un numãr curent!", MsgBoxStyle.Exclamation, "Eroare")
             Exit Sub
         End If
         If bNrCrtUnice AndAlso Not IsNumeric(TextBox1.Text) Then
             TextBox1.Select()
-            MsgBox("Vã rog introduceti un numãr curent valid!", 48, "Eroare")
+            MsgBox("Vã rog introduceti un numãr curent valid!", MsgBoxStyle.Exclamation, "Eroare")
             Exit Sub
         End If
         If bNrCrtUnice AndAlso (Not IsNumeric(frmFisEIE.ListView1.SelectedItems(0).Text) OrElse CInt(frmFisEIE.ListView1.SelectedItems(0).Text) <> CInt(TextBox1.Text)) Then
             For i As Integer = 0 To (frmFisEIE.ListView1.Items.Count - 1)
                 If IsNumeric(frmFisEIE.ListView1.Items.Item(i).Text) AndAlso CInt(Me.TextBox1.Text) = CInt(frmFisEIE.ListView1.Items.Item(i).Text) Then
-                    MsgBox("Numãrul curent existã! Vã rog introduceti un numãr unic!", 48, "Eroare")
+                    MsgBox("Numãrul curent existã! Vã rog introduceti un numãr unic!", MsgBoxStyle.Exclamation, "Eroare")
                     Exit Sub
                 End If
             Next
@@ -56,7 +56,7 @@ Public Class frmModFisEIE
         For Each t As TextBox In {TextBox1, TextBox2, TextBox3, TextBox4, TextBox5, TextBox7}
             t.Text = ""
         Next
-        If MsgBox("Sunteti sigur cã doriti sã goliti si lista interventiilor?", 36, "Sterge") = vbYes Then
+        If MsgBox("Sunteti sigur cã doriti sã goliti si lista interventiilor?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Sterge") = vbYes Then
             ListView1.Items.Clear()
         End If
     End Sub
@@ -64,11 +64,11 @@ Public Class frmModFisEIE
 #Region "Interventii"
     Private Function InterventieSelectata() As Boolean
         If ListView1.Items.Count = 0 Then
-            MsgBox("Lista este goalã!", 48, "Atentie!")
+            MsgBox("Lista este goalã!", MsgBoxStyle.Exclamation, "Atentie!")
             Return False
         End If
         If ListView1.SelectedItems.Count = 0 Then
-            MsgBox("Selectati o interventie mai întâi!", 48, "Atentie!")
+            MsgBox("Selectati o interventie mai întâi!", MsgBoxStyle.Exclamation, "Atentie!")
             Return False
         End If
         Return True
@@ -76,14 +76,14 @@ Public Class frmModFisEIE
 
     Private Sub StergeInterventie()
         If Not InterventieSelectata() Then Exit Sub
-        If MsgBox("Sunteti sigur cã doriti sã stergeti interventia numãrul " & ListView1.SelectedItems.Item(0).Text & " din data " & ListView1.SelectedItems.Item(0).SubItems(1).Text & " ?", 36, "Sterge") = vbYes Then
+        If MsgBox("Sunteti sigur cã doriti sã stergeti interventia numãrul " & ListView1.SelectedItems.Item(0).Text & " din data " & ListView1.SelectedItems.Item(0).SubItems(1).Text & " ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Sterge") = vbYes Then
             ListView1.Items.Remove(ListView1.SelectedItems.Item(0))
         End If
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If ListView1.Items.Count = 8 Then
-            MsgBox("Pe o fisã de evidentã pot fi adãugate maxim 8 interventii!" & vbNewLine & "Pentru a adauga mai multe interventii, creati o nouã fisã de evidentã!", 48, "Atentie")
+            MsgBox("Pe o fisã de evidentã pot fi adãugate maxim 8 interventii!" & vbNewLine & "Pentru a adauga mai multe interventii, creati o nouã fisã de evidentã!", MsgBoxStyle.Exclamation, "Atentie")
             Exit Sub
         End If
         frmAddIntE_M.ShowDialog()
