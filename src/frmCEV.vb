@@ -11,20 +11,20 @@ Public Class frmCEV
         ans = MsgBox("Sunteti sigur cã doriti sã închideti chestionarele de evaluare a aptitudinii calitate a furnizorilor?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "isoAssist")
         If ans = MsgBoxResult.Yes Then
             If bSaveColumnSize Then
-                Dim RegEditCoSize As New AppSettings(AppSettings.Config.PrivateFile)
+                Dim mySettings As New AppSettings(AppSettings.Config.PrivateFile)
                 ' These eleven keys must match the ones read in frmCEV_Load, in the same column
                 ' order.
-                RegEditCoSize.SaveSetting("ChestEvalACFNrCrt", ListView1.Columns(0).Width)
-                RegEditCoSize.SaveSetting("ChestEvalACFData", ListView1.Columns(1).Width)
-                RegEditCoSize.SaveSetting("ChestEvalACFDenFurn", ListView1.Columns(2).Width)
-                RegEditCoSize.SaveSetting("ChestEvalACFAdresa", ListView1.Columns(3).Width)
-                RegEditCoSize.SaveSetting("ChestEvalACFPersCont", ListView1.Columns(4).Width)
-                RegEditCoSize.SaveSetting("ChestEvalACFTel", ListView1.Columns(5).Width)
-                RegEditCoSize.SaveSetting("ChestEvalACFFax", ListView1.Columns(6).Width)
-                RegEditCoSize.SaveSetting("ChestEvalACFEMail", ListView1.Columns(7).Width)
-                RegEditCoSize.SaveSetting("ChestEvalACFGamaArt", ListView1.Columns(8).Width)
-                RegEditCoSize.SaveSetting("ChestEvalACFIntocmit", ListView1.Columns(9).Width)
-                RegEditCoSize.SaveSetting("ChestEvalACFObs", ListView1.Columns(10).Width)
+                mySettings.SaveSetting("ChestEvalACFNrCrt", ListView1.Columns(0).Width)
+                mySettings.SaveSetting("ChestEvalACFData", ListView1.Columns(1).Width)
+                mySettings.SaveSetting("ChestEvalACFDenFurn", ListView1.Columns(2).Width)
+                mySettings.SaveSetting("ChestEvalACFAdresa", ListView1.Columns(3).Width)
+                mySettings.SaveSetting("ChestEvalACFPersCont", ListView1.Columns(4).Width)
+                mySettings.SaveSetting("ChestEvalACFTel", ListView1.Columns(5).Width)
+                mySettings.SaveSetting("ChestEvalACFFax", ListView1.Columns(6).Width)
+                mySettings.SaveSetting("ChestEvalACFEMail", ListView1.Columns(7).Width)
+                mySettings.SaveSetting("ChestEvalACFGamaArt", ListView1.Columns(8).Width)
+                mySettings.SaveSetting("ChestEvalACFIntocmit", ListView1.Columns(9).Width)
+                mySettings.SaveSetting("ChestEvalACFObs", ListView1.Columns(10).Width)
             End If
             Me.Dispose()
         ElseIf ans = MsgBoxResult.No Then
@@ -52,73 +52,73 @@ Public Class frmCEV
     Private Sub frmCEV_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ListView1.Items.Clear()
         If bSaveColumnSize Then
-            Dim RegEditCoSize As New AppSettings(AppSettings.Config.PrivateFile)
-            If RegEditCoSize.GetSetting("ChestEvalACFNrCrt") = "" Then
+            Dim mySettings As New AppSettings(AppSettings.Config.PrivateFile)
+            If mySettings.GetSetting("ChestEvalACFNrCrt") = "" Then
                 ListView1.Columns(0).Width = 45
             Else
                 ' A stored value that is not numeric makes the implicit conversion to Integer
                 ' throw here.
-                ListView1.Columns(0).Width = RegEditCoSize.GetSetting("ChestEvalACFNrCrt")
+                ListView1.Columns(0).Width = mySettings.GetSetting("ChestEvalACFNrCrt")
             End If
 
-            If RegEditCoSize.GetSetting("ChestEvalACFData") = "" Then
+            If mySettings.GetSetting("ChestEvalACFData") = "" Then
                 ListView1.Columns(1).Width = 70
             Else
-                ListView1.Columns(1).Width = RegEditCoSize.GetSetting("ChestEvalACFData")
+                ListView1.Columns(1).Width = mySettings.GetSetting("ChestEvalACFData")
             End If
 
-            If RegEditCoSize.GetSetting("ChestEvalACFDenFurn") = "" Then
+            If mySettings.GetSetting("ChestEvalACFDenFurn") = "" Then
                 ListView1.Columns(2).Width = 100
             Else
-                ListView1.Columns(2).Width = RegEditCoSize.GetSetting("ChestEvalACFDenFurn")
+                ListView1.Columns(2).Width = mySettings.GetSetting("ChestEvalACFDenFurn")
             End If
 
-            If RegEditCoSize.GetSetting("ChestEvalACFAdresa") = "" Then
+            If mySettings.GetSetting("ChestEvalACFAdresa") = "" Then
                 ListView1.Columns(3).Width = 53
             Else
-                ListView1.Columns(3).Width = RegEditCoSize.GetSetting("ChestEvalACFAdresa")
+                ListView1.Columns(3).Width = mySettings.GetSetting("ChestEvalACFAdresa")
             End If
 
-            If RegEditCoSize.GetSetting("ChestEvalACFPersCont") = "" Then
+            If mySettings.GetSetting("ChestEvalACFPersCont") = "" Then
                 ListView1.Columns(4).Width = 45
             Else
-                ListView1.Columns(4).Width = RegEditCoSize.GetSetting("ChestEvalACFPersCont")
+                ListView1.Columns(4).Width = mySettings.GetSetting("ChestEvalACFPersCont")
             End If
 
-            If RegEditCoSize.GetSetting("ChestEvalACFTel") = "" Then
+            If mySettings.GetSetting("ChestEvalACFTel") = "" Then
                 ListView1.Columns(5).Width = 45
             Else
-                ListView1.Columns(5).Width = RegEditCoSize.GetSetting("ChestEvalACFTel")
+                ListView1.Columns(5).Width = mySettings.GetSetting("ChestEvalACFTel")
             End If
 
-            If RegEditCoSize.GetSetting("ChestEvalACFFax") = "" Then
+            If mySettings.GetSetting("ChestEvalACFFax") = "" Then
                 ListView1.Columns(6).Width = 45
             Else
-                ListView1.Columns(6).Width = RegEditCoSize.GetSetting("ChestEvalACFFax")
+                ListView1.Columns(6).Width = mySettings.GetSetting("ChestEvalACFFax")
             End If
 
-            If RegEditCoSize.GetSetting("ChestEvalACFEMail") = "" Then
+            If mySettings.GetSetting("ChestEvalACFEMail") = "" Then
                 ListView1.Columns(7).Width = 45
             Else
-                ListView1.Columns(7).Width = RegEditCoSize.GetSetting("ChestEvalACFEMail")
+                ListView1.Columns(7).Width = mySettings.GetSetting("ChestEvalACFEMail")
             End If
 
-            If RegEditCoSize.GetSetting("ChestEvalACFGamaArt") = "" Then
+            If mySettings.GetSetting("ChestEvalACFGamaArt") = "" Then
                 ListView1.Columns(8).Width = 45
             Else
-                ListView1.Columns(8).Width = RegEditCoSize.GetSetting("ChestEvalACFGamaArt")
+                ListView1.Columns(8).Width = mySettings.GetSetting("ChestEvalACFGamaArt")
             End If
 
-            If RegEditCoSize.GetSetting("ChestEvalACFIntocmit") = "" Then
+            If mySettings.GetSetting("ChestEvalACFIntocmit") = "" Then
                 ListView1.Columns(9).Width = 45
             Else
-                ListView1.Columns(9).Width = RegEditCoSize.GetSetting("ChestEvalACFIntocmit")
+                ListView1.Columns(9).Width = mySettings.GetSetting("ChestEvalACFIntocmit")
             End If
 
-            If RegEditCoSize.GetSetting("ChestEvalACFObs") = "" Then
+            If mySettings.GetSetting("ChestEvalACFObs") = "" Then
                 ListView1.Columns(10).Width = 45
             Else
-                ListView1.Columns(10).Width = RegEditCoSize.GetSetting("ChestEvalACFObs")
+                ListView1.Columns(10).Width = mySettings.GetSetting("ChestEvalACFObs")
             End If
 
         End If

@@ -180,7 +180,7 @@ Public Class frmFisULTip
     ''' advances pageCount, so the page number is the item index plus one.
     ''' </summary>
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
-        Dim am As AppSettings
+        Dim mySettings As AppSettings
 
         Dim iLineXPos As Single = 35
         Dim texttoprint As String = ""
@@ -204,7 +204,7 @@ Public Class frmFisULTip
         'Table0 -1st row:firma / 2nd row: Formular
         rectArea = New RectangleF(iLineXPos, iLineYStart, 275, 60)
         drawFormat = New StringFormat(StringFormatFlags.NoClip)
-        am = New AppSettings(AppSettings.Config.PrivateFile)
+        mySettings = New AppSettings(AppSettings.Config.PrivateFile)
         drawFormat.Alignment = StringAlignment.Center
         drawFormat.HotkeyPrefix = Drawing.Text.HotkeyPrefix.None
 
@@ -217,10 +217,10 @@ Public Class frmFisULTip
         ' the cell.
         rectArea = New RectangleF(iLineXPos, iLineYStart + 85, 275, 35)
         ' An empty setting falls back to the fixed form code.
-        If am.GetSetting("CFFiseDeUrmLucr") = "" Then
+        If mySettings.GetSetting("CFFiseDeUrmLucr") = "" Then
             e.Graphics.DrawString("Formular Cod: F-7.5.1-03/1.1", fontItem, Brushes.Black, rectArea, drawFormat)
         Else
-            e.Graphics.DrawString("Formular Cod: " & am.GetSetting("CFFiseDeUrmLucr"), fontItem, Brushes.Black, rectArea, drawFormat)
+            e.Graphics.DrawString("Formular Cod: " & mySettings.GetSetting("CFFiseDeUrmLucr"), fontItem, Brushes.Black, rectArea, drawFormat)
         End If
 
         'Table1

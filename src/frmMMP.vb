@@ -67,17 +67,17 @@ Public Class frmMMP
             If bSaveColumnSize = True Then
                 ' Widths are saved by column index. The key order must match the order that Load
                 ' reads back.
-                Dim sfrmMMP As New AppSettings(AppSettings.Config.PrivateFile)
+                Dim mySettings As New AppSettings(AppSettings.Config.PrivateFile)
                 'Save settings
-                sfrmMMP.SaveSetting("MMPNrCrt", ListView1.Columns(0).Width)
-                sfrmMMP.SaveSetting("MMPDenPro", ListView1.Columns(1).Width)
-                sfrmMMP.SaveSetting("MMPTipPro", ListView1.Columns(2).Width)
-                sfrmMMP.SaveSetting("MMPDocSMC", ListView1.Columns(3).Width)
-                sfrmMMP.SaveSetting("MMPCapISO", ListView1.Columns(4).Width)
-                sfrmMMP.SaveSetting("MMPProdPro", ListView1.Columns(5).Width)
-                sfrmMMP.SaveSetting("MMPColab", ListView1.Columns(6).Width)
-                sfrmMMP.SaveSetting("MMPClient", ListView1.Columns(7).Width)
-                sfrmMMP.SaveSetting("MMPIndPerf", ListView1.Columns(8).Width)
+                mySettings.SaveSetting("MMPNrCrt", ListView1.Columns(0).Width)
+                mySettings.SaveSetting("MMPDenPro", ListView1.Columns(1).Width)
+                mySettings.SaveSetting("MMPTipPro", ListView1.Columns(2).Width)
+                mySettings.SaveSetting("MMPDocSMC", ListView1.Columns(3).Width)
+                mySettings.SaveSetting("MMPCapISO", ListView1.Columns(4).Width)
+                mySettings.SaveSetting("MMPProdPro", ListView1.Columns(5).Width)
+                mySettings.SaveSetting("MMPColab", ListView1.Columns(6).Width)
+                mySettings.SaveSetting("MMPClient", ListView1.Columns(7).Width)
+                mySettings.SaveSetting("MMPIndPerf", ListView1.Columns(8).Width)
             End If
             ' Runs only after Yes. The No branch cancels the close and keeps the matrix open.
             Me.Dispose()
@@ -108,61 +108,61 @@ Public Class frmMMP
 
         '----------------- Restaureaza latimea coloanelor
         If bSaveColumnSize = True Then
-            Dim sfrmMMP As New AppSettings(AppSettings.Config.PrivateFile)
+            Dim mySettings As New AppSettings(AppSettings.Config.PrivateFile)
             ' An empty setting means no width was saved, and the designer default is used. A
             ' non-empty value is converted implicitly to Integer and must be numeric.
-            If sfrmMMP.GetSetting("MMPNrCrt") = "" Then
+            If mySettings.GetSetting("MMPNrCrt") = "" Then
                 ListView1.Columns(0).Width = 45 'Initial width
             Else
-                ListView1.Columns(0).Width = sfrmMMP.GetSetting("MMPNrCrt")
+                ListView1.Columns(0).Width = mySettings.GetSetting("MMPNrCrt")
             End If
 
-            If sfrmMMP.GetSetting("MMPDenPro") = "" Then
+            If mySettings.GetSetting("MMPDenPro") = "" Then
                 ListView1.Columns(1).Width = 100 'Initial width
             Else
-                ListView1.Columns(1).Width = sfrmMMP.GetSetting("MMPDenPro")
+                ListView1.Columns(1).Width = mySettings.GetSetting("MMPDenPro")
             End If
 
-            If sfrmMMP.GetSetting("MMPTipPro") = "" Then
+            If mySettings.GetSetting("MMPTipPro") = "" Then
                 ListView1.Columns(2).Width = 88 'Initial width
             Else
-                ListView1.Columns(2).Width = sfrmMMP.GetSetting("MMPTipPro")
+                ListView1.Columns(2).Width = mySettings.GetSetting("MMPTipPro")
             End If
 
-            If sfrmMMP.GetSetting("MMPDocSMC") = "" Then
+            If mySettings.GetSetting("MMPDocSMC") = "" Then
                 ListView1.Columns(3).Width = 50 'Initial width
             Else
-                ListView1.Columns(3).Width = sfrmMMP.GetSetting("MMPDocSMC")
+                ListView1.Columns(3).Width = mySettings.GetSetting("MMPDocSMC")
             End If
 
-            If sfrmMMP.GetSetting("MMPCapISO") = "" Then
+            If mySettings.GetSetting("MMPCapISO") = "" Then
                 ListView1.Columns(4).Width = 50 'Initial width
             Else
-                ListView1.Columns(4).Width = sfrmMMP.GetSetting("MMPCapISO")
+                ListView1.Columns(4).Width = mySettings.GetSetting("MMPCapISO")
             End If
 
-            If sfrmMMP.GetSetting("MMPProdPro") = "" Then
+            If mySettings.GetSetting("MMPProdPro") = "" Then
                 ListView1.Columns(5).Width = 50 'Initial width
             Else
-                ListView1.Columns(5).Width = sfrmMMP.GetSetting("MMPProdPro")
+                ListView1.Columns(5).Width = mySettings.GetSetting("MMPProdPro")
             End If
 
-            If sfrmMMP.GetSetting("MMPColab") = "" Then
+            If mySettings.GetSetting("MMPColab") = "" Then
                 ListView1.Columns(6).Width = 50 'Initial width
             Else
-                ListView1.Columns(6).Width = sfrmMMP.GetSetting("MMPColab")
+                ListView1.Columns(6).Width = mySettings.GetSetting("MMPColab")
             End If
 
-            If sfrmMMP.GetSetting("MMPClient") = "" Then
+            If mySettings.GetSetting("MMPClient") = "" Then
                 ListView1.Columns(7).Width = 50 'Initial width
             Else
-                ListView1.Columns(7).Width = sfrmMMP.GetSetting("MMPClient")
+                ListView1.Columns(7).Width = mySettings.GetSetting("MMPClient")
             End If
 
-            If sfrmMMP.GetSetting("MMPIndPerf") = "" Then
+            If mySettings.GetSetting("MMPIndPerf") = "" Then
                 ListView1.Columns(8).Width = 100 'Initial width
             Else
-                ListView1.Columns(8).Width = sfrmMMP.GetSetting("MMPIndPerf")
+                ListView1.Columns(8).Width = mySettings.GetSetting("MMPIndPerf")
             End If
 
         End If

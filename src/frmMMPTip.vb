@@ -145,7 +145,7 @@ Public Class frmMMPTip
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         Dim X As Single = 35
         Dim Y As Single = 35
-        Dim xmlDeserializer As AppSettings
+        Dim mySettings As AppSettings
         Dim titluFont As System.Drawing.Font
         Dim numeOrgFont As System.Drawing.Font
         Dim bodyFont As System.Drawing.Font
@@ -191,7 +191,7 @@ Public Class frmMMPTip
         stringFormat = New StringFormat(StringFormatFlags.NoClip)
         Try
             ' Supplies the form code. An empty setting falls back to the built-in code.
-            xmlDeserializer = New AppSettings(AppSettings.Config.PrivateFile)
+            mySettings = New AppSettings(AppSettings.Config.PrivateFile)
 
             stringFormat.Alignment = StringAlignment.Center
             ' Without this, an '&' in the organization name would be hidden and the next letter
@@ -218,10 +218,10 @@ Public Class frmMMPTip
             Rectangle = New RectangleF(X + 800, Y + 30, 200, 30)
             e.Graphics.DrawRectangle(Pens.Black, Drawing.Rectangle.Truncate(Rectangle))
             Rectangle = New RectangleF(X + 800, Y + 38, 200, 22)
-            If xmlDeserializer.GetSetting("CFMatriceaMP") = "" Then
+            If mySettings.GetSetting("CFMatriceaMP") = "" Then
                 e.Graphics.DrawString("Formular Cod: F-8.2.3-01/1.1", bodyFont, Brushes.Black, Rectangle, stringFormat)
             Else
-                e.Graphics.DrawString("Formular Cod: " & xmlDeserializer.GetSetting("CFMatriceaMP"), bodyFont, Brushes.Black, Rectangle, stringFormat)
+                e.Graphics.DrawString("Formular Cod: " & mySettings.GetSetting("CFMatriceaMP"), bodyFont, Brushes.Black, Rectangle, stringFormat)
             End If
 
 

@@ -29,7 +29,7 @@ Public Class frmRCTFStat
         Dim TabP As System.Windows.Forms.TabPage
         Dim TabPB As System.Windows.Forms.PictureBox
 
-        Dim AS1 As AppSettings
+        Dim mySettings As AppSettings
         Dim AxeCol As Color
         Dim Font1 As System.Drawing.Font
         Dim X1 As Integer
@@ -38,7 +38,7 @@ Public Class frmRCTFStat
         Dim sbgrad As SolidBrush
         Dim sbinreg As SolidBrush
 
-        AS1 = New AppSettings(AppSettings.Config.PrivateFile)
+        mySettings = New AppSettings(AppSettings.Config.PrivateFile)
 
         myPicBoxCollection.Clear()
 
@@ -68,10 +68,10 @@ Public Class frmRCTFStat
                 ' An empty setting means the default colour. Otherwise the setting holds a colour
                 ' as an ARGB integer, and CInt throws on text that is not a number. The same rule
                 ' applies to every colour setting below.
-                If AS1.GetSetting("CuloareFundal") = "" Then
+                If mySettings.GetSetting("CuloareFundal") = "" Then
                     TabPB.BackColor = Color.White
                 Else
-                    TabPB.BackColor = Color.FromArgb(CInt(AS1.GetSetting("CuloareFundal")))
+                    TabPB.BackColor = Color.FromArgb(CInt(mySettings.GetSetting("CuloareFundal")))
                 End If
 
                 ' Every draw call below uses g, so g must stay open until TabPB.Image is set. Only
@@ -82,10 +82,10 @@ Public Class frmRCTFStat
                 ' Left edge of the centred title: half the box width less half the title width.
                 X1 = CInt((TabPB.Width - g.MeasureString(frmRCTF.ListBox1.Items(i).ToString, Font1).Width) / 2)
 
-                If AS1.GetSetting("CuloareTitlu") = "" Then
+                If mySettings.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmRCTF.ListBox1.Items(i).ToString, Font1, Brushes.Black, X1, 10)
                 Else
-                    sbfg = New SolidBrush(Color.FromArgb(CInt(AS1.GetSetting("CuloareTitlu"))))
+                    sbfg = New SolidBrush(Color.FromArgb(CInt(mySettings.GetSetting("CuloareTitlu"))))
                     g.DrawString(frmRCTF.ListBox1.Items(i).ToString, Font1, sbfg, X1, 10)
                     sbfg.Dispose()
                 End If
@@ -131,29 +131,29 @@ Public Class frmRCTFStat
                         ContracteHistData.Add(New HistGraphData("Semestrul I", NumaraInreg("01", frmRCTF.ListBox1.Items(i).ToString, frmRCTF.ListView1) + NumaraInreg("02", frmRCTF.ListBox1.Items(i).ToString, frmRCTF.ListView1) + NumaraInreg("03", frmRCTF.ListBox1.Items(i).ToString, frmRCTF.ListView1) + NumaraInreg("04", frmRCTF.ListBox1.Items(i).ToString, frmRCTF.ListView1) + NumaraInreg("05", frmRCTF.ListBox1.Items(i).ToString, frmRCTF.ListView1) + NumaraInreg("06", frmRCTF.ListBox1.Items(i).ToString, frmRCTF.ListView1)))
                         ContracteHistData.Add(New HistGraphData("Semestrul II", NumaraInreg("07", frmRCTF.ListBox1.Items(i).ToString, frmRCTF.ListView1) + NumaraInreg("08", frmRCTF.ListBox1.Items(i).ToString, frmRCTF.ListView1) + NumaraInreg("09", frmRCTF.ListBox1.Items(i).ToString, frmRCTF.ListView1) + NumaraInreg("10", frmRCTF.ListBox1.Items(i).ToString, frmRCTF.ListView1) + NumaraInreg("11", frmRCTF.ListBox1.Items(i).ToString, frmRCTF.ListView1) + NumaraInreg("12", frmRCTF.ListBox1.Items(i).ToString, frmRCTF.ListView1)))
                 End Select
-                If AS1.GetSetting("CuloareAxe") = "" Then
+                If mySettings.GetSetting("CuloareAxe") = "" Then
                     AxeCol = Color.Black
                 Else
-                    AxeCol = Color.FromArgb(CInt(AS1.GetSetting("CuloareAxe")))
+                    AxeCol = Color.FromArgb(CInt(mySettings.GetSetting("CuloareAxe")))
                 End If
                 ' Drawing order is axes, then bars, then names. Each colour falls back to black,
                 ' or red for the bars, when its setting is empty.
-                If AS1.GetSetting("CuloareGradatie") = "" Then
+                If mySettings.GetSetting("CuloareGradatie") = "" Then
                     DrawVerticalAxis(g, TabPB, AxeCol, Brushes.Black)
                 Else
-                    sbgrad = New SolidBrush(Color.FromArgb(CInt(AS1.GetSetting("CuloareGradatie"))))
+                    sbgrad = New SolidBrush(Color.FromArgb(CInt(mySettings.GetSetting("CuloareGradatie"))))
                     DrawVerticalAxis(g, TabPB, AxeCol, sbgrad)
                     sbgrad.Dispose()
                 End If
-                If AS1.GetSetting("CuloareBare") = "" Then
+                If mySettings.GetSetting("CuloareBare") = "" Then
                     Draw3DBars(TabPB, Color.Red)
                 Else
-                    Draw3DBars(TabPB, Color.FromArgb(CInt(AS1.GetSetting("CuloareBare"))))
+                    Draw3DBars(TabPB, Color.FromArgb(CInt(mySettings.GetSetting("CuloareBare"))))
                 End If
-                If AS1.GetSetting("CuloareInreg") = "" Then
+                If mySettings.GetSetting("CuloareInreg") = "" Then
                     WriteTheNames(TabPB, Brushes.Black)
                 Else
-                    sbinreg = New SolidBrush(Color.FromArgb(CInt(AS1.GetSetting("CuloareInreg"))))
+                    sbinreg = New SolidBrush(Color.FromArgb(CInt(mySettings.GetSetting("CuloareInreg"))))
                     WriteTheNames(TabPB, sbinreg)
                     sbinreg.Dispose()
                 End If
@@ -168,10 +168,10 @@ Public Class frmRCTFStat
                 myPicBoxCollection.Add(TabPB)
             Else
                 Me.Text = "Statistici - Pie"
-                If AS1.GetSetting("PieGenFundal") = "" Then
+                If mySettings.GetSetting("PieGenFundal") = "" Then
                     TabPB.BackColor = Color.White
                 Else
-                    TabPB.BackColor = Color.FromArgb(CInt(AS1.GetSetting("PieGenFundal")))
+                    TabPB.BackColor = Color.FromArgb(CInt(mySettings.GetSetting("PieGenFundal")))
                 End If
 
                 ' Cleared for each tab, like ContracteHistData. Slice colours are fixed here and

@@ -10,15 +10,15 @@ Public Class frmRegApCauta
         result = MsgBox("Sunteti sigur cã doriti sã închideti fereastra de cãutare?", 36, "isoAssist")
         If result = MsgBoxResult.Yes Then
             If bSaveColumnSize = True Then
-                Dim xSet As New AppSettings(AppSettings.Config.PrivateFile)
+                Dim mySettings As New AppSettings(AppSettings.Config.PrivateFile)
                 ' These keys must match the ones read in frmRegApCauta_Load, and index 0 to 5
                 ' follow the order of the list's columns.
-                xSet.SaveSetting("CautaRegAprovNrCrt", ListView1.Columns(0).Width)
-                xSet.SaveSetting("CautaRegAprovData", ListView1.Columns(1).Width)
-                xSet.SaveSetting("CautaRegAprovFurn", ListView1.Columns(2).Width)
-                xSet.SaveSetting("CautaRegAprovNrFact", ListView1.Columns(3).Width)
-                xSet.SaveSetting("CautaRegAprovProdServ", ListView1.Columns(4).Width)
-                xSet.SaveSetting("CautaRegAprovObs", ListView1.Columns(5).Width)
+                mySettings.SaveSetting("CautaRegAprovNrCrt", ListView1.Columns(0).Width)
+                mySettings.SaveSetting("CautaRegAprovData", ListView1.Columns(1).Width)
+                mySettings.SaveSetting("CautaRegAprovFurn", ListView1.Columns(2).Width)
+                mySettings.SaveSetting("CautaRegAprovNrFact", ListView1.Columns(3).Width)
+                mySettings.SaveSetting("CautaRegAprovProdServ", ListView1.Columns(4).Width)
+                mySettings.SaveSetting("CautaRegAprovObs", ListView1.Columns(5).Width)
             End If
             Me.Dispose()
         ElseIf result = MsgBoxResult.No Then
@@ -28,32 +28,32 @@ Public Class frmRegApCauta
 
     Private Sub frmRegApCauta_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         If bSaveColumnSize = True Then
-            Dim xGet As New AppSettings(AppSettings.Config.PrivateFile)
+            Dim mySettings As New AppSettings(AppSettings.Config.PrivateFile)
             ' An empty setting falls back to the designer width. Otherwise the stored text is
             ' converted implicitly to Integer, so it must hold a number.
-            If xGet.GetSetting("CautaRegAprovNrCrt") = "" Then
+            If mySettings.GetSetting("CautaRegAprovNrCrt") = "" Then
                 Me.ListView1.Columns(0).Width = 45
-            Else : Me.ListView1.Columns(0).Width = xGet.GetSetting("CautaRegAprovNrCrt")
+            Else : Me.ListView1.Columns(0).Width = mySettings.GetSetting("CautaRegAprovNrCrt")
             End If
-            If xGet.GetSetting("CautaRegAprovData") = "" Then
+            If mySettings.GetSetting("CautaRegAprovData") = "" Then
                 Me.ListView1.Columns(1).Width = 70
-            Else : Me.ListView1.Columns(1).Width = xGet.GetSetting("CautaRegAprovData")
+            Else : Me.ListView1.Columns(1).Width = mySettings.GetSetting("CautaRegAprovData")
             End If
-            If xGet.GetSetting("CautaRegAprovFurn") = "" Then
+            If mySettings.GetSetting("CautaRegAprovFurn") = "" Then
                 Me.ListView1.Columns(2).Width = 118
-            Else : Me.ListView1.Columns(2).Width = xGet.GetSetting("CautaRegAprovFurn")
+            Else : Me.ListView1.Columns(2).Width = mySettings.GetSetting("CautaRegAprovFurn")
             End If
-            If xGet.GetSetting("CautaRegAprovNrFact") = "" Then
+            If mySettings.GetSetting("CautaRegAprovNrFact") = "" Then
                 Me.ListView1.Columns(3).Width = 100
-            Else : Me.ListView1.Columns(3).Width = xGet.GetSetting("CautaRegAprovNrFact")
+            Else : Me.ListView1.Columns(3).Width = mySettings.GetSetting("CautaRegAprovNrFact")
             End If
-            If xGet.GetSetting("CautaRegAprovProdServ") = "" Then
+            If mySettings.GetSetting("CautaRegAprovProdServ") = "" Then
                 Me.ListView1.Columns(4).Width = 150
-            Else : Me.ListView1.Columns(4).Width = xGet.GetSetting("CautaRegAprovProdServ")
+            Else : Me.ListView1.Columns(4).Width = mySettings.GetSetting("CautaRegAprovProdServ")
             End If
-            If xGet.GetSetting("CautaRegAprovObs") = "" Then
+            If mySettings.GetSetting("CautaRegAprovObs") = "" Then
                 Me.ListView1.Columns(5).Width = 100
-            Else : Me.ListView1.Columns(5).Width = xGet.GetSetting("CautaRegAprovObs")
+            Else : Me.ListView1.Columns(5).Width = mySettings.GetSetting("CautaRegAprovObs")
             End If
         End If
     End Sub

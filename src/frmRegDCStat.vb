@@ -23,7 +23,7 @@ Public Class frmRegDCStat
         ' Settings are read again on every rebuild, so colours changed in the options dialog show
         ' up at the next redraw. An empty setting means "use the default colour". A non-empty
         ' value is parsed with CInt as an ARGB integer and throws if it is not numeric.
-        Dim myiso As New AppSettings(AppSettings.Config.PrivateFile)
+        Dim mySettings As New AppSettings(AppSettings.Config.PrivateFile)
 
         ' Clearing here keeps the boxes of a removed TabControl from being matched by export or
         ' copy.
@@ -55,10 +55,10 @@ Public Class frmRegDCStat
             ' True draws the histogram branch; False draws the pie branch.
             If bGraphType = True Then 'Daca este Hist
                 Me.Text = "Statistici - Histogramã"
-                If myiso.GetSetting("CuloareFundal") = "" Then
+                If mySettings.GetSetting("CuloareFundal") = "" Then
                     newPictureBox.BackColor = Color.White
                 Else
-                    newPictureBox.BackColor = Color.FromArgb(CInt(myiso.GetSetting("CuloareFundal")))
+                    newPictureBox.BackColor = Color.FromArgb(CInt(mySettings.GetSetting("CuloareFundal")))
                 End If
 
                 ' g is replaced for every tab and disposed at the end of this branch, so nothing
@@ -70,10 +70,10 @@ Public Class frmRegDCStat
                 ' Left edge of the centred title: half the box width less half the title width.
                 Dim loc As Integer = CInt((newPictureBox.Width - g.MeasureString(frmRegDC.ListBox1.Items(Count).ToString, normalFont).Width) / 2)
                 Dim BrushCuloareTitlu As SolidBrush
-                If myiso.GetSetting("CuloareTitlu") = "" Then
+                If mySettings.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmRegDC.ListBox1.Items(Count).ToString, normalFont, Brushes.Black, loc, 10)
                 Else
-                    BrushCuloareTitlu = New SolidBrush(Color.FromArgb(CInt(myiso.GetSetting("CuloareTitlu"))))
+                    BrushCuloareTitlu = New SolidBrush(Color.FromArgb(CInt(mySettings.GetSetting("CuloareTitlu"))))
                     g.DrawString(frmRegDC.ListBox1.Items(Count).ToString, normalFont, BrushCuloareTitlu, loc, 10)
                     ' Only the brush made from the setting is disposed. Brushes.Black is a shared
                     ' system brush and must not be disposed.
@@ -189,37 +189,37 @@ Public Class frmRegDCStat
                 ' setting is checked separately below.
                 Dim TextAxeCol As Color
 
-                If myiso.GetSetting("CuloareAxe") = "" Then
+                If mySettings.GetSetting("CuloareAxe") = "" Then
                     TextAxeCol = Color.Black
                 Else
-                    TextAxeCol = Color.FromArgb(CInt(myiso.GetSetting("CuloareAxe")))
+                    TextAxeCol = Color.FromArgb(CInt(mySettings.GetSetting("CuloareAxe")))
                 End If
 
                 ' Draw the vertical axis.
-                If myiso.GetSetting("CuloareGradatie") = "" Then
+                If mySettings.GetSetting("CuloareGradatie") = "" Then
                     DrawVerticalAxis(g, newPictureBox, TextAxeCol, Brushes.Black)
                 Else
                     Dim BrushCulGradatie As SolidBrush
-                    BrushCulGradatie = New SolidBrush(Color.FromArgb(CInt(myiso.GetSetting("CuloareGradatie"))))
+                    BrushCulGradatie = New SolidBrush(Color.FromArgb(CInt(mySettings.GetSetting("CuloareGradatie"))))
                     DrawVerticalAxis(g, newPictureBox, TextAxeCol, BrushCulGradatie)
                     BrushCulGradatie.Dispose()
                 End If
 
 
                 ' Draw the bars to represent some data.
-                If myiso.GetSetting("CuloareBare") = "" Then
+                If mySettings.GetSetting("CuloareBare") = "" Then
                     ' The bars default to red when no colour is set.
                     Draw3DBars(newPictureBox, Color.Red)
                 Else
-                    Draw3DBars(newPictureBox, Color.FromArgb(CInt(myiso.GetSetting("CuloareBare"))))
+                    Draw3DBars(newPictureBox, Color.FromArgb(CInt(mySettings.GetSetting("CuloareBare"))))
                 End If
 
                 'Write the names in the boxes.
-                If myiso.GetSetting("CuloareInreg") = "" Then
+                If mySettings.GetSetting("CuloareInreg") = "" Then
                     WriteTheNames(newPictureBox, Brushes.Black)
                 Else
                     Dim BrushCuloareInreg As SolidBrush
-                    BrushCuloareInreg = New SolidBrush(Color.FromArgb(CInt(myiso.GetSetting("CuloareInreg"))))
+                    BrushCuloareInreg = New SolidBrush(Color.FromArgb(CInt(mySettings.GetSetting("CuloareInreg"))))
                     WriteTheNames(newPictureBox, BrushCuloareInreg)
                     BrushCuloareInreg.Dispose()
                 End If
@@ -236,10 +236,10 @@ Public Class frmRegDCStat
 
                 ' Only the pie background comes from the settings. The slice colours are fixed per
                 ' period in the calls below.
-                If myiso.GetSetting("PieGenFundal") = "" Then
+                If mySettings.GetSetting("PieGenFundal") = "" Then
                     newPictureBox.BackColor = Color.White
                 Else
-                    newPictureBox.BackColor = Color.FromArgb(CInt(myiso.GetSetting("PieGenFundal")))
+                    newPictureBox.BackColor = Color.FromArgb(CInt(mySettings.GetSetting("PieGenFundal")))
                 End If
 
                 ' As with the histogram, the shared pie data must be emptied for each category

@@ -175,7 +175,7 @@ Public Class frmRegINTip
 
         Dim padFormat As New StringFormat(StringFormatFlags.NoClip)
         Try
-            Dim fsString As New AppSettings(AppSettings.Config.PrivateFile)
+            Dim mySettings As New AppSettings(AppSettings.Config.PrivateFile)
 
             padFormat.Alignment = StringAlignment.Center
             padFormat.HotkeyPrefix = Drawing.Text.HotkeyPrefix.None
@@ -197,10 +197,10 @@ Public Class frmRegINTip
             padRectf = New RectangleF(dLeft + 550, dTop + 30, 200, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(padRectf))
             ' An empty setting falls back to the built-in form code.
-            If fsString.GetSetting("CFRegIntrari") = "" Then
+            If mySettings.GetSetting("CFRegIntrari") = "" Then
                 e.Graphics.DrawString("Formular Cod: F-4.2.3-01/1.1", padHeaderFont, Brushes.Black, padRectf, padFormat)
             Else
-                e.Graphics.DrawString("Formular Cod: " & fsString.GetSetting("CFRegIntrari"), padHeaderFont, Brushes.Black, padRectf, padFormat)
+                e.Graphics.DrawString("Formular Cod: " & mySettings.GetSetting("CFRegIntrari"), padHeaderFont, Brushes.Black, padRectf, padFormat)
             End If
 
             ' This gray band is the background for the column headings, and the column boxes are drawn

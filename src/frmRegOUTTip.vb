@@ -178,7 +178,7 @@ Public Class frmRegOUTTip
         myFormat = New StringFormat(StringFormatFlags.NoClip)
         Try
             ' If the CFRegIesiri setting is empty, the built-in form code is printed instead.
-            Dim TfsAppFields As New AppSettings(AppSettings.Config.PrivateFile)
+            Dim mySettings As New AppSettings(AppSettings.Config.PrivateFile)
             myFormat.Alignment = StringAlignment.Center
             myFormat.HotkeyPrefix = Drawing.Text.HotkeyPrefix.None
             e.Graphics.DrawString(sDenumireaOrganizatiei, FontHdr1, Brushes.Black, rectLayout, myFormat)
@@ -193,11 +193,11 @@ Public Class frmRegOUTTip
             Brushes.Black, rectLayout, myFormat)
             rectLayout = New RectangleF(colLeft + 550, RowTop + 30, 200, 30)
             e.Graphics.DrawRectangle(Pens.Black, Rectangle.Truncate(rectLayout))
-            If TfsAppFields.GetSetting("CFRegIesiri") = "" Then
+            If mySettings.GetSetting("CFRegIesiri") = "" Then
                 e.Graphics.DrawString("Formular Cod: F-4.2.3-02/1.1", FontLine, _
                 Brushes.Black, rectLayout, myFormat)
             Else
-                e.Graphics.DrawString("Formular Cod: " & TfsAppFields.GetSetting("CFRegIesiri"), FontLine, _
+                e.Graphics.DrawString("Formular Cod: " & mySettings.GetSetting("CFRegIesiri"), FontLine, _
                 Brushes.Black, rectLayout, myFormat)
             End If
             ' The column widths 50 + 90 + 140 + 140 + 200 + 130 add up to 750, the width of the outer

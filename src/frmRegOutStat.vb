@@ -13,7 +13,7 @@ Public Class frmRegOUTStat
         Dim i As Integer
         Dim MyCuloareTitlu, MyCuloareGradatie, MyCuloareInreg As SolidBrush
         Dim MyCuloareAxe As Color
-        Dim ReadSetting As New AppSettings(AppSettings.Config.PrivateFile)
+        Dim mySettings As New AppSettings(AppSettings.Config.PrivateFile)
 
         ' The collection holds the boxes of the current tab set only. It is emptied here so
         ' lookups never match a box from an earlier drawing.
@@ -52,9 +52,9 @@ Public Class frmRegOUTStat
                 ' Colours are stored as the integer of Color.ToArgb. An empty setting selects the
                 ' default. Any other value must convert with CInt, or an InvalidCastException is
                 ' thrown.
-                If ReadSetting.GetSetting("CuloareFundal") = "" Then
+                If mySettings.GetSetting("CuloareFundal") = "" Then
                     myPicBox.BackColor = Color.White
-                Else : myPicBox.BackColor = Color.FromArgb(CInt(ReadSetting.GetSetting("CuloareFundal")))
+                Else : myPicBox.BackColor = Color.FromArgb(CInt(mySettings.GetSetting("CuloareFundal")))
                 End If
 
                 ' A new Graphics object is taken for each tab and disposed once the image has been
@@ -65,9 +65,9 @@ Public Class frmRegOUTStat
                 ' Left edge of the centred title: half the box width less half the title width.
                 Dim newtPoint As Integer = CInt((myPicBox.Width - Grafice.g.MeasureString(frmRegOUT.ListBox1.Items(i).ToString(), fntTitlu).Width) / 2)
 
-                If ReadSetting.GetSetting("CuloareTitlu") = "" Then
+                If mySettings.GetSetting("CuloareTitlu") = "" Then
                     Grafice.g.DrawString(frmRegOUT.ListBox1.Items(i).ToString(), fntTitlu, Brushes.Black, newtPoint, 10)
-                Else : MyCuloareTitlu = New SolidBrush(Color.FromArgb(CInt(ReadSetting.GetSetting("CuloareTitlu"))))
+                Else : MyCuloareTitlu = New SolidBrush(Color.FromArgb(CInt(mySettings.GetSetting("CuloareTitlu"))))
                     Grafice.g.DrawString(frmRegOUT.ListBox1.Items(i).ToString(), fntTitlu, MyCuloareTitlu, newtPoint, 10)
                     ' The brush is created from settings and disposed right after use. The default
                     ' Brushes.Black is shared and is not disposed.
@@ -174,14 +174,14 @@ Public Class frmRegOUTStat
 
                 ' The axis colour is needed before DrawVerticalAxis, which draws with both the
                 ' axis colour and the tick label brush.
-                If ReadSetting.GetSetting("CuloareAxe") = "" Then
+                If mySettings.GetSetting("CuloareAxe") = "" Then
                     MyCuloareAxe = Color.Black
-                Else : MyCuloareAxe = Color.FromArgb(CInt(ReadSetting.GetSetting("CuloareAxe")))
+                Else : MyCuloareAxe = Color.FromArgb(CInt(mySettings.GetSetting("CuloareAxe")))
                 End If
 
-                If ReadSetting.GetSetting("CuloareGradatie") = "" Then
+                If mySettings.GetSetting("CuloareGradatie") = "" Then
                     DrawVerticalAxis(Grafice.g, myPicBox, MyCuloareAxe, Brushes.Black)
-                Else : MyCuloareGradatie = New SolidBrush(Color.FromArgb(CInt(ReadSetting.GetSetting("CuloareGradatie"))))
+                Else : MyCuloareGradatie = New SolidBrush(Color.FromArgb(CInt(mySettings.GetSetting("CuloareGradatie"))))
                     DrawVerticalAxis(Grafice.g, myPicBox, MyCuloareAxe, MyCuloareGradatie)
                     MyCuloareGradatie.Dispose()
                 End If
@@ -189,15 +189,15 @@ Public Class frmRegOUTStat
 
                 ' Bars are drawn after the data list is filled for this category, because only the
                 ' picture box is passed in.
-                If ReadSetting.GetSetting("CuloareBare") = "" Then
+                If mySettings.GetSetting("CuloareBare") = "" Then
                     Grafice.Draw3DBars(myPicBox, Color.Red)
-                Else : Grafice.Draw3DBars(myPicBox, Color.FromArgb(CInt(ReadSetting.GetSetting("CuloareBare"))))
+                Else : Grafice.Draw3DBars(myPicBox, Color.FromArgb(CInt(mySettings.GetSetting("CuloareBare"))))
                 End If
 
 
-                If ReadSetting.GetSetting("CuloareInreg") = "" Then
+                If mySettings.GetSetting("CuloareInreg") = "" Then
                     Grafice.WriteTheNames(myPicBox, Brushes.Black)
-                Else : MyCuloareInreg = New SolidBrush(Color.FromArgb(CInt(ReadSetting.GetSetting("CuloareInreg"))))
+                Else : MyCuloareInreg = New SolidBrush(Color.FromArgb(CInt(mySettings.GetSetting("CuloareInreg"))))
                     Grafice.WriteTheNames(myPicBox, MyCuloareInreg)
                     MyCuloareInreg.Dispose()
                 End If
@@ -216,9 +216,9 @@ Public Class frmRegOUTStat
                 ' are fixed per period, below.
                 Me.Text = "Statistici - Pie"
 
-                If ReadSetting.GetSetting("PieGenFundal") = "" Then
+                If mySettings.GetSetting("PieGenFundal") = "" Then
                     myPicBox.BackColor = Color.White
-                Else : myPicBox.BackColor = Color.FromArgb(CInt(ReadSetting.GetSetting("PieGenFundal")))
+                Else : myPicBox.BackColor = Color.FromArgb(CInt(mySettings.GetSetting("PieGenFundal")))
                 End If
 
 

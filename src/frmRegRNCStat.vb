@@ -19,7 +19,7 @@ Public Class frmRegRNCStat
         Dim TabControl1 As New System.Windows.Forms.TabControl
         ' Settings are read anew on every call, so colours changed in the options take effect at
         ' the next redraw.
-        Dim SetariSTRUCT As New AppSettings(AppSettings.Config.PrivateFile)
+        Dim mySettings As New AppSettings(AppSettings.Config.PrivateFile)
 
         myPicBoxCollection.Clear()
         TabControl1.Name = "TabControl1"
@@ -46,27 +46,27 @@ Public Class frmRegRNCStat
             ' same flag.
             If bGraphType Then
                 Me.Text = "Statistici - Histogramã"
-                If SetariSTRUCT.GetSetting("CuloareFundal") = "" Then
+                If mySettings.GetSetting("CuloareFundal") = "" Then
                     PictureBox1.BackColor = Color.White
                 Else
                     ' Each colour setting holds an ARGB integer as text, converted implicitly to
                     ' Integer. An empty setting means the default colour, and text that is not a
                     ' number fails the conversion.
-                    PictureBox1.BackColor = Color.FromArgb(SetariSTRUCT.GetSetting("CuloareFundal"))
+                    PictureBox1.BackColor = Color.FromArgb(mySettings.GetSetting("CuloareFundal"))
                 End If
                 g = GetGraphics(PictureBox1)
                 Dim Font1 As New Font("Arial", 16, FontStyle.Bold)
                 ' Left edge of the centred title: half the box width less half the title width.
-                Dim PozitieBotom As Integer = CInt((PictureBox1.Width - g.MeasureString(frmRegRNC.ListBox1.Items(i).ToString, Font1).Width) / 2)
+                Dim PozitieTitlu As Integer = CInt((PictureBox1.Width - g.MeasureString(frmRegRNC.ListBox1.Items(i).ToString, Font1).Width) / 2)
 
-                If SetariSTRUCT.GetSetting("CuloareTitlu") = "" Then
+                If mySettings.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmRegRNC.ListBox1.Items(i).ToString, Font1, Brushes.Black, _
-                                 PozitieBotom, 10)
+                                 PozitieTitlu, 10)
                 Else
-                    Dim Brush1 As New SolidBrush(Color.FromArgb(SetariSTRUCT.GetSetting("CuloareTitlu")))
+                    Dim Brush1 As New SolidBrush(Color.FromArgb(mySettings.GetSetting("CuloareTitlu")))
 
                     g.DrawString(frmRegRNC.ListBox1.Items(i).ToString, Font1, Brush1, _
-                                 PozitieBotom, 10)
+                                 PozitieTitlu, 10)
                     Brush1.Dispose()
                 End If
                 Font1.Dispose()
@@ -237,35 +237,35 @@ Public Class frmRegRNCStat
 
                 Dim CAxa As Color
 
-                If SetariSTRUCT.GetSetting("CuloareAxe") = "" Then
+                If mySettings.GetSetting("CuloareAxe") = "" Then
                     CAxa = Color.Black
                 Else
-                    CAxa = Color.FromArgb(SetariSTRUCT.GetSetting("CuloareAxe"))
+                    CAxa = Color.FromArgb(mySettings.GetSetting("CuloareAxe"))
                 End If
 
                 ' When a setting is empty the defaults are black axes and graduations, red bars
                 ' and black record names. The axis is drawn first, then the bars, then the names,
                 ' each layer over the previous one.
-                If SetariSTRUCT.GetSetting("CuloareGradatie") = "" Then
+                If mySettings.GetSetting("CuloareGradatie") = "" Then
                     DrawVerticalAxis(g, PictureBox1, CAxa, Brushes.Black)
                 Else
-                    Dim CGrad1 As New SolidBrush(Color.FromArgb(SetariSTRUCT.GetSetting("CuloareGradatie")))
+                    Dim CGrad1 As New SolidBrush(Color.FromArgb(mySettings.GetSetting("CuloareGradatie")))
                     DrawVerticalAxis(g, PictureBox1, CAxa, CGrad1)
                     ' Only brushes created here are disposed. Brushes.Black is a shared system
                     ' brush and is passed without disposal.
                     CGrad1.Dispose()
                 End If
 
-                If SetariSTRUCT.GetSetting("CuloareBare") = "" Then
+                If mySettings.GetSetting("CuloareBare") = "" Then
                     Draw3DBars(PictureBox1, Color.Red)
                 Else
-                    Draw3DBars(PictureBox1, Color.FromArgb(SetariSTRUCT.GetSetting("CuloareBare")))
+                    Draw3DBars(PictureBox1, Color.FromArgb(mySettings.GetSetting("CuloareBare")))
                 End If
 
-                If SetariSTRUCT.GetSetting("CuloareInreg") = "" Then
+                If mySettings.GetSetting("CuloareInreg") = "" Then
                     WriteTheNames(PictureBox1, Brushes.Black)
                 Else
-                    Dim CInre1 As New SolidBrush(Color.FromArgb(SetariSTRUCT.GetSetting("CuloareInreg")))
+                    Dim CInre1 As New SolidBrush(Color.FromArgb(mySettings.GetSetting("CuloareInreg")))
                     WriteTheNames(PictureBox1, CInre1)
                     CInre1.Dispose()
                 End If
@@ -281,10 +281,10 @@ Public Class frmRegRNCStat
                 myPicBoxCollection.Add(PictureBox1, Nothing, Nothing, Nothing)
             Else
                 Me.Text = "Statistici - Pie"
-                If SetariSTRUCT.GetSetting("PieGenFundal") = "" Then
+                If mySettings.GetSetting("PieGenFundal") = "" Then
                     PictureBox1.BackColor = Color.White
                 Else
-                    PictureBox1.BackColor = Color.FromArgb(SetariSTRUCT.GetSetting("PieGenFundal"))
+                    PictureBox1.BackColor = Color.FromArgb(mySettings.GetSetting("PieGenFundal"))
                 End If
                 ' As with the histogram, ContractePie is shared and must be emptied for each tab.
                 ' Slice colours and labels are fixed below, and only the background comes from the
