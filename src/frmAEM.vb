@@ -236,9 +236,9 @@ Public Class frmAEM
             Try
                 ListView1.Items.Clear()
                 Dim aFormatter As New BinaryFormatter()
-                Dim sr As New FileStream(OpenFileDialog1.FileName, FileMode.Open)
-                ListView1.Items.AddRange(CType(CType(aFormatter.Deserialize(sr), ArrayList).ToArray(GetType(ListViewItem)), ListViewItem()))
-                sr.Close()
+                Using sr As New FileStream(OpenFileDialog1.FileName, FileMode.Open)
+                    ListView1.Items.AddRange(CType(CType(aFormatter.Deserialize(sr), ArrayList).ToArray(GetType(ListViewItem)), ListViewItem()))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", _
                                 MessageBoxButtons.OK, _
@@ -258,9 +258,9 @@ Public Class frmAEM
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
                 Dim aFormatter As New BinaryFormatter()
-                Dim sr As New FileStream(OpenFileDialog1.FileName, FileMode.Open)
-                ListView1.Items.AddRange(CType(CType(aFormatter.Deserialize(sr), ArrayList).ToArray(GetType(ListViewItem)), ListViewItem()))
-                sr.Close()
+                Using sr As New FileStream(OpenFileDialog1.FileName, FileMode.Open)
+                    ListView1.Items.AddRange(CType(CType(aFormatter.Deserialize(sr), ArrayList).ToArray(GetType(ListViewItem)), ListViewItem()))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", _
                                 MessageBoxButtons.OK, _
@@ -280,9 +280,9 @@ Public Class frmAEM
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
                 Dim aFormatter As New BinaryFormatter()
-                Dim sw As New FileStream(SaveFileDialog1.FileName, FileMode.Create)
-                aFormatter.Serialize(sw, New ArrayList(Me.ListView1.Items))
-                sw.Close()
+                Using sw As New FileStream(SaveFileDialog1.FileName, FileMode.Create)
+                    aFormatter.Serialize(sw, New ArrayList(Me.ListView1.Items))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã salvez fisierul.", "Eroare la salvare", _
                                 MessageBoxButtons.OK, _
@@ -301,10 +301,10 @@ Public Class frmAEM
         SaveFileDialog1.RestoreDirectory = True
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
-                If Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 5) = ".html" Then
+                If LCase(Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 5)) = ".html" Then
                     ExportaCa.ExportaHTML(SaveFileDialog1.FileName, ListView1, "Analize efectuate de management")
                 End If
-                If Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 4) = ".txt" Then
+                If LCase(Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 4)) = ".txt" Then
                     ExportaCa.ExportaTXT(SaveFileDialog1.FileName, ListView1, "Analize efectuate de management")
                 End If
             Catch ex As Exception

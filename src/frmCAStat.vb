@@ -77,9 +77,8 @@ Public Class frmCAStat
             g = GetGraphics(oPictureBox)
             Dim myFont As New Font("Arial", 16, FontStyle.Bold)
 
-            ' Integer half of 594 is 297. The title begins at the middle of the box rather than
-            ' being centred on it.
-            iMargineStanga = oPictureBox.Width / 2
+            ' Left edge of the centred title: half the box width less half the title width.
+            iMargineStanga = CInt((oPictureBox.Width - g.MeasureString("Îndeplinirea cerintelor", myFont).Width) / 2)
             'Seteaza culoarea titlului
             If mySettings.GetSetting("CuloareTitlu") = "" Then
                 g.DrawString("Îndeplinirea cerintelor", myFont, Brushes.Black, iMargineStanga, 10)
@@ -91,6 +90,7 @@ Public Class frmCAStat
                 ' and must not be.
                 SolidBrush.Dispose()
             End If
+            myFont.Dispose()
 
             ' Cleared first so that repeated redraws do not pile up bars. The order of the four
             ' adds is the order of the bars.
@@ -205,8 +205,11 @@ Public Class frmCAStat
                         CType(ControlCollection, PictureBox).DrawToBitmap(bmp, rec)
                         ' The image format comes from the chosen file name. Any save failure is
                         ' reported by the Catch below.
-                        bmp.Save(SaveFileDialog1.FileName, ImgFormat)
-                        bmp.Dispose()
+                        Try
+                            bmp.Save(SaveFileDialog1.FileName, ImgFormat)
+                        Finally
+                            bmp.Dispose()
+                        End Try
                         Exit For
                     End If
                 Next
@@ -229,8 +232,7 @@ Public Class frmCAStat
                 Dim bmp As New Bitmap(CType(ControlCollection, PictureBox).ClientSize.Width, CType(ControlCollection, PictureBox).ClientSize.Height)
                 Dim rec As Rectangle = CType(ControlCollection, PictureBox).ClientRectangle
                 CType(ControlCollection, PictureBox).DrawToBitmap(bmp, rec)
-                Clipboard.Clear()
-                Clipboard.SetImage(bmp)
+                CopiazaGraficul(bmp)
                 bmp.Dispose()
                 Exit For
             End If
@@ -250,7 +252,7 @@ Public Class frmCAStat
         End If
 
         ' The chart is redrawn whatever the dialog returns, so changed colours show at once.
-        Me.Controls.Remove(Me.Controls.Item("TabControl1"))
+        StergeTaburile(Me)
         ' The texts must match the combo items exactly, including "ã". Any other text leaves
         ' bGraphType unchanged.
         Select Case ToolStripComboBox2.Text
@@ -270,7 +272,7 @@ Public Class frmCAStat
             Exit Sub
         End If
 
-        Me.Controls.Remove(Me.Controls.Item("TabControl1"))
+        StergeTaburile(Me)
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
                 bGraphType = True

@@ -79,9 +79,8 @@ Public Class frmCEVStat
 
                 'Write the main graph title.
                 Dim FontObject As New System.Drawing.Font("Arial", 16, FontStyle.Bold)
-                ' The title is drawn starting at this x (297 for the 594-pixel box), so its left
-                ' edge, not its centre, sits at mid-width.
-                Dim width As Integer = mypicbox.Width / 2
+                ' Left edge of the centred title: half the box width less half the title width.
+                Dim width As Integer = CInt((mypicbox.Width - g.MeasureString(frmCEV.ListBox1.Items(i).ToString, FontObject).Width) / 2)
                 If MySettings.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmCEV.ListBox1.Items(i).ToString, FontObject, Brushes.Black, width, 10)
                 Else
@@ -91,6 +90,7 @@ Public Class frmCEVStat
                     g.DrawString(frmCEV.ListBox1.Items(i).ToString, FontObject, Culoare, width, 10)
                     Culoare.Dispose()
                 End If
+                FontObject.Dispose()
 
                 ' The data list is shared by all tabs, so it is cleared for each category.
                 ' Otherwise bars from earlier tabs would pile up.
@@ -278,8 +278,11 @@ Public Class frmCEVStat
                         ' both the BackColor and the chart image.
                         objBmp = New Bitmap(CType(Pic, PictureBox).ClientSize.Width, CType(Pic, PictureBox).ClientSize.Height)
                         CType(Pic, PictureBox).DrawToBitmap(objBmp, CType(Pic, PictureBox).ClientRectangle)
-                        objBmp.Save(SaveFileDialog1.FileName, bExportType)
-                        objBmp.Dispose()
+                        Try
+                            objBmp.Save(SaveFileDialog1.FileName, bExportType)
+                        Finally
+                            objBmp.Dispose()
+                        End Try
                         Exit For
                     End If
                 Next
@@ -305,8 +308,7 @@ Public Class frmCEVStat
                 objBmp = New Bitmap(CType(Pic, PictureBox).ClientSize.Width, CType(Pic, PictureBox).ClientSize.Height)
                 CType(Pic, PictureBox).DrawToBitmap(objBmp, CType(Pic, PictureBox).ClientRectangle)
                 ' Clearing first removes any earlier clipboard formats, so only the image is left.
-                Clipboard.Clear()
-                Clipboard.SetImage(objBmp)
+                CopiazaGraficul(objBmp)
                 objBmp.Dispose()
                 Exit For
             End If
@@ -326,7 +328,7 @@ Public Class frmCEVStat
             frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog()
         End If
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         ' These strings must match the designer items exactly, including "ã". Any other text
         ' leaves bGraphType unchanged.
         Select Case ToolStripComboBox2.Text
@@ -346,7 +348,7 @@ Public Class frmCEVStat
             bPrimaData = False
             Exit Sub
         End If
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
                 bGraphType = True
@@ -360,7 +362,7 @@ Public Class frmCEVStat
     ''' Rebuilds the tabs for the new period. At Load this is the call that first draws the tabs.
     ''' </summary>
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         DeseneazaTaburile(Me.ToolStripComboBox1.SelectedIndex)
     End Sub
 

@@ -65,9 +65,8 @@ Public Class frmDConfStat
 
 
                 Dim myfont As New Font("Arial", 16, FontStyle.Bold)
-                ' The title starts at the horizontal middle of the box rather than being centred.
-                ' For example, 594 / 2 gives x = 297.
-                Dim mysize As Integer = myPB.Width / 2
+                ' Left edge of the centred title: half the box width less half the title width.
+                Dim mysize As Integer = CInt((myPB.Width - g.MeasureString(frmDConf.ListBox1.Items(i).ToString, myfont).Width) / 2)
 
                 'Daca nu exista setari salvate
                 If myAppSettings.GetSetting("CuloareTitlu") = "" Then
@@ -77,6 +76,7 @@ Public Class frmDConfStat
                     g.DrawString(frmDConf.ListBox1.Items(i).ToString, myfont, TitleBrush, mysize, 10)
                     TitleBrush.Dispose()
                 End If
+                myfont.Dispose()
 
                 ' The data list is shared, so it is cleared for each category. Otherwise the bars
                 ' of earlier tabs would pile up in later ones.
@@ -271,8 +271,11 @@ Public Class frmDConfStat
                         ' the saved file looks like the screen.
                         bmap = New Bitmap(CType(myCtrl, PictureBox).ClientSize.Width, CType(myCtrl, PictureBox).ClientSize.Height)
                         CType(myCtrl, PictureBox).DrawToBitmap(bmap, CType(myCtrl, PictureBox).ClientRectangle)
-                        bmap.Save(SaveFileDialog1.FileName, myImgFormatex)
-                        bmap.Dispose()
+                        Try
+                            bmap.Save(SaveFileDialog1.FileName, myImgFormatex)
+                        Finally
+                            bmap.Dispose()
+                        End Try
                         Exit For
                     End If
                 Next
@@ -297,8 +300,7 @@ Public Class frmDConfStat
                 CType(myCtrl, PictureBox).DrawToBitmap(bmap, CType(myCtrl, PictureBox).ClientRectangle)
                 ' Clearing first ensures that no older clipboard content remains next to the new
                 ' image.
-                Clipboard.Clear()
-                Clipboard.SetImage(bmap)
+                CopiazaGraficul(bmap)
                 bmap.Dispose()
                 Exit For
             End If
@@ -320,7 +322,7 @@ Public Class frmDConfStat
             frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog()
         End If
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         ' These cases must match the item texts of ToolStripComboBox2 exactly. Any other text
         ' leaves bGraphType unchanged.
         Select Case ToolStripComboBox2.Text
@@ -340,7 +342,7 @@ Public Class frmDConfStat
             bPrimaData = False
             Exit Sub
         End If
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
                 bGraphType = True
@@ -354,7 +356,7 @@ Public Class frmDConfStat
     ''' Rebuilds every tab for the new periodicity. The chart type in bGraphType stays as it is.
     ''' </summary>
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         Call DeseneazaTaburile(ToolStripComboBox1.SelectedIndex)
     End Sub
 

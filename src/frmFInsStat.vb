@@ -65,9 +65,8 @@ Public Class frmFInsStat
                 'Desenare titlu:
                 Dim AxisF As New Font("Arial", 16, FontStyle.Bold)
                 Dim PozitieTitlu As New Integer
-                ' 594 / 2 = 297, so the title's left edge starts at the middle of the picture, 10
-                ' pixels from the top.
-                PozitieTitlu = myPicBox.Width / 2
+                ' Left edge of the centred title: half the box width less half the title width.
+                PozitieTitlu = CInt((myPicBox.Width - g.MeasureString(frmFIns.ListBox1.Items(l).ToString, AxisF).Width) / 2)
 
                 If MyRegSet.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmFIns.ListBox1.Items(l).ToString, AxisF, System.Drawing.Brushes.Black, PozitieTitlu, 10)
@@ -78,6 +77,7 @@ Public Class frmFInsStat
                     ' the other branch is shared and is left alone.
                     mTitluBrushObject.Dispose()
                 End If
+                AxisF.Dispose()
 
                 ' Cleared for each tab, because Add appends and each category's bars would
                 ' otherwise follow the previous category's.
@@ -291,10 +291,10 @@ Public Class frmFInsStat
                     If myPicBoxControl.Name = "PictureBox" & CType(Me.Controls.Item("TabControl1"), TabControl).SelectedTab.Text Then
                         ' DrawToBitmap captures both the background colour and the image at the
                         ' box's client size. That is 594 x 368 here, since the box has no border.
-                        Dim mybmps As Bitmap = New Bitmap(CType(myPicBoxControl, PictureBox).ClientSize.Width, CType(myPicBoxControl, PictureBox).ClientSize.Height)
-                        CType(myPicBoxControl, PictureBox).DrawToBitmap(mybmps, CType(myPicBoxControl, PictureBox).ClientRectangle)
-                        mybmps.Save(SaveFileDialog1.FileName, format)
-                        mybmps.Dispose()
+                        Using mybmps As Bitmap = New Bitmap(CType(myPicBoxControl, PictureBox).ClientSize.Width, CType(myPicBoxControl, PictureBox).ClientSize.Height)
+                            CType(myPicBoxControl, PictureBox).DrawToBitmap(mybmps, CType(myPicBoxControl, PictureBox).ClientRectangle)
+                            mybmps.Save(SaveFileDialog1.FileName, format)
+                        End Using
                         Exit For
                     End If
 
@@ -318,8 +318,7 @@ Public Class frmFInsStat
                 CType(myPicBoxControl, PictureBox).DrawToBitmap(mybmps, CType(myPicBoxControl, PictureBox).ClientRectangle)
                 ' The clipboard is filled before frmStatTip opens. The dialog opens even when no
                 ' box matched.
-                Clipboard.Clear()
-                Clipboard.SetImage(mybmps)
+                CopiazaGraficul(mybmps)
                 mybmps.Dispose()
                 Exit For
             End If
@@ -340,7 +339,7 @@ Public Class frmFInsStat
 
         ' After the options dialog closes, the tabs are redrawn so the colours saved there take
         ' effect.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         With ToolStripComboBox2
             Select Case .Text
@@ -371,7 +370,7 @@ Public Class frmFInsStat
         ' Controls("TabControl1") would keep returning the first, stale control, and export and
         ' copy would read its selected tab. On the first draw none exists yet and nothing is
         ' removed.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         With ToolStripComboBox2
             Select Case .Text
@@ -388,7 +387,7 @@ Public Class frmFInsStat
 
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
 
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         ' SelectedIndex goes to a Byte parameter, so -1 (no selection) does not fit and would
         ' throw.

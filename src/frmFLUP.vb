@@ -263,6 +263,10 @@ Public Class frmFLUP
     Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem2.Click
 
         Dim response As MsgBoxResult
+        If ListView1.SelectedItems.Count = 0 Then
+            MsgBox("Selectati o FLUP mai întâi!", MsgBoxStyle.Exclamation, "Atentie!")
+            Exit Sub
+        End If
 
         response = MsgBox("Sunteti sigur cã doriti sã stergeti FLUP numãrul " + ListView1.SelectedItems(0).Text + " din " + ListView1.SelectedItems(0).SubItems(1).Text + " ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Sterge")
 
@@ -328,10 +332,12 @@ Public Class frmFLUP
                 ' ToArray call and ends in the error box below.
                 reader = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
 
-                'Here we are reading data from the file and adding it to the listview  
-                ListView1.Items.AddRange(binaryFormatter.Deserialize(reader).ToArray(GetType(ListViewItem)))
-
-                reader.Close()
+                Try
+                    'Here we are reading data from the file and adding it to the listview  
+                    ListView1.Items.AddRange(binaryFormatter.Deserialize(reader).ToArray(GetType(ListViewItem)))
+                Finally
+                    reader.Close()
+                End Try
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
@@ -361,10 +367,12 @@ Public Class frmFLUP
 
                 reader = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
 
-                'Here we are reading data from the file and adding it to the listview  
-                ListView1.Items.AddRange(binaryFormatter.Deserialize(reader).ToArray(GetType(ListViewItem)))
-
-                reader.Close()
+                Try
+                    'Here we are reading data from the file and adding it to the listview  
+                    ListView1.Items.AddRange(binaryFormatter.Deserialize(reader).ToArray(GetType(ListViewItem)))
+                Finally
+                    reader.Close()
+                End Try
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
@@ -390,10 +398,12 @@ Public Class frmFLUP
                 Dim binaryFormatter As New BinaryFormatter
                 Dim writer As New FileStream(SaveFileDialog1.FileName, FileMode.Create)
 
-                'Here we are converting listview items to something that can be saved.  In this case a arraylist 
-                binaryFormatter.Serialize(writer, New ArrayList(ListView1.Items))
-
-                writer.Close()
+                Try
+                    'Here we are converting listview items to something that can be saved.  In this case a arraylist 
+                    binaryFormatter.Serialize(writer, New ArrayList(ListView1.Items))
+                Finally
+                    writer.Close()
+                End Try
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã salvez fisierul.", "Eroare la salvare", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
@@ -413,13 +423,13 @@ Public Class frmFLUP
 
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
-                ' Only names ending in lower-case ".html" or ".txt" trigger an export. Any other
+                ' Only names ending in ".html" or ".txt", in any case, trigger an export. Any other
                 ' ending leaves the dialog closed with nothing written and no message.
-                If Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 5) = ".html" Then
+                If LCase(Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 5)) = ".html" Then
                     Call ExportaCa.ExportaHTML(SaveFileDialog1.FileName, ListView1, "Fise de lansare si urmãrire proiectare")
                 End If
 
-                If Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 4) = ".txt" Then
+                If LCase(Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 4)) = ".txt" Then
                     Call ExportaCa.ExportaTXT(SaveFileDialog1.FileName, ListView1, "Fise de lansare si urmãrire proiectare")
                 End If
             Catch ex As Exception

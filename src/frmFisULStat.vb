@@ -81,9 +81,8 @@ Public Class frmFisULStat
                 ' must come before any helper draws on it.
                 g = GetGraphics(myPictureBox)
                 Dim f As New Font("Arial", 16, FontStyle.Bold)
-                ' For the 594-pixel box, 594 / 2 gives 297. The title text starts at this x, 10
-                ' pixels from the top.
-                Dim mymeanX As Integer = CInt(myPictureBox.Width / 2)
+                ' Left edge of the centred title: half the box width less half the title width.
+                Dim mymeanX As Integer = CInt((myPictureBox.Width - g.MeasureString(frmFisUL.ListBox1.Items(i).ToString, f).Width) / 2)
                 If MySettings.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmFisUL.ListBox1.Items(i).ToString, f, Brushes.Black, mymeanX, 10)
                 Else
@@ -91,6 +90,7 @@ Public Class frmFisULStat
                     g.DrawString(frmFisUL.ListBox1.Items(i).ToString, f, myFontColor, mymeanX, 10)
                     myFontColor.Dispose()
                 End If
+                f.Dispose()
 
                 ' Draw3DBars and WriteTheNames read this shared list, not a parameter. Clearing it
                 ' keeps the previous category's bars from being drawn again.
@@ -275,10 +275,10 @@ Public Class frmFisULStat
                     If myPictureBox.Name = "PictureBox" + CType(Me.Controls("TabControl1"), TabControl).SelectedTab.Text Then
                         ' The bitmap matches the box's client area, 594 x 368, and DrawToBitmap
                         ' captures the background colour together with the drawn image.
-                        Dim myBitmap As New Bitmap(CType(myPictureBox, PictureBox).ClientSize.Width, CType(myPictureBox, PictureBox).ClientSize.Height)
-                        CType(myPictureBox, PictureBox).DrawToBitmap(myBitmap, CType(myPictureBox, PictureBox).ClientRectangle)
-                        myBitmap.Save(SaveFileDialog1.FileName, myImageFormat)
-                        myBitmap.Dispose()
+                        Using myBitmap As New Bitmap(CType(myPictureBox, PictureBox).ClientSize.Width, CType(myPictureBox, PictureBox).ClientSize.Height)
+                            CType(myPictureBox, PictureBox).DrawToBitmap(myBitmap, CType(myPictureBox, PictureBox).ClientRectangle)
+                            myBitmap.Save(SaveFileDialog1.FileName, myImageFormat)
+                        End Using
                         Exit For
                     End If
                 Next
@@ -303,8 +303,7 @@ Public Class frmFisULStat
             If myPictureBox.Name = "PictureBox" + CType(Me.Controls("TabControl1"), TabControl).SelectedTab.Text Then
                 Dim myBitmap As New Bitmap(CType(myPictureBox, PictureBox).ClientSize.Width, CType(myPictureBox, PictureBox).ClientSize.Height)
                 CType(myPictureBox, PictureBox).DrawToBitmap(myBitmap, CType(myPictureBox, PictureBox).ClientRectangle)
-                Clipboard.Clear()
-                Clipboard.SetImage(myBitmap)
+                CopiazaGraficul(myBitmap)
                 myBitmap.Dispose()
                 Exit For
             End If
@@ -324,7 +323,7 @@ Public Class frmFisULStat
 
         ' Redraw after the dialog closes so changed colours take effect. The old TabControl is
         ' removed first so only the new one answers to its name.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         ' These strings must match the designer's combo items exactly, including the "ã", or
         ' bGraphType keeps its old value.
         Select Case ToolStripComboBox2.Text
@@ -346,7 +345,7 @@ Public Class frmFisULStat
             Exit Sub
         End If
 
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
                 bGraphType = True
@@ -360,7 +359,7 @@ Public Class frmFisULStat
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         ' Remove the old TabControl before adding the new one, so lookups by name find the current
         ' tabs.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         DeseneazaTaburile(ToolStripComboBox1.SelectedIndex)
     End Sub
 

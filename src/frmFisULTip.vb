@@ -180,7 +180,7 @@ Public Class frmFisULTip
     ''' advances pageCount, so the page number is the item index plus one.
     ''' </summary>
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
-        Dim am As AppSettings
+        Dim mySettings As AppSettings
 
         Dim iLineXPos As Single = 35
         Dim texttoprint As String = ""
@@ -204,7 +204,7 @@ Public Class frmFisULTip
         'Table0 -1st row:firma / 2nd row: Formular
         rectArea = New RectangleF(iLineXPos, iLineYStart, 275, 60)
         drawFormat = New StringFormat(StringFormatFlags.NoClip)
-        am = New AppSettings(AppSettings.Config.PrivateFile)
+        mySettings = New AppSettings(AppSettings.Config.PrivateFile)
         drawFormat.Alignment = StringAlignment.Center
         drawFormat.HotkeyPrefix = Drawing.Text.HotkeyPrefix.None
 
@@ -217,10 +217,10 @@ Public Class frmFisULTip
         ' the cell.
         rectArea = New RectangleF(iLineXPos, iLineYStart + 85, 275, 35)
         ' An empty setting falls back to the fixed form code.
-        If am.GetSetting("CFFiseDeUrmLucr") = "" Then
+        If mySettings.GetSetting("CFFiseDeUrmLucr") = "" Then
             e.Graphics.DrawString("Formular Cod: F-7.5.1-03/1.1", fontItem, Brushes.Black, rectArea, drawFormat)
         Else
-            e.Graphics.DrawString("Formular Cod: " & am.GetSetting("CFFiseDeUrmLucr"), fontItem, Brushes.Black, rectArea, drawFormat)
+            e.Graphics.DrawString("Formular Cod: " & mySettings.GetSetting("CFFiseDeUrmLucr"), fontItem, Brushes.Black, rectArea, drawFormat)
         End If
 
         'Table1
@@ -234,6 +234,7 @@ Public Class frmFisULTip
         e.Graphics.DrawString("FISÃ DE URMÃRIRE LUCRARE" & vbCrLf & "nr. " & frmFisUL.ListView1.Items.Item(pageCount).Text & " / " & frmFisUL.ListView1.Items.Item(pageCount).SubItems(1).Text, fontTitle, Brushes.Black, rectArea, drawFormat)
         ' A new StringFormat is needed because the shared one was center-aligned for the headers
         ' and these cells are left-aligned.
+        drawFormat.Dispose()
         drawFormat = New StringFormat(StringFormatFlags.NoClip)
         drawFormat.Alignment = StringAlignment.Near
         'Tabel 2
@@ -251,6 +252,7 @@ Public Class frmFisULTip
         e.Graphics.DrawString("Comandã / contract: " & frmFisUL.ListView1.Items.Item(pageCount).SubItems(4).Text, fontItem, Brushes.Black, rectArea, drawFormat)
 
         'Table3
+        drawFormat.Dispose()
         drawFormat = New StringFormat(StringFormatFlags.NoClip)
         drawFormat.Alignment = StringAlignment.Center
         rectArea = New RectangleF(iLineXPos, iLineYStart + 120, 40, 30)
@@ -315,6 +317,7 @@ Public Class frmFisULTip
         trvaluecount = trvaluecount / 5
         For i = 1 To trvaluecount
             'Nr. operatie
+            drawFormat.Dispose()
             drawFormat = New StringFormat(StringFormatFlags.NoClip)
             drawFormat.Alignment = StringAlignment.Center
             rectArea = New RectangleF(iLineXPos, iLineYStart + 90 + i * 60, 40, 60)
@@ -323,6 +326,7 @@ Public Class frmFisULTip
             e.Graphics.DrawString(sItemList(displaycount), fontItem2, Brushes.Black, rectArea, drawFormat)
             displaycount = displaycount + 1
             'Denumire operatie
+            drawFormat.Dispose()
             drawFormat = New StringFormat(StringFormatFlags.NoClip)
             drawFormat.Alignment = StringAlignment.Near
             rectArea = New RectangleF(iLineXPos + 40, iLineYStart + 90 + i * 60, 580, 60)
@@ -333,18 +337,26 @@ Public Class frmFisULTip
             e.Graphics.DrawString(sItemList(displaycount), fontItem2, Brushes.Black, rectArea, drawFormat)
             displaycount = displaycount + 1
             'Data
+            drawFormat.Dispose()
             drawFormat = New StringFormat(StringFormatFlags.NoClip)
             drawFormat.Alignment = StringAlignment.Center
             rectArea = New RectangleF(iLineXPos + 820, iLineYStart + 90 + i * 60, 80, 60)
             e.Graphics.DrawString(sItemList(displaycount), fontItem2, Brushes.Black, rectArea, drawFormat)
             displaycount = displaycount + 1
             'Observatii
+            drawFormat.Dispose()
             drawFormat = New StringFormat(StringFormatFlags.NoClip)
             drawFormat.Alignment = StringAlignment.Near
             rectArea = New RectangleF(iLineXPos + 900, iLineYStart + 90 + i * 60, 100, 60)
             e.Graphics.DrawString(sItemList(displaycount), fontItem2, Brushes.Black, rectArea, drawFormat)
             displaycount = displaycount + 1
         Next
+        drawFormat.Dispose()
+        fontTitle.Dispose()
+        fontHeader.Dispose()
+        fontItem.Dispose()
+        fontItem2.Dispose()
+        fontCapItem.Dispose()
         pageCount = pageCount + 1
         If bStartPrinting Then
             ' ToPage is 1-based and pageCount has already been advanced, so this stops after the

@@ -152,6 +152,10 @@ Public Class frmLstCS
     End Sub
     Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem2.Click
         Dim msgboxResult As MsgBoxResult
+        If ListView1.SelectedItems.Count = 0 Then
+            MsgBox("Selectati un contract de service mai întâi!", MsgBoxStyle.Exclamation, "Atentie!")
+            Exit Sub
+        End If
         msgboxResult = MsgBox("Sunteti sigur cã doriti sã stergeti contractul de service " + ListView1.SelectedItems(0).SubItems(1).Text + " ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Sterge")
         If msgboxResult = MsgBoxResult.Yes Then
             ListView1.Items.Remove(ListView1.SelectedItems(0))
@@ -192,8 +196,11 @@ Public Class frmLstCS
                     Me.ListView1.Items.Clear()
                     binForm = New BinaryFormatter()
                     binStr = New FileStream(.FileName, FileMode.Open)
-                    Me.ListView1.Items.AddRange(binForm.Deserialize(binStr).ToArray(GetType(ListViewItem)))
-                    binStr.Close()
+                    Try
+                        Me.ListView1.Items.AddRange(binForm.Deserialize(binStr).ToArray(GetType(ListViewItem)))
+                    Finally
+                        binStr.Close()
+                    End Try
                 Catch ex As Exception
                     MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                 End Try
@@ -214,11 +221,14 @@ Public Class frmLstCS
                     'Creates an instance of BinaryFormatter.
                     Dim binStr As Object = New FileStream(.FileName, FileMode.Open)
                     'Opens a FileStream object on the selected file.
-                    Me.ListView1.Items.AddRange(binForm.Deserialize(binStr).ToArray(GetType(ListViewItem)))
-                    'Deserializes the object and converts it to an array of ListViewItem. 
-                    'The Deserialize method takes a Stream object as input.
-                    binStr.Close()
-                    'Closes the stream after its object is deserialized.
+                    Try
+                        Me.ListView1.Items.AddRange(binForm.Deserialize(binStr).ToArray(GetType(ListViewItem)))
+                        'Deserializes the object and converts it to an array of ListViewItem. 
+                        'The Deserialize method takes a Stream object as input.
+                    Finally
+                        binStr.Close()
+                        'Closes the stream after its object is deserialized.
+                    End Try
                 Catch ex As Exception
                     MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                 End Try
@@ -237,14 +247,14 @@ Public Class frmLstCS
                 Try
                     Dim binForm As New BinaryFormatter
                     'Creates an instance of BinaryFormatter.
-                    Dim binStr As FileStream = New FileStream(.FileName, FileMode.Create)
-                    'Creates a FileStream object on the selected file.
-                    binForm.Serialize(binStr, New ArrayList(Me.ListView1.Items))
-                    'Serializes Listview1.Items and assigns to output the Stream 
-                    'object. The method accepts as its first input argument 
-                    'a Stream object. The FileStream object is widened to a Stream 
-                    'object when passed as an argument to the serialize method. 
-                    binStr.Close()
+                    Using binStr As FileStream = New FileStream(.FileName, FileMode.Create)
+                        'Creates a FileStream object on the selected file.
+                        binForm.Serialize(binStr, New ArrayList(Me.ListView1.Items))
+                        'Serializes Listview1.Items and assigns to output the Stream 
+                        'object. The method accepts as its first input argument 
+                        'a Stream object. The FileStream object is widened to a Stream 
+                        'object when passed as an argument to the serialize method. 
+                    End Using
                     'Closes the stream after its object is serialized.
                 Catch ex As Exception
                     MessageBox.Show("A apãrut o eroare în timp ce încercam sã salvez fisierul.", "Eroare la salvare", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
@@ -262,10 +272,10 @@ Public Class frmLstCS
             .RestoreDirectory = True
             If .ShowDialog() = DialogResult.OK Then
                 Try
-                    If Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 5) = ".html" Then
+                    If LCase(Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 5)) = ".html" Then
                         ExportaHTML(SaveFileDialog1.FileName, ListView1, "Lista contractelor de service")
                     End If
-                    If Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 4) = ".txt" Then
+                    If LCase(Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 4)) = ".txt" Then
                         ExportaTXT(SaveFileDialog1.FileName, ListView1, "Lista contractelor de service")
                     End If
                 Catch ex As Exception

@@ -78,7 +78,7 @@ Public Class frmLstFAStat
 
                     font = New Font("Arial", 16, System.Drawing.FontStyle.Bold)
                     'seteaza pozitia orizontala a titlului in mijloc
-                    AxeCenter = CInt(PicBox.Width / 2)
+                    AxeCenter = Math.Max(0, CInt((PicBox.Width - g.MeasureString(frmLstFA.ListBox1.Items.Item(i).ToString, font).Width) / 2))
                     If MySett.GetSetting("CuloareTitlu") = "" Then
                         'pune titlul sub grafic (dupa imaginea picboxului)
                         g.DrawString(frmLstFA.ListBox1.Items.Item(i).ToString, font, Brushes.Black, CSng(AxeCenter), 10)
@@ -89,6 +89,7 @@ Public Class frmLstFAStat
                         ' shared and is never disposed.
                         sbr.Dispose()
                     End If
+                    font.Dispose()
                     ' The list is shared by all items, so it is emptied for each tab. Without
                     ' this, each chart would also carry the previous item's periods.
                     ContracteHistData.Clear()
@@ -270,10 +271,10 @@ Public Class frmLstFAStat
                     ' same list text as the tab caption. If two list items have the same text, the
                     ' first matching box is taken.
                     If ctl.Name = "PictureBox" & CType(Me.Controls("TabControl1"), TabControl).SelectedTab.Text Then
-                        Dim bmp As Bitmap = New Bitmap(ctl.ClientSize.Width, ctl.ClientSize.Height)
-                        ctl.DrawToBitmap(bmp, ctl.ClientRectangle)
-                        bmp.Save(SaveFileDialog1.FileName, configData)
-                        bmp.Dispose()
+                        Using bmp As Bitmap = New Bitmap(ctl.ClientSize.Width, ctl.ClientSize.Height)
+                            ctl.DrawToBitmap(bmp, ctl.ClientRectangle)
+                            bmp.Save(SaveFileDialog1.FileName, configData)
+                        End Using
                         Exit For
                     End If
                 Next
@@ -302,8 +303,7 @@ Public Class frmLstFAStat
                 ctl.DrawToBitmap(bmp, ctl.ClientRectangle)
                 ' Clearing first drops every format left by an earlier copy, so only this image
                 ' remains.
-                Clipboard.Clear()
-                Clipboard.SetImage(bmp)
+                CopiazaGraficul(bmp)
                 bmp.Dispose()
                 Exit For
             End If
@@ -326,7 +326,7 @@ Public Class frmLstFAStat
         End If
 
         'daca se apasa pe Optiuni, se reincarca taburile cu noile optiuni de culoare, fundal, etc
-        Me.Controls.Remove(Me.Controls.Item("TabControl1")) 'remove control collection tbl control
+        StergeTaburile(Me)
 
         ' bGraphType is re-read from the combo text, which must match the Designer items exactly,
         ' including "Histogramã". Any other text leaves it unchanged.
@@ -347,7 +347,7 @@ Public Class frmLstFAStat
             bPrimaData = False
             Exit Sub
         End If
-        Me.Controls.Remove(Me.Controls.Item("TabControl1")) 'remove control collection tbl control
+        StergeTaburile(Me)
         'deseneaza la loc toate aceste taburi...
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
@@ -363,7 +363,7 @@ Public Class frmLstFAStat
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         ' On the first call, from Load, no TabControl1 exists yet and the lookup yields Nothing.
         ' After that, this removes the tab set DeseneazaTaburile added.
-        Me.Controls.Remove(Me.Controls.Item("TabControl1")) 'remove control collection tbl control
+        StergeTaburile(Me)
         'deseneaza la loc toate aceste taburi...
         DeseneazaTaburile(ToolStripComboBox1.SelectedIndex)
     End Sub

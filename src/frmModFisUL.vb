@@ -65,12 +65,16 @@ Public Class frmModFisUL
             Exit Sub
         End If
         ' The uniqueness check is skipped when the number is unchanged, so the entry is never
-        ' compared with itself. Both numbers are converted with CInt, so they are expected to be
-        ' numeric.
+        ' compared with itself. Rows that are not numbers are skipped.
         If bNrCrtUnice = True Then
-            If CInt(frmFisUL.ListView1.SelectedItems(0).Text) <> CInt(TextBox1.Text) Then
+            If Not IsNumeric(TextBox1.Text) Then
+                TextBox1.Select()
+                MsgBox("Vã rog introduceti un numãr curent valid!", MsgBoxStyle.Exclamation, "Eroare")
+                Exit Sub
+            End If
+            If Not IsNumeric(frmFisUL.ListView1.SelectedItems(0).Text) OrElse CInt(frmFisUL.ListView1.SelectedItems(0).Text) <> CInt(TextBox1.Text) Then
                 For i = 0 To frmFisUL.ListView1.Items.Count - 1
-                    If CInt(TextBox1.Text) = CInt(frmFisUL.ListView1.Items(i).Text) Then
+                    If IsNumeric(frmFisUL.ListView1.Items(i).Text) AndAlso CInt(TextBox1.Text) = CInt(frmFisUL.ListView1.Items(i).Text) Then
                         MsgBox("Numãrul curent existã! Vã rog introduceti un numãr unic!", MsgBoxStyle.Exclamation, "Eroare")
                         Exit Sub
                     End If
@@ -217,11 +221,11 @@ Public Class frmModFisUL
                 ' saved operation list contains. Any other type throws and lands in the Catch
                 ' below.
                 objStreamReader.Binder = New ListaOperatiiBinder()
-                Dim objFileStream = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
-                ' Deserialize returns Object, so ToArray is called late-bound. The file must hold
-                ' an ArrayList of ListViewItem, as written by Button10.
-                ListView1.Items.AddRange(objStreamReader.Deserialize(objFileStream).ToArray(GetType(ListViewItem)))
-                objFileStream.Close()
+                Using objFileStream = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
+                    ' Deserialize returns Object, so ToArray is called late-bound. The file must hold
+                    ' an ArrayList of ListViewItem, as written by Button10.
+                    ListView1.Items.AddRange(objStreamReader.Deserialize(objFileStream).ToArray(GetType(ListViewItem)))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
@@ -238,10 +242,10 @@ Public Class frmModFisUL
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
                 Dim objStreamWriter As New BinaryFormatter()
-                Dim objFileStream As New FileStream(SaveFileDialog1.FileName, FileMode.Create)
-                ' The items are copied into an ArrayList, the same shape the loader expects.
-                objStreamWriter.Serialize(objFileStream, New ArrayList(ListView1.Items))
-                objFileStream.Close()
+                Using objFileStream As New FileStream(SaveFileDialog1.FileName, FileMode.Create)
+                    ' The items are copied into an ArrayList, the same shape the loader expects.
+                    objStreamWriter.Serialize(objFileStream, New ArrayList(ListView1.Items))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã salvez fisierul.", "Eroare la salvare", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try

@@ -24,11 +24,18 @@ Public Class frmModProgAI
             Exit Sub
         End If
         If bNrCrtUnice = True Then
+            Try
+                CInt(TextBox1.Text).ToString()
+            Catch ex As Exception When TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+                TextBox1.Select()
+                MsgBox("Vã rog introduceti un numãr curent valid!", MsgBoxStyle.Exclamation, "Eroare")
+                Exit Sub
+            End Try
             ' The check runs only when the number differs from the selected entry's, so keeping
             ' the same number never reports a clash with the entry itself.
-            If CInt(frmProgAI.ListView1.SelectedItems.Item(0).Text) <> CInt(TextBox1.Text) Then
+            If Not IsNumeric(frmProgAI.ListView1.SelectedItems.Item(0).Text) OrElse CInt(frmProgAI.ListView1.SelectedItems.Item(0).Text) <> CInt(TextBox1.Text) Then
                 For i = 0 To frmProgAI.ListView1.Items.Count - 1
-                    If CInt(TextBox1.Text) = CInt(frmProgAI.ListView1.Items.Item(i).Text) Then
+                    If IsNumeric(frmProgAI.ListView1.Items.Item(i).Text) AndAlso CInt(TextBox1.Text) = CInt(frmProgAI.ListView1.Items.Item(i).Text) Then
                         MsgBox("Numãrul curent existã! Vã rog introduceti un numãr unic!", MsgBoxStyle.Exclamation, "Eroare")
                         Exit Sub
                     End If

@@ -65,9 +65,8 @@ Public Class frmNIStat
                 End If
                 g = GetGraphics(myPictureBox)
                 myFont = New Font("Arial", 16, FontStyle.Bold)
-                ' 594 / 2 gives 297. DrawString uses this as the left edge of the title, so the
-                ' text starts at the middle rather than being centred on it.
-                x = myPictureBox.Width / 2
+                ' Left edge of the centred title: half the box width less half the title width.
+                x = CInt((myPictureBox.Width - g.MeasureString(frmNI.ListBox1.Items(i).ToString, myFont).Width) / 2)
                 If mySettings.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmNI.ListBox1.Items(i).ToString, myFont, Brushes.Black, x, 10)
                 Else
@@ -77,6 +76,7 @@ Public Class frmNIStat
                     ' brush and must not be disposed.
                     myBrush.Dispose()
                 End If
+                myFont.Dispose()
 
                 ' ContracteHistData is cleared for every tab so each chart shows only its own
                 ' category's periods.
@@ -284,8 +284,11 @@ Public Class frmNIStat
                             fig_bm, CType(myControl, PictureBox).ClientRectangle)
 
                         'Save it using the selected file name.
-                        fig_bm.Save(SaveFileDialog1.FileName, myImageFormat)
-                        fig_bm.Dispose()
+                        Try
+                            fig_bm.Save(SaveFileDialog1.FileName, myImageFormat)
+                        Finally
+                            fig_bm.Dispose()
+                        End Try
                         Exit For
                     End If
                 Next
@@ -318,8 +321,7 @@ Public Class frmNIStat
                     fig_bm, CType(myControl, PictureBox).ClientRectangle)
 
                 'Copy it to the clipboard
-                Clipboard.Clear()
-                Clipboard.SetImage(fig_bm)
+                CopiazaGraficul(fig_bm)
                 fig_bm.Dispose()
                 Exit For
             End If
@@ -344,7 +346,7 @@ Public Class frmNIStat
         End If
 
         'Stergem Tabcontrolul
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         'Initializam bGraphType
         Select Case ToolStripComboBox2.Text
@@ -372,7 +374,7 @@ Public Class frmNIStat
         End If
 
         'Stergem Tabcontrolul
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         'Initializam bGraphType
         Select Case ToolStripComboBox2.Text
@@ -391,7 +393,7 @@ Public Class frmNIStat
     ''' </summary>
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         'Stergem Tabcontrolul
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         DeseneazaTaburile(ToolStripComboBox1.SelectedIndex)
     End Sub

@@ -61,10 +61,8 @@ Public Class frmNPStat
                 Grafice.g = Grafice.GetGraphics(myPictureBox)
 
                 Dim myFont As New Font("Arial", 16, FontStyle.Bold)
-                ' 594 / 2 = 297, so the title starts at x = 297 and runs to the right. DrawString
-                ' with a point and no StringFormat puts the text's left edge at that point, not
-                ' its centre.
-                XPosOfGraphName = CInt(myPictureBox.Width / 2)
+                ' Left edge of the centred title: half the box width less half the title width.
+                XPosOfGraphName = CInt((myPictureBox.Width - Grafice.g.MeasureString(frmRapNP.ListBox1.Items(i).ToString, myFont).Width) / 2)
 
                 If Settings.GetSetting("CuloareTitlu") = "" Then
                     Grafice.g.DrawString(frmRapNP.ListBox1.Items(i).ToString, myFont, _
@@ -77,6 +75,7 @@ Public Class frmNPStat
                     ' disposed.
                     myBrush.Dispose()
                 End If
+                myFont.Dispose()
 
                 ' ContracteHistData is shared and cleared for each tab. When the drawing calls
                 ' below read it, it holds only the current item's periods. It must be filled
@@ -359,10 +358,10 @@ Public Class frmNPStat
                     If myControl.Name = "PictureBox" & CType(Me.Controls("TabControl1"), TabControl).SelectedTab.Text Then
                         ' DrawToBitmap renders the picture box at its client size, so the saved
                         ' image includes the BackColor as well as the drawn chart.
-                        Dim bmap As New Bitmap(CType(myControl, PictureBox).ClientSize.Width, CType(myControl, PictureBox).ClientSize.Height)
-                        CType(myControl, PictureBox).DrawToBitmap(bmap, CType(myControl, PictureBox).ClientRectangle)
-                        bmap.Save(SaveFileDialog1.FileName, ImgFormat)
-                        bmap.Dispose()
+                        Using bmap As New Bitmap(CType(myControl, PictureBox).ClientSize.Width, CType(myControl, PictureBox).ClientSize.Height)
+                            CType(myControl, PictureBox).DrawToBitmap(bmap, CType(myControl, PictureBox).ClientRectangle)
+                            bmap.Save(SaveFileDialog1.FileName, ImgFormat)
+                        End Using
                         Exit For
                     End If
                 Next
@@ -388,8 +387,7 @@ Public Class frmNPStat
             If myControl.Name = "PictureBox" & CType(Me.Controls("TabControl1"), TabControl).SelectedTab.Text Then
                 Dim bmap As New Bitmap(CType(myControl, PictureBox).ClientSize.Width, CType(myControl, PictureBox).ClientSize.Height)
                 CType(myControl, PictureBox).DrawToBitmap(bmap, CType(myControl, PictureBox).ClientRectangle)
-                Clipboard.Clear()
-                Clipboard.SetImage(bmap)
+                CopiazaGraficul(bmap)
                 bmap.Dispose()
                 Exit For
             End If
@@ -411,7 +409,7 @@ Public Class frmNPStat
             frmOptiuni.ShowDialog()
         End If
 
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         ' The match is on the exact item texts set in the designer, "Histogramã" and "Pie". If an
         ' item is renamed, neither case matches and bGraphType keeps its previous value.
@@ -439,7 +437,7 @@ Public Class frmNPStat
             Exit Sub
         End If
 
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
@@ -454,7 +452,7 @@ Public Class frmNPStat
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         ' On the first call there is no "TabControl1" yet. Controls("TabControl1") then returns
         ' Nothing, and removing Nothing has no effect.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         DeseneazaTaburile(ToolStripComboBox1.SelectedIndex)
     End Sub
 

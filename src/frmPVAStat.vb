@@ -66,9 +66,8 @@ Public Class frmPVAStat
 
                 'culoarea titlului
                 myFont = New Font("Arial", 16.0!, FontStyle.Bold)
-                ' 594 / 2 gives 297. DrawString puts the left edge of the text there, so the title
-                ' starts at the middle rather than being centred on it.
-                xPos = pb.Width / 2
+                ' Left edge of the centred title: half the box width less half the title width.
+                xPos = CInt((pb.Width - g.MeasureString(frmPVA.ListBox1.Items(i).ToString, myFont).Width) / 2)
 
                 If objSetting.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmPVA.ListBox1.Items(i).ToString, myFont, Brushes.Black, xPos, 10.0F)
@@ -79,6 +78,7 @@ Public Class frmPVAStat
                     ' brush and must not be.
                     myHBrush.Dispose()
                 End If
+                myFont.Dispose()
 
                 ContracteHistData.Clear() 'se goleste colectia cu date
                 ' PeriodicitateGrafic follows the item order of ToolStripComboBox1: 0 monthly, 1
@@ -279,9 +279,12 @@ Public Class frmPVAStat
                         ' the chart image. If no box matches, nothing is written and no message
                         ' appears.
                         Dim bmp As Bitmap = New Bitmap(CType(itm, PictureBox).ClientSize.Width, CType(itm, PictureBox).ClientSize.Height)
-                        CType(itm, PictureBox).DrawToBitmap(bmp, CType(itm, PictureBox).ClientRectangle)
-                        bmp.Save(SaveFileDialog1.FileName, fm)
-                        bmp.Dispose()
+                        Try
+                            CType(itm, PictureBox).DrawToBitmap(bmp, CType(itm, PictureBox).ClientRectangle)
+                            bmp.Save(SaveFileDialog1.FileName, fm)
+                        Finally
+                            bmp.Dispose()
+                        End Try
                         Exit For
                     End If
                 Next
@@ -300,8 +303,7 @@ Public Class frmPVAStat
                 Dim bmp As Bitmap = New Bitmap(CType(itm, PictureBox).ClientSize.Width, CType(itm, PictureBox).ClientSize.Height)
                 CType(itm, PictureBox).DrawToBitmap(bmp, CType(itm, PictureBox).ClientRectangle)
                 ' Clearing first leaves only the bitmap on the clipboard.
-                Clipboard.Clear()
-                Clipboard.SetImage(bmp)
+                CopiazaGraficul(bmp)
                 bmp.Dispose()
                 Exit For
             End If
@@ -322,7 +324,7 @@ Public Class frmPVAStat
         End If
 
         'redeseneaza graficele - sterge controlul cu tab-uri
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         'daca am ales alt tip de grafic se redeseneaza
         Dim sChoosed As String
@@ -349,7 +351,7 @@ Public Class frmPVAStat
             bPrimaData = False
         Else
             'sterge tab-urile
-            Me.Controls.Remove(Me.Controls("TabControl1"))
+            StergeTaburile(Me)
 
             'redeseneaza cu tab-uri noi
             Dim sChoosed As String
@@ -368,7 +370,7 @@ Public Class frmPVAStat
 
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         'sterge tab-urile
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         'redeseneaza cu tab-uri noi
         DeseneazaTaburile(CByte(ToolStripComboBox1.SelectedIndex))
     End Sub

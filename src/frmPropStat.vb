@@ -68,9 +68,8 @@ Public Class frmPropStat
                 g = GetGraphics(myPic)
                 'Punerea titlului
                 fontGraph = New Font("Arial", 16, FontStyle.Bold)
-                ' x is half the picture width, 297 for 594 pixels. The title's left edge starts at
-                ' that point, 10 pixels from the top.
-                x = CInt(myPic.Width / 2)
+                ' Left edge of the centred title: half the box width less half the title width.
+                x = CInt((myPic.Width - g.MeasureString(frmProp.ListBox1.Items.Item(i).ToString, fontGraph).Width) / 2)
                 If objSettings.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmProp.ListBox1.Items.Item(i).ToString, fontGraph, Brushes.Black, x, 10)
                 Else
@@ -80,6 +79,7 @@ Public Class frmPropStat
                     ' branch is shared and must not be disposed.
                     brush.Dispose()
                 End If
+                fontGraph.Dispose()
                 ' ContracteHistData is shared across tabs, so it is cleared before each tab.
                 ' Without this, bars from earlier categories would pile onto later charts.
                 ContracteHistData.Clear()
@@ -263,9 +263,12 @@ Public Class frmPropStat
                         ' DrawToBitmap renders the visible control at its client size, 594x368, so
                         ' the background colour is included as well as the chart image.
                         bmpimage = New Bitmap(CType(Contr, PictureBox).ClientSize.Width, CType(Contr, PictureBox).ClientSize.Height)
-                        CType(Contr, PictureBox).DrawToBitmap(bmpimage, CType(Contr, PictureBox).ClientRectangle)
-                        bmpimage.Save(SaveFileDialog1.FileName, myImageFormat)
-                        bmpimage.Dispose()
+                        Try
+                            CType(Contr, PictureBox).DrawToBitmap(bmpimage, CType(Contr, PictureBox).ClientRectangle)
+                            bmpimage.Save(SaveFileDialog1.FileName, myImageFormat)
+                        Finally
+                            bmpimage.Dispose()
+                        End Try
                         Exit Sub
                     End If
                 Next
@@ -289,8 +292,7 @@ Public Class frmPropStat
                 CType(Contr, PictureBox).DrawToBitmap(bmpimage, CType(Contr, PictureBox).ClientRectangle)
                 ' The clipboard is emptied first, so only the rendered chart of the selected tab
                 ' is left on it.
-                Clipboard.Clear()
-                Clipboard.SetImage(bmpimage)
+                CopiazaGraficul(bmpimage)
                 bmpimage.Dispose()
                 Exit For
             End If
@@ -315,7 +317,7 @@ Public Class frmPropStat
         ' The old TabControl must be removed before rebuilding. Otherwise two controls share the
         ' key "TabControl1", and Controls("TabControl1") in export and copy would keep returning
         ' the old one.
-        Me.Controls.Remove(Controls("TabControl1"))
+        StergeTaburile(Me)
         ' This matches the exact item text from the designer, including "ã". Renaming an item
         ' there would leave bGraphType unchanged.
         Select Case ToolStripComboBox2.Text
@@ -331,7 +333,7 @@ Public Class frmPropStat
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         ' Same removal as for the chart type, so the rebuild for the new period does not leave a
         ' stale TabControl behind.
-        Me.Controls.Remove(Controls("TabControl1"))
+        StergeTaburile(Me)
         DeseneazaTaburile(ToolStripComboBox1.SelectedIndex)
         Return
     End Sub
@@ -357,7 +359,7 @@ Public Class frmPropStat
             frmOptiuni.ShowDialog()
         End If
         ' Rebuilt whether or not anything was changed in the options dialog.
-        Me.Controls.Remove(Controls("TabControl1"))
+        StergeTaburile(Me)
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
                 bGraphType = True

@@ -161,6 +161,10 @@ Public Class frmRER
 
     Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem2.Click
         Dim iAns As MsgBoxResult
+        If ListView1.SelectedItems.Count = 0 Then
+            MsgBox("Selectati o reclamatie mai întâi!", MsgBoxStyle.Exclamation, "Atentie!")
+            Exit Sub
+        End If
         iAns = MsgBox("Sunteti sigur cã doriti sã stergeti reclamatia numãrul " + ListView1.SelectedItems(0).Text + " din " + ListView1.SelectedItems(0).SubItems(1).Text + " ?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Sterge")
         If iAns = MsgBoxResult.Yes Then
             ListView1.Items.Remove(ListView1.SelectedItems(0))
@@ -204,8 +208,11 @@ Public Class frmRER
                 Dim myStream As Object
                 Dim fmt As New BinaryFormatter
                 myStream = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
-                ListView1.Items.AddRange(fmt.Deserialize(myStream).ToArray(GetType(ListViewItem)))
-                myStream.Close()
+                Try
+                    ListView1.Items.AddRange(fmt.Deserialize(myStream).ToArray(GetType(ListViewItem)))
+                Finally
+                    myStream.Close()
+                End Try
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
@@ -226,8 +233,11 @@ Public Class frmRER
                 Dim myStream As Object
                 Dim fmt As New BinaryFormatter
                 myStream = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
-                ListView1.Items.AddRange(fmt.Deserialize(myStream).ToArray(GetType(ListViewItem)))
-                myStream.Close()
+                Try
+                    ListView1.Items.AddRange(fmt.Deserialize(myStream).ToArray(GetType(ListViewItem)))
+                Finally
+                    myStream.Close()
+                End Try
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
@@ -246,8 +256,11 @@ Public Class frmRER
                 Dim fmt As New BinaryFormatter
                 Dim myStream As FileStream
                 myStream = New FileStream(SaveFileDialog1.FileName, FileMode.Create)
-                fmt.Serialize(myStream, New ArrayList(ListView1.Items))
-                myStream.Close()
+                Try
+                    fmt.Serialize(myStream, New ArrayList(ListView1.Items))
+                Finally
+                    myStream.Close()
+                End Try
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã salvez fisierul.", "Eroare la salvare", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
@@ -263,10 +276,10 @@ Public Class frmRER
         SaveFileDialog1.RestoreDirectory = True
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
-                If Strings.Right(SaveFileDialog1.FileName, 5) = ".html" Then
+                If LCase(Strings.Right(SaveFileDialog1.FileName, 5)) = ".html" Then
                     ExportaCa.ExportaHTML(SaveFileDialog1.FileName, ListView1, "Registru evidentã reclamatii")
                 End If
-                If Strings.Right(SaveFileDialog1.FileName, 4) = ".txt" Then
+                If LCase(Strings.Right(SaveFileDialog1.FileName, 4)) = ".txt" Then
                     ExportaCa.ExportaTXT(SaveFileDialog1.FileName, ListView1, "Registru evidentã reclamatii")
                 End If
             Catch ex As Exception

@@ -65,9 +65,8 @@ Public Class frmRERStat
 
                 Dim s As Integer
 
-                ' Half the picture width, 594 / 2 = 297. The title starts at this x, so its left
-                ' edge sits at the centre of the box.
-                s = CInt(newPictureBox.Width / 2)
+                ' Left edge of the centred title: half the box width less half the title width.
+                s = CInt((newPictureBox.Width - g.MeasureString(frmRER.ListBox1.Items(i).ToString, drawFont).Width) / 2)
 
                 If myAppSettings.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmRER.ListBox1.Items(i).ToString, drawFont, Brushes.Black, s, 10)
@@ -78,6 +77,8 @@ Public Class frmRERStat
                     ' brush and is not disposed.
                     drawBrush.Dispose()
                 End If
+
+                drawFont.Dispose()
 
                 ' The data list is shared by every pass of the loop, so it is cleared before each
                 ' category is filled.
@@ -282,8 +283,11 @@ Public Class frmRERStat
                         ' DrawToBitmap captures the background colour as well as the image, so the
                         ' exported file matches what is on screen.
                         myPB.DrawToBitmap(myBitmap, myPB.ClientRectangle)
-                        myBitmap.Save(SaveFileDialog1.FileName, myImageFormat)
-                        myBitmap.Dispose()
+                        Try
+                            myBitmap.Save(SaveFileDialog1.FileName, myImageFormat)
+                        Finally
+                            myBitmap.Dispose()
+                        End Try
                         Exit For
                     End If
                 Next
@@ -307,8 +311,7 @@ Public Class frmRERStat
                 myPB.DrawToBitmap(myBitmap, myPB.ClientRectangle)
 
                 ' The clipboard is cleared first so that only the new chart image is on it.
-                Clipboard.Clear()
-                Clipboard.SetImage(CType(myBitmap, Image))
+                CopiazaGraficul(myBitmap)
                 myBitmap.Dispose()
                 Exit For
             End If
@@ -328,7 +331,7 @@ Public Class frmRERStat
             frmOptiuni.ShowDialog()
         End If
 
-        Controls.Remove(Controls.Item("TabControl1"))
+        StergeTaburile(Me)
 
         ' The texts must match the combo items exactly, including "ã". Any other text leaves
         ' bGraphType as it was.
@@ -352,7 +355,7 @@ Public Class frmRERStat
             Exit Sub
         End If
 
-        Controls.Remove(Controls.Item("TabControl1"))
+        StergeTaburile(Me)
 
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
@@ -368,7 +371,7 @@ Public Class frmRERStat
         ' The old tab control is found and removed by its fixed name before a new one is added.
         ' Without this, two controls named "TabControl1" would exist and the lookups by name would
         ' find only the first.
-        Controls.Remove(Controls.Item("TabControl1"))
+        StergeTaburile(Me)
 
         DeseneazaTaburile(CByte(ToolStripComboBox1.SelectedIndex))
     End Sub

@@ -79,9 +79,8 @@ Public Class frmRNCStat
 
                 'Desenam titul graficului
                 myFont = New Font("Arial", 16, FontStyle.Bold)
-                ' "/" yields a Double that is rounded into the Integer. A width of 594 gives 297,
-                ' and DrawString places the top-left corner of the title at (297, 10).
-                Dim iTitlePos As Integer = myPicBoxVar.Width / 2
+                ' Left edge of the centred title: half the box width less half the title width.
+                Dim iTitlePos As Integer = CInt((myPicBoxVar.Width - Grafice.g.MeasureString(frmRNC.ListBox1.Items(i).ToString, myFont).Width) / 2)
 
                 If appSettings.GetSetting("CuloareTitlu") = "" Then
                     Grafice.g.DrawString(frmRNC.ListBox1.Items(i).ToString, myFont, _
@@ -94,6 +93,7 @@ Public Class frmRNCStat
                     ' shared and are left alone.
                     myFontCuloareCulture.Dispose()
                 End If
+                myFont.Dispose()
 
 
                 'Acum in functie de periodicitate vom popula vectorul datelor
@@ -331,8 +331,11 @@ Public Class frmRNCStat
                         ' x 368.
                         MyBMP = New Bitmap(DirectCast(myObj, PictureBox).ClientSize.Width, DirectCast(myObj, PictureBox).ClientSize.Height)
                         DirectCast(myObj, PictureBox).DrawToBitmap(MyBMP, DirectCast(myObj, PictureBox).ClientRectangle)
-                        MyBMP.Save(SaveFileDialog1.FileName, myFormat)
-                        MyBMP.Dispose()
+                        Try
+                            MyBMP.Save(SaveFileDialog1.FileName, myFormat)
+                        Finally
+                            MyBMP.Dispose()
+                        End Try
                         Exit For
                     End If
                 Next
@@ -357,8 +360,7 @@ Public Class frmRNCStat
             If myObj.Name = "PictureBox" + DirectCast(Me.Controls("TabControl1"), TabControl).SelectedTab.Text Then
                 MyBMP = New Bitmap(DirectCast(myObj, PictureBox).ClientSize.Width, DirectCast(myObj, PictureBox).ClientSize.Height)
                 DirectCast(myObj, PictureBox).DrawToBitmap(MyBMP, DirectCast(myObj, PictureBox).ClientRectangle)
-                Clipboard.Clear()
-                Clipboard.SetImage(MyBMP)
+                CopiazaGraficul(MyBMP)
                 MyBMP.Dispose()
                 Exit For
             End If
@@ -379,7 +381,7 @@ Public Class frmRNCStat
             frmOptiuni.ShowDialog()
         End If
 
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         ' bGraphType is resynced from the combo text. These strings must match the items set in
         ' the Designer exactly, including "ã".
@@ -402,7 +404,7 @@ Public Class frmRNCStat
             Exit Sub
         End If
 
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
@@ -419,7 +421,7 @@ Public Class frmRNCStat
     ''' Load.
     ''' </summary>
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         DeseneazaTaburile(ToolStripComboBox1.SelectedIndex)
     End Sub
 

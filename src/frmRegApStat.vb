@@ -84,10 +84,8 @@ Public Class frmRegApStat
                 ' Scriere titlu
                 Dim _font As New System.Drawing.Font("Arial", 16, FontStyle.Bold)
                 Dim DrawPoint As Integer
-                ' The title starts at the horizontal middle of the picture box, 594 / 2 = 297 px,
-                ' and 10 px from the top. The division yields a Double that is stored into an
-                ' Integer.
-                DrawPoint = PictureBox1.Width / 2
+                ' Left edge of the centred title: half the box width less half the title width.
+                DrawPoint = CInt((PictureBox1.Width - g.MeasureString(frmRegAp.ListBox1.Items(i).ToString, _font).Width) / 2)
                 ' Preiau culoarea titlului
                 If myAppSettings.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmRegAp.ListBox1.Items(i).ToString, _font, Brushes.Black, DrawPoint, 10)
@@ -98,6 +96,8 @@ Public Class frmRegApStat
                     ' default path is never disposed.
                     myBrush.Dispose()
                 End If
+
+                _font.Dispose()
 
                 ' Goleste colectia ce tine datele pentru histograma
                 Grafice.ContracteHistData.Clear()
@@ -461,8 +461,11 @@ Public Class frmRegApStat
                         ' background colour.
                         CType(myControl, PictureBox).DrawToBitmap(myBitmap, CType(myControl, PictureBox).ClientRectangle)
                         ' Fac o iesire anticipata din functie
-                        myBitmap.Save(SaveFileDialog1.FileName, sframt)
-                        myBitmap.Dispose()
+                        Try
+                            myBitmap.Save(SaveFileDialog1.FileName, sframt)
+                        Finally
+                            myBitmap.Dispose()
+                        End Try
                         ' Only the first picture box whose name matches the selected tab is saved.
                         Exit For
                     End If
@@ -486,8 +489,7 @@ Public Class frmRegApStat
                 Dim myBitmap As New Bitmap(CType(myControl, PictureBox).ClientSize.Width, CType(myControl, PictureBox).ClientSize.Height)
                 CType(myControl, PictureBox).DrawToBitmap(myBitmap, CType(myControl, PictureBox).ClientRectangle)
                 ' Fac o iesire anticipata din functie
-                Clipboard.Clear()
-                Clipboard.SetImage(myBitmap)
+                CopiazaGraficul(myBitmap)
                 myBitmap.Dispose()
                 Exit For
             End If
@@ -512,7 +514,7 @@ Public Class frmRegApStat
         End If
         ' The options dialog can change colours. Each build creates a new AppSettings and reads
         ' the colours again, so rebuilding here makes the changes visible.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         ' The chart type is taken again from the box text, which must equal the designer items
         ' exactly, accents included. A text that matches neither case leaves bGraphType unchanged.
@@ -538,7 +540,7 @@ Public Class frmRegApStat
             Exit Sub
         End If
         ' Schimb valoarea booleanului
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         ' Same rule as in the options handler: only the exact item texts switch bGraphType.
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
@@ -552,7 +554,7 @@ Public Class frmRegApStat
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         ' Drops the current tab control before a new one named "TabControl1" is added, so the name
         ' lookups reach only the freshly built one.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         DeseneazaTaburile(ToolStripComboBox1.SelectedIndex)
     End Sub
 

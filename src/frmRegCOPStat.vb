@@ -86,9 +86,8 @@ Public Class frmRegCOPStat
 
                 MyFont = New Font("Arial", 16, FontStyle.Bold)
 
-                ' 594 / 2 = 297. DrawString with a point puts the left edge of the text at x=297,
-                ' y=10.
-                xpos = CInt(myPictureBox.Width / 2)
+                ' Left edge of the centred title: half the box width less half the title width.
+                xpos = CInt((myPictureBox.Width - g.MeasureString(frmRegCOP.ListBox1.Items(i).ToString, MyFont).Width) / 2)
 
                 If mySettings.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmRegCOP.ListBox1.Items(i).ToString, MyFont, Brushes.Black, xpos, 10)
@@ -99,6 +98,7 @@ Public Class frmRegCOPStat
                     ' brush and is not disposed.
                     MySolidBrushTitlu.Dispose()
                 End If
+                MyFont.Dispose()
 
 
                 ' Desenam datele si scara
@@ -314,12 +314,12 @@ Public Class frmRegCOPStat
                     ' If no box matches the selected tab, nothing is saved and no message is
                     ' shown.
                     If ctrl.Name = "PictureBox" & CType(Me.Controls("TabControl1"), TabControl).SelectedTab.Text Then
-                        Dim bmp As New Bitmap(CType(ctrl, PictureBox).ClientSize.Width, CType(ctrl, PictureBox).ClientSize.Height)
-                        ' DrawToBitmap draws the back colour as well as the image, so the saved
-                        ' file looks like the screen.
-                        CType(ctrl, PictureBox).DrawToBitmap(bmp, CType(ctrl, PictureBox).ClientRectangle)
-                        bmp.Save(SaveFileDialog1.FileName, ifmt)
-                        bmp.Dispose()
+                        Using bmp As New Bitmap(CType(ctrl, PictureBox).ClientSize.Width, CType(ctrl, PictureBox).ClientSize.Height)
+                            ' DrawToBitmap draws the back colour as well as the image, so the saved
+                            ' file looks like the screen.
+                            CType(ctrl, PictureBox).DrawToBitmap(bmp, CType(ctrl, PictureBox).ClientRectangle)
+                            bmp.Save(SaveFileDialog1.FileName, ifmt)
+                        End Using
                         ' Stops at the first match.
                         Exit Sub
                     End If
@@ -344,8 +344,7 @@ Public Class frmRegCOPStat
                 Dim bmp As New Bitmap(CType(ctrl, PictureBox).ClientSize.Width, CType(ctrl, PictureBox).ClientSize.Height)
                 CType(ctrl, PictureBox).DrawToBitmap(bmp, CType(ctrl, PictureBox).ClientRectangle)
                 ' The clipboard is cleared first, so it holds only the image.
-                Clipboard.Clear()
-                Clipboard.SetImage(bmp)
+                CopiazaGraficul(bmp)
                 bmp.Dispose()
                 Exit For
             End If
@@ -365,7 +364,7 @@ Public Class frmRegCOPStat
 
         ' The tabs are rebuilt after the options dialog closes, whether or not anything changed,
         ' so saved colours take effect at once.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         ' The text must match the combo items exactly, including "ã". Any other text leaves
         ' bGraphType as it was.
@@ -389,7 +388,7 @@ Public Class frmRegCOPStat
         End If
 
         ' The old tab control is removed by name, so the rebuild does not stack a second one.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
                 bGraphType = True
@@ -402,7 +401,7 @@ Public Class frmRegCOPStat
 
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         ' Periodicity changes keep the current chart type and only rebuild the tabs.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         DeseneazaTaburile(CByte(ToolStripComboBox1.SelectedIndex))
     End Sub
 

@@ -59,9 +59,8 @@ Public Class frmRegComStat
 
                 g = GetGraphics(PictureBox)
                 Dim myFont As New Font("Arial", 16, FontStyle.Bold)
-                ' The title starts at half the box width, 594 / 2 = 297, so its left edge sits at
-                ' the middle rather than the text being centred.
-                Dim x As Integer = CInt(PictureBox.Width / 2)
+                ' Left edge of the centred title: half the box width less half the title width.
+                Dim x As Integer = CInt((PictureBox.Width - g.MeasureString(frmRegCom.ListBox1.Items(index).ToString, myFont).Width) / 2)
                 If myGrafSettings.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmRegCom.ListBox1.Items(index).ToString, myFont, Brushes.Black, x, 10)
                 Else
@@ -69,6 +68,7 @@ Public Class frmRegComStat
                     g.DrawString(frmRegCom.ListBox1.Items(index).ToString, myFont, myBrush, x, 10)
                     myBrush.Dispose()
                 End If
+                myFont.Dispose()
                 ' The same list is reused for every tab. Without Clear, each chart would also get
                 ' the bars of every earlier tab.
                 ContracteHistData.Clear()
@@ -341,10 +341,10 @@ Public Class frmRegComStat
                         ' With the size set above and no border, the client area is 594 x 368, so
                         ' the file is 594 x 368 pixels. DrawToBitmap captures both the background
                         ' colour and the assigned image.
-                        Dim bmap As New Bitmap(CType(myActiveCtrl, PictureBox).ClientSize.Width, CType(myActiveCtrl, PictureBox).ClientSize.Height)
-                        CType(myActiveCtrl, PictureBox).DrawToBitmap(bmap, CType(myActiveCtrl, PictureBox).ClientRectangle)
-                        bmap.Save(SaveFileDialog1.FileName, ImageFormat)
-                        bmap.Dispose()
+                        Using bmap As New Bitmap(CType(myActiveCtrl, PictureBox).ClientSize.Width, CType(myActiveCtrl, PictureBox).ClientSize.Height)
+                            CType(myActiveCtrl, PictureBox).DrawToBitmap(bmap, CType(myActiveCtrl, PictureBox).ClientRectangle)
+                            bmap.Save(SaveFileDialog1.FileName, ImageFormat)
+                        End Using
                         Exit For
                     End If
                 Next
@@ -366,8 +366,7 @@ Public Class frmRegComStat
             If myActiveCtrl.Name = "PictureBox" & CType(Me.Controls.Item("TabControl1"), TabControl).SelectedTab.Text Then
                 Dim bmap As New Bitmap(CType(myActiveCtrl, PictureBox).ClientSize.Width, CType(myActiveCtrl, PictureBox).ClientSize.Height)
                 CType(myActiveCtrl, PictureBox).DrawToBitmap(bmap, CType(myActiveCtrl, PictureBox).ClientRectangle)
-                Windows.Forms.Clipboard.Clear()
-                Windows.Forms.Clipboard.SetImage(bmap)
+                CopiazaGraficul(bmap)
                 bmap.Dispose()
                 Exit For
             End If
@@ -388,7 +387,7 @@ Public Class frmRegComStat
             frmOptiuni.ShowDialog()
         End If
         ' Must run before DeseneazaTaburile adds a new control with the same name.
-        Me.Controls.Remove(Me.Controls.Item("TabControl1"))
+        StergeTaburile(Me)
         ' The text must match the combo items exactly, including "ã". Text that matches neither
         ' case leaves bGraphType unchanged.
         Select Case ToolStripComboBox2.Text
@@ -406,7 +405,7 @@ Public Class frmRegComStat
             Exit Sub
         End If
         ' This redraw keeps the current period and changes only the chart type.
-        Me.Controls.Remove(Me.Controls.Item("TabControl1"))
+        StergeTaburile(Me)
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
                 bGraphType = True
@@ -420,7 +419,7 @@ Public Class frmRegComStat
         ' On the first drawing no TabControl1 exists yet, so Controls.Item gives Nothing here.
         ' Every later call removes the previous tab control before a new one with the same name is
         ' added.
-        Me.Controls.Remove(Me.Controls.Item("TabControl1"))
+        StergeTaburile(Me)
         ' This redraw keeps the current chart type and changes only the period.
         DeseneazaTaburile(CByte(ToolStripComboBox1.SelectedIndex))
     End Sub

@@ -81,9 +81,8 @@ Public Class frmRegDIStat
                 g = GetGraphics(objPicBox)
 
                 myFont = New Font("Arial", 16, FontStyle.Bold)
-                ' 594 / 2 = 297. DrawString at a point puts the left edge of the text there, so
-                ' the title's left edge, not its centre, is at x = 297.
-                X = objPicBox.Width / 2
+                ' Left edge of the centred title: half the box width less half the title width.
+                X = CInt((objPicBox.Width - g.MeasureString(frmRegDI.ListBox1.Items(i).ToString, myFont).Width) / 2)
 
                 If objAppSettings.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmRegDI.ListBox1.Items(i).ToString, myFont, Brushes.Black, X, 10)
@@ -94,6 +93,7 @@ Public Class frmRegDIStat
                     ' shared system brush and is left alone.
                     TitleBrush.Dispose()
                 End If
+                myFont.Dispose()
 
                 'Curata
                 ContracteHistData.Clear()
@@ -302,9 +302,12 @@ Public Class frmRegDIStat
                         ' the BackColor as well as the image, so the saved file keeps the chosen
                         ' background.
                         bmp = New Bitmap(DirectCast(myCtrl, PictureBox).ClientSize.Width, DirectCast(myCtrl, PictureBox).ClientSize.Height)
-                        DirectCast(myCtrl, PictureBox).DrawToBitmap(bmp, DirectCast(myCtrl, PictureBox).ClientRectangle)
-                        bmp.Save(SaveFileDialog1.FileName, ImgFormat)
-                        bmp.Dispose()
+                        Try
+                            DirectCast(myCtrl, PictureBox).DrawToBitmap(bmp, DirectCast(myCtrl, PictureBox).ClientRectangle)
+                            bmp.Save(SaveFileDialog1.FileName, ImgFormat)
+                        Finally
+                            bmp.Dispose()
+                        End Try
                         ' Names come from the register text, so the first match is the one saved.
                         Exit For
                     End If
@@ -330,8 +333,7 @@ Public Class frmRegDIStat
             If myCtrl.Name = "PictureBox" & DirectCast(Controls("TabControl1"), TabControl).SelectedTab.Text Then
                 bmp = New Bitmap(DirectCast(myCtrl, PictureBox).ClientSize.Width, DirectCast(myCtrl, PictureBox).ClientSize.Height)
                 DirectCast(myCtrl, PictureBox).DrawToBitmap(bmp, DirectCast(myCtrl, PictureBox).ClientRectangle)
-                Clipboard.Clear()
-                Clipboard.SetImage(bmp)
+                CopiazaGraficul(bmp)
                 bmp.Dispose()
                 Exit For
             End If
@@ -351,7 +353,7 @@ Public Class frmRegDIStat
         End If
 
         ' Redesenam.
-        Controls.Remove(Controls("TabControl1"))
+        StergeTaburile(Me)
         ' These texts must match the designer Items exactly, including "ã". Any other text leaves
         ' bGraphType unchanged.
         Select Case ToolStripComboBox2.Text
@@ -380,7 +382,7 @@ Public Class frmRegDIStat
         ' DeseneazaTaburile always adds a new TabControl1, so the old one is taken off first.
         ' Otherwise the lookup by name would keep finding the older control, which was added
         ' first.
-        Controls.Remove(Controls("TabControl1"))
+        StergeTaburile(Me)
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
                 bGraphType = True
@@ -391,7 +393,7 @@ Public Class frmRegDIStat
     End Sub
 
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
-        Controls.Remove(Controls("TabControl1"))
+        StergeTaburile(Me)
         ' Only the bucket size changes here; bGraphType keeps the current chart type.
         DeseneazaTaburile(ToolStripComboBox1.SelectedIndex)
     End Sub

@@ -77,10 +77,8 @@ Public Class frmRegINStat
 
                 Dim myFont As New Font("Arial", 16, FontStyle.Bold)
                 Dim x As Integer
-                ' "/" yields a Double, which is rounded into the Integer: 594 / 2 = 297.
-                ' DrawString places the left edge of the title at that x, so the text starts at
-                ' the middle of the box.
-                x = MyPictureBox.Width / 2
+                ' Left edge of the centred title: half the box width less half the title width.
+                x = CInt((MyPictureBox.Width - g.MeasureString(frmRegIN.ListBox1.Items.Item(i).ToString, myFont).Width) / 2)
 
                 If SettingsObj.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmRegIN.ListBox1.Items.Item(i).ToString, myFont, Brushes.Black, x, 10)
@@ -91,6 +89,7 @@ Public Class frmRegINStat
                     ' a shared system brush and is left alone.
                     myBrush.Dispose()
                 End If
+                myFont.Dispose()
 
 
                 ' ContracteHistData is not local to this loop and is reused for every category. It
@@ -507,10 +506,10 @@ Public Class frmRegINStat
                         ' The bitmap takes the box's client size, 594×368 here. DrawToBitmap
                         ' copies the box as it appears, background colour and chart image
                         ' together.
-                        Dim bitmap1 As New System.Drawing.Bitmap(CType(MyBox, PictureBox).ClientSize.Width, CType(MyBox, PictureBox).ClientSize.Height)
-                        CType(MyBox, PictureBox).DrawToBitmap(bitmap1, CType(MyBox, PictureBox).ClientRectangle)
-                        bitmap1.Save(SaveFileDialog1.FileName, formats)
-                        bitmap1.Dispose()
+                        Using bitmap1 As New System.Drawing.Bitmap(CType(MyBox, PictureBox).ClientSize.Width, CType(MyBox, PictureBox).ClientSize.Height)
+                            CType(MyBox, PictureBox).DrawToBitmap(bitmap1, CType(MyBox, PictureBox).ClientRectangle)
+                            bitmap1.Save(SaveFileDialog1.FileName, formats)
+                        End Using
                         Exit For
                     End If
                 Next MyBox
@@ -539,8 +538,7 @@ Public Class frmRegINStat
                 Dim bitmap1 As New System.Drawing.Bitmap(CType(MyBox, PictureBox).ClientSize.Width, _
                     CType(MyBox, PictureBox).ClientSize.Height)
                 CType(MyBox, PictureBox).DrawToBitmap(bitmap1, CType(MyBox, PictureBox).ClientRectangle)
-                Clipboard.Clear()
-                Clipboard.SetImage(bitmap1)
+                CopiazaGraficul(bitmap1)
                 bitmap1.Dispose()
                 Exit For
             End If
@@ -561,7 +559,7 @@ Public Class frmRegINStat
             frmOptiuni.TabControl1.SelectTab(3)
             frmOptiuni.ShowDialog()
         End If
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         ' bGraphType is set again from the combo's text before redrawing, so the combo's choice
         ' wins over any other value it holds. These strings must match the designer items exactly,
@@ -585,7 +583,7 @@ Public Class frmRegINStat
         End If
         ' The old tab control must go before the redraw. The new one gets the same name, and
         ' lookups by "TabControl1" return the first match.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         Select Case ToolStripComboBox2.Text
             Case "Histogramã"
                 bGraphType = True
@@ -599,7 +597,7 @@ Public Class frmRegINStat
 
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         ' The same removal rule applies here. SelectedIndex, 0 to 4, becomes the Byte periodicity.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
 
         DeseneazaTaburile(ToolStripComboBox1.SelectedIndex)
     End Sub

@@ -269,9 +269,9 @@ Public Class frmRegOT
                 ListView1.Items.Clear()
 
                 Dim binaryReader As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-                Dim Infile = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
-                ListView1.Items.AddRange(binaryReader.Deserialize(Infile).ToArray(GetType(ListViewItem)))
-                Infile.Close()
+                Using Infile = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
+                    ListView1.Items.AddRange(binaryReader.Deserialize(Infile).ToArray(GetType(ListViewItem)))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
@@ -290,9 +290,9 @@ Public Class frmRegOT
         If OpenFileDialog1.ShowDialog = DialogResult.OK Then
             Try
                 Dim binaryReader As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-                Dim Infile = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
-                ListView1.Items.AddRange(binaryReader.Deserialize(Infile).ToArray(GetType(ListViewItem)))
-                Infile.Close()
+                Using Infile = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
+                    ListView1.Items.AddRange(binaryReader.Deserialize(Infile).ToArray(GetType(ListViewItem)))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", "Eroare la deschidere", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
@@ -312,10 +312,10 @@ Public Class frmRegOT
         If SaveFileDialog1.ShowDialog = DialogResult.OK Then
             Try
                 Dim binaryWriter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-                Dim Ourfile As New FileStream(SaveFileDialog1.FileName, FileMode.Create)
+                Using Ourfile As New FileStream(SaveFileDialog1.FileName, FileMode.Create)
 
-                binaryWriter.Serialize(Ourfile, New ArrayList(ListView1.Items))
-                Ourfile.Close()
+                    binaryWriter.Serialize(Ourfile, New ArrayList(ListView1.Items))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã salvez fisierul.", "Eroare la salvare", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
@@ -332,12 +332,12 @@ Public Class frmRegOT
 
         If SaveFileDialog1.ShowDialog = DialogResult.OK Then
             Try
-                If Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 5) = ".html" Then
+                If LCase(Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 5)) = ".html" Then
                     ' export HTML
                     ExportaCa.ExportaHTML(SaveFileDialog1.FileName, ListView1, "Registru oferte transmise")
                 End If
 
-                If Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 4) = ".txt" Then
+                If LCase(Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 4)) = ".txt" Then
                     ' export TXT
                     ExportaCa.ExportaTXT(SaveFileDialog1.FileName, ListView1, "Registru oferte transmise")
                 End If

@@ -218,11 +218,11 @@ Public Class frmRegRNC
                 ' Set before Deserialize so every type read from the stream passes through
                 ' BindToType.
                 mBinary.Binder = New RegistruBinder()
-                Dim mFile = New IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open)
-                ' The root must be the ArrayList written by Save. ToArray gives the typed array
-                ' AddRange needs; any other root fails here and lands in the catch.
-                ListView1.Items.AddRange(mBinary.Deserialize(mFile).ToArray(GetType(ListViewItem)))
-                mFile.Close()
+                Using mFile = New IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open)
+                    ' The root must be the ArrayList written by Save. ToArray gives the typed array
+                    ' AddRange needs; any other root fails here and lands in the catch.
+                    ListView1.Items.AddRange(mBinary.Deserialize(mFile).ToArray(GetType(ListViewItem)))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", _
                                 "Eroare la deschidere", MessageBoxButtons.OK, _
@@ -242,11 +242,11 @@ Public Class frmRegRNC
             Try
                 Dim mBinary As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
                 mBinary.Binder = New RegistruBinder()
-                Dim mFile = New IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open)
-                ' Appends to the current items without checking for duplicates. Numbers in column
-                ' 0 are kept as stored.
-                ListView1.Items.AddRange(mBinary.Deserialize(mFile).ToArray(GetType(ListViewItem)))
-                mFile.Close()
+                Using mFile = New IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open)
+                    ' Appends to the current items without checking for duplicates. Numbers in column
+                    ' 0 are kept as stored.
+                    ListView1.Items.AddRange(mBinary.Deserialize(mFile).ToArray(GetType(ListViewItem)))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", _
                                 "Eroare la deschidere", MessageBoxButtons.OK, _
@@ -266,11 +266,11 @@ Public Class frmRegRNC
             Try
                 Dim mBinary As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
                 ' FileMode.Create overwrites an existing file of the same name.
-                Dim mFile As New IO.FileStream(SaveFileDialog1.FileName, IO.FileMode.Create)
-                ' The on-disk format is an ArrayList of ListViewItem in current display order,
-                ' including any column sort. Open and Add expect exactly this root.
-                mBinary.Serialize(mFile, New ArrayList(ListView1.Items))
-                mFile.Close()
+                Using mFile As New IO.FileStream(SaveFileDialog1.FileName, IO.FileMode.Create)
+                    ' The on-disk format is an ArrayList of ListViewItem in current display order,
+                    ' including any column sort. Open and Add expect exactly this root.
+                    mBinary.Serialize(mFile, New ArrayList(ListView1.Items))
+                End Using
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã salvez fisierul.", _
                                 "Eroare la salvare", MessageBoxButtons.OK, _
@@ -288,12 +288,12 @@ Public Class frmRegRNC
         SaveFileDialog1.RestoreDirectory = True
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
-                ' Only a name ending in exactly ".html" or ".txt" is exported. Any other ending
+                ' Only a name ending in ".html" or ".txt", in any case, is exported. Any other ending
                 ' writes nothing and shows no message.
-                If Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 5) = ".html" Then
+                If LCase(Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 5)) = ".html" Then
                     ExportaCa.ExportaHTML(SaveFileDialog1.FileName, ListView1, "Registru evidentã rapoarte de neconformitate")
                 End If
-                If Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 4) = ".txt" Then
+                If LCase(Microsoft.VisualBasic.Right(SaveFileDialog1.FileName, 4)) = ".txt" Then
                     ExportaCa.ExportaTXT(SaveFileDialog1.FileName, ListView1, "Registru evidentã rapoarte de neconformitate")
                 End If
             Catch ex As Exception

@@ -19,7 +19,7 @@ Public Class frmRegRNCStat
         Dim TabControl1 As New System.Windows.Forms.TabControl
         ' Settings are read anew on every call, so colours changed in the options take effect at
         ' the next redraw.
-        Dim SetariSTRUCT As New AppSettings(AppSettings.Config.PrivateFile)
+        Dim mySettings As New AppSettings(AppSettings.Config.PrivateFile)
 
         myPicBoxCollection.Clear()
         TabControl1.Name = "TabControl1"
@@ -46,30 +46,30 @@ Public Class frmRegRNCStat
             ' same flag.
             If bGraphType Then
                 Me.Text = "Statistici - Histogramã"
-                If SetariSTRUCT.GetSetting("CuloareFundal") = "" Then
+                If mySettings.GetSetting("CuloareFundal") = "" Then
                     PictureBox1.BackColor = Color.White
                 Else
                     ' Each colour setting holds an ARGB integer as text, converted implicitly to
                     ' Integer. An empty setting means the default colour, and text that is not a
                     ' number fails the conversion.
-                    PictureBox1.BackColor = Color.FromArgb(SetariSTRUCT.GetSetting("CuloareFundal"))
+                    PictureBox1.BackColor = Color.FromArgb(mySettings.GetSetting("CuloareFundal"))
                 End If
                 g = GetGraphics(PictureBox1)
                 Dim Font1 As New Font("Arial", 16, FontStyle.Bold)
-                ' This is half the picture width: 594 / 2 = 297. The title is drawn with its left
-                ' edge at that x and its top at y 10.
-                Dim PozitieBotom As Integer = PictureBox1.Width / 2
+                ' Left edge of the centred title: half the box width less half the title width.
+                Dim PozitieTitlu As Integer = CInt((PictureBox1.Width - g.MeasureString(frmRegRNC.ListBox1.Items(i).ToString, Font1).Width) / 2)
 
-                If SetariSTRUCT.GetSetting("CuloareTitlu") = "" Then
+                If mySettings.GetSetting("CuloareTitlu") = "" Then
                     g.DrawString(frmRegRNC.ListBox1.Items(i).ToString, Font1, Brushes.Black, _
-                                 PozitieBotom, 10)
+                                 PozitieTitlu, 10)
                 Else
-                    Dim Brush1 As New SolidBrush(Color.FromArgb(SetariSTRUCT.GetSetting("CuloareTitlu")))
+                    Dim Brush1 As New SolidBrush(Color.FromArgb(mySettings.GetSetting("CuloareTitlu")))
 
                     g.DrawString(frmRegRNC.ListBox1.Items(i).ToString, Font1, Brush1, _
-                                 PozitieBotom, 10)
+                                 PozitieTitlu, 10)
                     Brush1.Dispose()
                 End If
+                Font1.Dispose()
 
                 ' ContracteHistData is shared by every tab. Clearing it here keeps one category's
                 ' bars from piling onto the next.
@@ -237,35 +237,35 @@ Public Class frmRegRNCStat
 
                 Dim CAxa As Color
 
-                If SetariSTRUCT.GetSetting("CuloareAxe") = "" Then
+                If mySettings.GetSetting("CuloareAxe") = "" Then
                     CAxa = Color.Black
                 Else
-                    CAxa = Color.FromArgb(SetariSTRUCT.GetSetting("CuloareAxe"))
+                    CAxa = Color.FromArgb(mySettings.GetSetting("CuloareAxe"))
                 End If
 
                 ' When a setting is empty the defaults are black axes and graduations, red bars
                 ' and black record names. The axis is drawn first, then the bars, then the names,
                 ' each layer over the previous one.
-                If SetariSTRUCT.GetSetting("CuloareGradatie") = "" Then
+                If mySettings.GetSetting("CuloareGradatie") = "" Then
                     DrawVerticalAxis(g, PictureBox1, CAxa, Brushes.Black)
                 Else
-                    Dim CGrad1 As New SolidBrush(Color.FromArgb(SetariSTRUCT.GetSetting("CuloareGradatie")))
+                    Dim CGrad1 As New SolidBrush(Color.FromArgb(mySettings.GetSetting("CuloareGradatie")))
                     DrawVerticalAxis(g, PictureBox1, CAxa, CGrad1)
                     ' Only brushes created here are disposed. Brushes.Black is a shared system
                     ' brush and is passed without disposal.
                     CGrad1.Dispose()
                 End If
 
-                If SetariSTRUCT.GetSetting("CuloareBare") = "" Then
+                If mySettings.GetSetting("CuloareBare") = "" Then
                     Draw3DBars(PictureBox1, Color.Red)
                 Else
-                    Draw3DBars(PictureBox1, Color.FromArgb(SetariSTRUCT.GetSetting("CuloareBare")))
+                    Draw3DBars(PictureBox1, Color.FromArgb(mySettings.GetSetting("CuloareBare")))
                 End If
 
-                If SetariSTRUCT.GetSetting("CuloareInreg") = "" Then
+                If mySettings.GetSetting("CuloareInreg") = "" Then
                     WriteTheNames(PictureBox1, Brushes.Black)
                 Else
-                    Dim CInre1 As New SolidBrush(Color.FromArgb(SetariSTRUCT.GetSetting("CuloareInreg")))
+                    Dim CInre1 As New SolidBrush(Color.FromArgb(mySettings.GetSetting("CuloareInreg")))
                     WriteTheNames(PictureBox1, CInre1)
                     CInre1.Dispose()
                 End If
@@ -281,10 +281,10 @@ Public Class frmRegRNCStat
                 myPicBoxCollection.Add(PictureBox1, Nothing, Nothing, Nothing)
             Else
                 Me.Text = "Statistici - Pie"
-                If SetariSTRUCT.GetSetting("PieGenFundal") = "" Then
+                If mySettings.GetSetting("PieGenFundal") = "" Then
                     PictureBox1.BackColor = Color.White
                 Else
-                    PictureBox1.BackColor = Color.FromArgb(SetariSTRUCT.GetSetting("PieGenFundal"))
+                    PictureBox1.BackColor = Color.FromArgb(mySettings.GetSetting("PieGenFundal"))
                 End If
                 ' As with the histogram, ContractePie is shared and must be emptied for each tab.
                 ' Slice colours and labels are fixed below, and only the background comes from the
@@ -509,11 +509,11 @@ Public Class frmRegRNCStat
                     ' shown, background colour included, at its client size: 594 by 368 for the
                     ' boxes built here.
                     If PictureBox1.Name = "PictureBox" & CType(Me.Controls("TabControl1"), TabControl).SelectedTab.Text Then
-                        Dim ThisBMP As New Bitmap(CType(PictureBox1, PictureBox).ClientSize.Width, _
-                                                  CType(PictureBox1, PictureBox).ClientSize.Height)
-                        CType(PictureBox1, PictureBox).DrawToBitmap(ThisBMP, CType(PictureBox1, PictureBox).ClientRectangle)
-                        ThisBMP.Save(SaveFileDialog1.FileName, ImgFormat)
-                        ThisBMP.Dispose()
+                        Using ThisBMP As New Bitmap(CType(PictureBox1, PictureBox).ClientSize.Width, _
+                                                    CType(PictureBox1, PictureBox).ClientSize.Height)
+                            CType(PictureBox1, PictureBox).DrawToBitmap(ThisBMP, CType(PictureBox1, PictureBox).ClientRectangle)
+                            ThisBMP.Save(SaveFileDialog1.FileName, ImgFormat)
+                        End Using
                         Exit For
                     End If
                 Next PictureBox1
@@ -535,8 +535,7 @@ Public Class frmRegRNCStat
                 ' The clipboard is filled before frmStatTip opens, so the chart image is already
                 ' there while that dialog shows. If no box matches, the clipboard is left
                 ' untouched and the dialog still opens.
-                Clipboard.Clear()
-                Clipboard.SetImage(ThisBMP)
+                CopiazaGraficul(ThisBMP)
                 ThisBMP.Dispose()
                 Exit For
             End If
@@ -555,7 +554,7 @@ Public Class frmRegRNCStat
         ' The tabs are rebuilt whatever the dialog's result, so colours saved in the options show
         ' at once. bGraphType is set again from ToolStripComboBox2 so the redraw matches the type
         ' shown in the toolbar.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         Select Case ToolStripComboBox2.Text
             ' These cases must match the designer's item strings exactly, including the ã. Any
             ' other text matches no case and leaves bGraphType unchanged.
@@ -576,7 +575,7 @@ Public Class frmRegRNCStat
             bPrimaData = False
             Exit Sub
         End If
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         ' Same rule as in the options handler: the text must equal a designer item, or bGraphType
         ' keeps its previous value.
         Select Case ToolStripComboBox2.Text
@@ -592,7 +591,7 @@ Public Class frmRegRNCStat
         ' DeseneazaTaburile always names its tab control TabControl1, so the old one must go
         ' first. Otherwise Me.Controls("TabControl1") in the export and copy handlers would keep
         ' finding the earlier control, and both controls would sit at the same place on the form.
-        Me.Controls.Remove(Me.Controls("TabControl1"))
+        StergeTaburile(Me)
         DeseneazaTaburile(ToolStripComboBox1.SelectedIndex)
     End Sub
 

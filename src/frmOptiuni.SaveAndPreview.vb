@@ -245,14 +245,12 @@ Partial Public Class frmOptiuni
         g = GetGraphics(picPreview)
 
         Dim oFontT As New Font("Arial", 16, System.Drawing.FontStyle.Bold)
-        ' picPreview.Width / 2 is floating-point division, rounded to the nearest integer with
-        ' ties to even when assigned to iX. A width of 301 gives 150.5, which is stored as 150.
-        ' The title's left edge starts at this point, one pixel from the top, so the text begins
-        ' at the middle rather than being centred on it.
-        Dim iX As Integer = picPreview.Width / 2
+        ' Left edge of the centred title: half the box width less half the title width.
+        Dim iX As Integer = CInt((picPreview.Width - g.MeasureString("Titlu", oFontT).Width) / 2)
         Dim oB2 As New SolidBrush(PictureBox6.BackColor)
         Dim oB As Brush = oB2
         g.DrawString("Titlu", oFontT, oB, iX, 1)
+        oFontT.Dispose()
         ' The title brush is disposed as soon as the string is drawn. oB is only another reference
         ' to the same brush and must not be used after this line.
         oB2.Dispose()
@@ -313,6 +311,7 @@ Partial Public Class frmOptiuni
         ContractePie.Add(New PieGraphData(8, Color.DarkOrange, "Octombrie"))
         ContractePie.Add(New PieGraphData(14, Color.SaddleBrown, "Noiembrie"))
         ContractePie.Add(New PieGraphData(20, Color.HotPink, "Decembrie"))
+        g.Dispose()
         Grafice.g = GetGraphics(picPiePreview)
         DrawThePreviewPie(PictureBox9.BackColor, PictureBox8.BackColor)
         'Set the image of the PictureBox control
