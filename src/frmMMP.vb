@@ -355,7 +355,6 @@ Public Class frmMMP
                 ' The file must hold an ArrayList of ListViewItem, as Save writes it. ToArray is
                 ' late-bound on the deserialized object, so any other root object fails here.
                 ListView1.Items.AddRange(Formatter.Deserialize(Stream).ToArray(GetType(System.Windows.Forms.ListViewItem)))
-                Stream.Close()
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", _
                     "Eroare la deschidere", MessageBoxButtons.OK, _
@@ -389,7 +388,6 @@ Public Class frmMMP
                 ' Appends the file's rows after the current ones, with no confirmation and no
                 ' duplicate check. Loading the same file twice gives every row twice.
                 ListView1.Items.AddRange(Formatter.Deserialize(Stream).ToArray(GetType(System.Windows.Forms.ListViewItem)))
-                Stream.Close()
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã deschid fisierul!", _
                     "Eroare la deschidere", MessageBoxButtons.OK, _
@@ -421,7 +419,6 @@ Public Class frmMMP
                 ' Copies the items into an ArrayList because that is the root type both open
                 ' handlers expect. FileMode.Create overwrites an existing file.
                 Formatter.Serialize(Stream, New ArrayList(ListView1.Items))
-                Stream.Close()
             Catch ex As Exception
                 MessageBox.Show("A apãrut o eroare în timp ce încercam sã salvez fisierul.", _
                     "Eroare la salvare", MessageBoxButtons.OK, _
