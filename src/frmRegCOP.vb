@@ -197,6 +197,7 @@ Public Class frmRegCOP
             Try
                 ListView1.Items.Clear()
                 Dim serializer As New BinaryFormatter
+                serializer.Binder = New RanduriBinder()
                 Using fs2 = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
                     ListView1.Items.AddRange(serializer.Deserialize(fs2).ToArray(GetType(ListViewItem)))
                 End Using
@@ -217,6 +218,7 @@ Public Class frmRegCOP
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
                 Dim serializer As New BinaryFormatter
+                serializer.Binder = New RanduriBinder()
                 Using fs2 = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
                     ListView1.Items.AddRange(serializer.Deserialize(fs2).ToArray(GetType(ListViewItem)))
                 End Using

@@ -44,6 +44,7 @@ Public Class Panel62Tests
         UI.Answer("Yes")
         Buton(f, "ToolStripButton2").PerformClick()
         Assert.Equal(0, lv.Items.Count)
+        UI.RefusesForeignTypes(Sub() Buton(f, "DeschideToolStripMenuItem").PerformClick())
         UI.ChooseFile(fisier)
         Buton(f, "DeschideToolStripMenuItem").PerformClick()
         UI.ChooseFile(fisier)

@@ -42,6 +42,7 @@ Public Class Panel72Tests
         UI.Answer("Yes")
         Clic(f, "ToolStripButton2")
         Assert.Equal(0, Lista(f).Items.Count)
+        UI.RefusesForeignTypes(Sub() Clic(f, "DeschideToolStripMenuItem"))
         UI.ChooseFile(fisier)
         Clic(f, "DeschideToolStripMenuItem")
         UI.ChooseFile(fisier)

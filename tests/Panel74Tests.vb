@@ -113,6 +113,7 @@ Public Class Panel74Tests
                                      f.SalveazãCaToolStripMenuItem.PerformClick()
                                      UI.Answer("Yes")
                                      f.ToolStripButton2.PerformClick()
+                                     UI.RefusesForeignTypes(Sub() f.DeschideToolStripMenuItem.PerformClick())
                                      UI.ChooseFile(fisier)
                                      f.DeschideToolStripMenuItem.PerformClick()
                                      UI.ChooseFile(fisier)

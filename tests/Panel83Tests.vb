@@ -32,6 +32,7 @@ Public Class Panel83Tests
         UI.Answer("Yes")
         nou.PerformClick()
         Assert.Equal(0, lv.Items.Count)
+        UI.RefusesForeignTypes(Sub() deschide.PerformClick())
         UI.ChooseFile(f)
         deschide.PerformClick()
         Assert.Equal("1,2", UI.Texts(lv))

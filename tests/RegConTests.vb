@@ -104,6 +104,7 @@ Public Class RegConTests
                                       UI.Answer("Yes")
                                       f.ToolStripButton2.PerformClick()
                                       Assert.Equal(0, f.ListView1.Items.Count)
+                                      UI.RefusesForeignTypes(Sub() f.DeschideToolStripMenuItem.PerformClick())
                                       UI.ChooseFile(fisier)
                                       f.DeschideToolStripMenuItem.PerformClick()
                                       Assert.Equal("SC Alfa,SC Beta", UI.Texts(f.ListView1, 2))

@@ -221,4 +221,32 @@ Public Module UI
     Public Function TempFile(ByVal ext As String) As String
         Return Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & "." & ext)
     End Function
+
+    ''' <summary>
+    ''' Opens, through deschide, a file whose list holds a type that no register writes: the
+    ''' register reports an error and never builds that type.
+    ''' </summary>
+    Public Sub RefusesForeignTypes(ByVal deschide As Action)
+        Dim cale = TempFile("strain")
+        Using s = File.Create(cale)
+            Call New Runtime.Serialization.Formatters.Binary.BinaryFormatter().Serialize(s, New Collections.ArrayList From {New TipStrain()})
+        End Using
+        TipStrain.Construite = 0
+        Dim r = Answer("OK")
+        ChooseFile(cale)
+        deschide()
+        Assert.Equal(0, TipStrain.Construite)
+        Assert.Contains("eroare", r.Mesaj)
+    End Sub
 End Module
+
+''' <summary>A serializable type of the tests that counts how often a file builds it.</summary>
+<Serializable>
+Public Class TipStrain
+    Public Shared Construite As Integer
+
+    <Runtime.Serialization.OnDeserialized>
+    Private Sub Construit(ByVal c As Runtime.Serialization.StreamingContext)
+        Construite += 1
+    End Sub
+End Class
