@@ -226,6 +226,17 @@ Module Grafice
     End Sub
 
     ''' <summary>
+    ''' Scrie graficul exportat. GDI+ nu are encoder pentru EMF sau WMF si ar scrie PNG sub acel nume,
+    ''' asa cã un format fãrã encoder aruncã, iar exportul spune asta.
+    ''' </summary>
+    Public Sub SalveazaGraficul(ByVal bmp As Bitmap, ByVal cale As String, ByVal format As System.Drawing.Imaging.ImageFormat)
+        If Not Array.Exists(System.Drawing.Imaging.ImageCodecInfo.GetImageEncoders(), Function(c) c.FormatID = format.Guid) Then
+            Throw New ArgumentException("Formatul " & UCase(IO.Path.GetExtension(cale).TrimStart("."c)) & " nu poate fi scris.")
+        End If
+        bmp.Save(cale, format)
+    End Sub
+
+    ''' <summary>
     ''' Writes the month names under the bars through the shared g. X starts at MargineStanga +
     ''' DistIntreBare + 5 and advances by LatimeBara + DistIntreBare, so LatimeBara must already
     ''' hold the width used for the bars. The text sits 31 pixels above the bottom, 4 pixels into

@@ -206,7 +206,7 @@ Public Class frmCAStat
                         ' The image format comes from the chosen file name. Any save failure is
                         ' reported by the Catch below.
                         Try
-                            bmp.Save(SaveFileDialog1.FileName, ImgFormat)
+                            SalveazaGraficul(bmp, SaveFileDialog1.FileName, ImgFormat)
                         Finally
                             bmp.Dispose()
                         End Try

@@ -279,7 +279,7 @@ Public Class frmCEVStat
                         objBmp = New Bitmap(CType(Pic, PictureBox).ClientSize.Width, CType(Pic, PictureBox).ClientSize.Height)
                         CType(Pic, PictureBox).DrawToBitmap(objBmp, CType(Pic, PictureBox).ClientRectangle)
                         Try
-                            objBmp.Save(SaveFileDialog1.FileName, bExportType)
+                            SalveazaGraficul(objBmp, SaveFileDialog1.FileName, bExportType)
                         Finally
                             objBmp.Dispose()
                         End Try

@@ -294,7 +294,7 @@ Public Class frmCProStat
                         ' client size.
                         Try
                             myCastControl.DrawToBitmap(myBitmap, myCastControl.ClientRectangle)
-                            myBitmap.Save(SaveFileDialog1.FileName, myImageFormat)
+                            SalveazaGraficul(myBitmap, SaveFileDialog1.FileName, myImageFormat)
                         Finally
                             myBitmap.Dispose()
                         End Try

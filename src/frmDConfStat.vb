@@ -272,7 +272,7 @@ Public Class frmDConfStat
                         bmap = New Bitmap(CType(myCtrl, PictureBox).ClientSize.Width, CType(myCtrl, PictureBox).ClientSize.Height)
                         CType(myCtrl, PictureBox).DrawToBitmap(bmap, CType(myCtrl, PictureBox).ClientRectangle)
                         Try
-                            bmap.Save(SaveFileDialog1.FileName, myImgFormatex)
+                            SalveazaGraficul(bmap, SaveFileDialog1.FileName, myImgFormatex)
                         Finally
                             bmap.Dispose()
                         End Try

@@ -293,7 +293,7 @@ Public Class frmFInsStat
                         ' box's client size. That is 594 x 368 here, since the box has no border.
                         Using mybmps As Bitmap = New Bitmap(CType(myPicBoxControl, PictureBox).ClientSize.Width, CType(myPicBoxControl, PictureBox).ClientSize.Height)
                             CType(myPicBoxControl, PictureBox).DrawToBitmap(mybmps, CType(myPicBoxControl, PictureBox).ClientRectangle)
-                            mybmps.Save(SaveFileDialog1.FileName, format)
+                            SalveazaGraficul(mybmps, SaveFileDialog1.FileName, format)
                         End Using
                         Exit For
                     End If

@@ -293,7 +293,7 @@ Public Class frmFLUPStat
                         Using png As New Bitmap(CType(ctrl, PictureBox).ClientSize.Width, CType(ctrl, PictureBox).ClientSize.Height)
                             CType(ctrl, PictureBox).DrawToBitmap(png, CType(ctrl, PictureBox).ClientRectangle)
 
-                            png.Save(SaveFileDialog1.FileName, [iF])
+                            SalveazaGraficul(png, SaveFileDialog1.FileName, [iF])
                         End Using
                         Exit For
                     End If

@@ -264,7 +264,7 @@ Public Class frmFisACCStat
                         ' BackColor.
                         Using myBitmap As New Bitmap(CType(myPicturebox, PictureBox).ClientSize.Width, CType(myPicturebox, PictureBox).ClientSize.Height)
                             CType(myPicturebox, PictureBox).DrawToBitmap(myBitmap, CType(myPicturebox, PictureBox).ClientRectangle)
-                            myBitmap.Save(SaveFileDialog1.FileName, myImageFormat)
+                            SalveazaGraficul(myBitmap, SaveFileDialog1.FileName, myImageFormat)
                         End Using
                         Exit For
                     End If

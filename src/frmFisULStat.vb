@@ -277,7 +277,7 @@ Public Class frmFisULStat
                         ' captures the background colour together with the drawn image.
                         Using myBitmap As New Bitmap(CType(myPictureBox, PictureBox).ClientSize.Width, CType(myPictureBox, PictureBox).ClientSize.Height)
                             CType(myPictureBox, PictureBox).DrawToBitmap(myBitmap, CType(myPictureBox, PictureBox).ClientRectangle)
-                            myBitmap.Save(SaveFileDialog1.FileName, myImageFormat)
+                            SalveazaGraficul(myBitmap, SaveFileDialog1.FileName, myImageFormat)
                         End Using
                         Exit For
                     End If

@@ -273,7 +273,7 @@ Public Class frmLstFAStat
                     If ctl.Name = "PictureBox" & CType(Me.Controls("TabControl1"), TabControl).SelectedTab.Text Then
                         Using bmp As Bitmap = New Bitmap(ctl.ClientSize.Width, ctl.ClientSize.Height)
                             ctl.DrawToBitmap(bmp, ctl.ClientRectangle)
-                            bmp.Save(SaveFileDialog1.FileName, configData)
+                            SalveazaGraficul(bmp, SaveFileDialog1.FileName, configData)
                         End Using
                         Exit For
                     End If

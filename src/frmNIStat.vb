@@ -252,7 +252,7 @@ Public Class frmNIStat
         Me.ToolStripComboBox1.SelectedIndex = 0
     End Sub
     Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
-        'Export to bmp, jpg, gif, tiff, png, wmf, emf
+        'Export to bmp, jpg, gif, tiff, png; wmf and emf are refused
         Dim myControl As Control
         Dim myImageFormat As System.Drawing.Imaging.ImageFormat
 
@@ -285,7 +285,7 @@ Public Class frmNIStat
 
                         'Save it using the selected file name.
                         Try
-                            fig_bm.Save(SaveFileDialog1.FileName, myImageFormat)
+                            SalveazaGraficul(fig_bm, SaveFileDialog1.FileName, myImageFormat)
                         Finally
                             fig_bm.Dispose()
                         End Try

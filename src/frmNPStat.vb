@@ -360,7 +360,7 @@ Public Class frmNPStat
                         ' image includes the BackColor as well as the drawn chart.
                         Using bmap As New Bitmap(CType(myControl, PictureBox).ClientSize.Width, CType(myControl, PictureBox).ClientSize.Height)
                             CType(myControl, PictureBox).DrawToBitmap(bmap, CType(myControl, PictureBox).ClientRectangle)
-                            bmap.Save(SaveFileDialog1.FileName, ImgFormat)
+                            SalveazaGraficul(bmap, SaveFileDialog1.FileName, ImgFormat)
                         End Using
                         Exit For
                     End If

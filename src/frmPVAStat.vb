@@ -281,7 +281,7 @@ Public Class frmPVAStat
                         Dim bmp As Bitmap = New Bitmap(CType(itm, PictureBox).ClientSize.Width, CType(itm, PictureBox).ClientSize.Height)
                         Try
                             CType(itm, PictureBox).DrawToBitmap(bmp, CType(itm, PictureBox).ClientRectangle)
-                            bmp.Save(SaveFileDialog1.FileName, fm)
+                            SalveazaGraficul(bmp, SaveFileDialog1.FileName, fm)
                         Finally
                             bmp.Dispose()
                         End Try

@@ -265,7 +265,7 @@ Public Class frmPropStat
                         bmpimage = New Bitmap(CType(Contr, PictureBox).ClientSize.Width, CType(Contr, PictureBox).ClientSize.Height)
                         Try
                             CType(Contr, PictureBox).DrawToBitmap(bmpimage, CType(Contr, PictureBox).ClientRectangle)
-                            bmpimage.Save(SaveFileDialog1.FileName, myImageFormat)
+                            SalveazaGraficul(bmpimage, SaveFileDialog1.FileName, myImageFormat)
                         Finally
                             bmpimage.Dispose()
                         End Try

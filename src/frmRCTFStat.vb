@@ -285,7 +285,7 @@ Public Class frmRCTFStat
                         bmap = New Bitmap(CType(mpb, PictureBox).ClientSize.Width, CType(mpb, PictureBox).ClientSize.Height)
                         CType(mpb, PictureBox).DrawToBitmap(bmap, CType(mpb, PictureBox).ClientRectangle)
                         Try
-                            bmap.Save(SaveFileDialog1.FileName, imf)
+                            SalveazaGraficul(bmap, SaveFileDialog1.FileName, imf)
                         Finally
                             bmap.Dispose()
                         End Try

@@ -284,7 +284,7 @@ Public Class frmRERStat
                         ' exported file matches what is on screen.
                         myPB.DrawToBitmap(myBitmap, myPB.ClientRectangle)
                         Try
-                            myBitmap.Save(SaveFileDialog1.FileName, myImageFormat)
+                            SalveazaGraficul(myBitmap, SaveFileDialog1.FileName, myImageFormat)
                         Finally
                             myBitmap.Dispose()
                         End Try

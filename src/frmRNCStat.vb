@@ -332,7 +332,7 @@ Public Class frmRNCStat
                         MyBMP = New Bitmap(DirectCast(myObj, PictureBox).ClientSize.Width, DirectCast(myObj, PictureBox).ClientSize.Height)
                         DirectCast(myObj, PictureBox).DrawToBitmap(MyBMP, DirectCast(myObj, PictureBox).ClientRectangle)
                         Try
-                            MyBMP.Save(SaveFileDialog1.FileName, myFormat)
+                            SalveazaGraficul(MyBMP, SaveFileDialog1.FileName, myFormat)
                         Finally
                             MyBMP.Dispose()
                         End Try

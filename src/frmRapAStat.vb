@@ -273,7 +273,7 @@ Public Class frmRapAStat
                         myPicBoxBitmap = New Bitmap(CType(ctrl, PictureBox).ClientSize.Width, CType(ctrl, PictureBox).ClientSize.Height)
                         Try
                             CType(ctrl, PictureBox).DrawToBitmap(myPicBoxBitmap, CType(ctrl, PictureBox).ClientRectangle)
-                            myPicBoxBitmap.Save(SaveFileDialog1.FileName, theImageFormat)
+                            SalveazaGraficul(myPicBoxBitmap, SaveFileDialog1.FileName, theImageFormat)
                         Finally
                             myPicBoxBitmap.Dispose()
                         End Try

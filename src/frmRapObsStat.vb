@@ -257,7 +257,7 @@ Public Class frmRapObsStat
                         bm = New Bitmap(CType(mypicbox, PictureBox).ClientSize.Width, CType(mypicbox, PictureBox).ClientSize.Height)
                         Try
                             CType(mypicbox, PictureBox).DrawToBitmap(bm, CType(mypicbox, PictureBox).ClientRectangle)
-                            bm.Save(SaveFileDialog1.FileName, myImageformat)
+                            SalveazaGraficul(bm, SaveFileDialog1.FileName, myImageformat)
                         Finally
                             bm.Dispose()
                         End Try

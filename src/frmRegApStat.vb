@@ -462,7 +462,7 @@ Public Class frmRegApStat
                         CType(myControl, PictureBox).DrawToBitmap(myBitmap, CType(myControl, PictureBox).ClientRectangle)
                         ' Fac o iesire anticipata din functie
                         Try
-                            myBitmap.Save(SaveFileDialog1.FileName, sframt)
+                            SalveazaGraficul(myBitmap, SaveFileDialog1.FileName, sframt)
                         Finally
                             myBitmap.Dispose()
                         End Try

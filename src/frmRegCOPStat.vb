@@ -318,7 +318,7 @@ Public Class frmRegCOPStat
                             ' DrawToBitmap draws the back colour as well as the image, so the saved
                             ' file looks like the screen.
                             CType(ctrl, PictureBox).DrawToBitmap(bmp, CType(ctrl, PictureBox).ClientRectangle)
-                            bmp.Save(SaveFileDialog1.FileName, ifmt)
+                            SalveazaGraficul(bmp, SaveFileDialog1.FileName, ifmt)
                         End Using
                         ' Stops at the first match.
                         Exit Sub

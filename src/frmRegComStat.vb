@@ -343,7 +343,7 @@ Public Class frmRegComStat
                         ' colour and the assigned image.
                         Using bmap As New Bitmap(CType(myActiveCtrl, PictureBox).ClientSize.Width, CType(myActiveCtrl, PictureBox).ClientSize.Height)
                             CType(myActiveCtrl, PictureBox).DrawToBitmap(bmap, CType(myActiveCtrl, PictureBox).ClientRectangle)
-                            bmap.Save(SaveFileDialog1.FileName, ImageFormat)
+                            SalveazaGraficul(bmap, SaveFileDialog1.FileName, ImageFormat)
                         End Using
                         Exit For
                     End If

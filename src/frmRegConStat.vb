@@ -287,7 +287,7 @@ Public Class frmRegConStat
                         ' The bitmap is released right after saving; the picture box keeps its own
                         ' image.
                         Try
-                            mybmp.Save(SaveFileDialog1.FileName, myImageFormat)
+                            SalveazaGraficul(mybmp, SaveFileDialog1.FileName, myImageFormat)
                         Finally
                             mybmp.Dispose()
                         End Try

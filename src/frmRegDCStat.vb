@@ -393,7 +393,7 @@ Public Class frmRegDCStat
                         ' so the export matches the screen.
                         pBox.DrawToBitmap(bmpExport, pBox.ClientRectangle)
                         Try
-                            bmpExport.Save(SaveFileDialog1.FileName, imgFormat)
+                            SalveazaGraficul(bmpExport, SaveFileDialog1.FileName, imgFormat)
                         Finally
                             bmpExport.Dispose()
                         End Try

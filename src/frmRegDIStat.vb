@@ -304,7 +304,7 @@ Public Class frmRegDIStat
                         bmp = New Bitmap(DirectCast(myCtrl, PictureBox).ClientSize.Width, DirectCast(myCtrl, PictureBox).ClientSize.Height)
                         Try
                             DirectCast(myCtrl, PictureBox).DrawToBitmap(bmp, DirectCast(myCtrl, PictureBox).ClientRectangle)
-                            bmp.Save(SaveFileDialog1.FileName, ImgFormat)
+                            SalveazaGraficul(bmp, SaveFileDialog1.FileName, ImgFormat)
                         Finally
                             bmp.Dispose()
                         End Try

@@ -508,7 +508,7 @@ Public Class frmRegINStat
                         ' together.
                         Using bitmap1 As New System.Drawing.Bitmap(CType(MyBox, PictureBox).ClientSize.Width, CType(MyBox, PictureBox).ClientSize.Height)
                             CType(MyBox, PictureBox).DrawToBitmap(bitmap1, CType(MyBox, PictureBox).ClientRectangle)
-                            bitmap1.Save(SaveFileDialog1.FileName, formats)
+                            SalveazaGraficul(bitmap1, SaveFileDialog1.FileName, formats)
                         End Using
                         Exit For
                     End If

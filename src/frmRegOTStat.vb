@@ -258,7 +258,7 @@ Public Class frmRegOTStat
                     If myControl.Name = "PictureBox" & CType(Me.Controls("TabControl1"), TabControl).SelectedTab.Text Then
                         Using myBitmap As New Bitmap(CType(myControl, PictureBox).ClientSize.Width, CType(myControl, PictureBox).ClientSize.Height)
                             CType(myControl, PictureBox).DrawToBitmap(myBitmap, CType(myControl, PictureBox).ClientRectangle)
-                            myBitmap.Save(SaveFileDialog1.FileName, myFormat)
+                            SalveazaGraficul(myBitmap, SaveFileDialog1.FileName, myFormat)
                         End Using
                         Exit Sub
                     End If

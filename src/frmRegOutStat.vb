@@ -382,7 +382,7 @@ Public Class frmRegOUTStat
                         myBitmap = New Bitmap(DirectCast(ctl, PictureBox).ClientSize.Width, DirectCast(ctl, PictureBox).ClientSize.Height)
                         Try
                             DirectCast(ctl, PictureBox).DrawToBitmap(myBitmap, DirectCast(ctl, PictureBox).ClientRectangle)
-                            myBitmap.Save(SaveFileDialog1.FileName, myImageFormat)
+                            SalveazaGraficul(myBitmap, SaveFileDialog1.FileName, myImageFormat)
                         Finally
                             myBitmap.Dispose()
                         End Try

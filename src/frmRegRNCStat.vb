@@ -512,7 +512,7 @@ Public Class frmRegRNCStat
                         Using ThisBMP As New Bitmap(CType(PictureBox1, PictureBox).ClientSize.Width, _
                                                     CType(PictureBox1, PictureBox).ClientSize.Height)
                             CType(PictureBox1, PictureBox).DrawToBitmap(ThisBMP, CType(PictureBox1, PictureBox).ClientRectangle)
-                            ThisBMP.Save(SaveFileDialog1.FileName, ImgFormat)
+                            SalveazaGraficul(ThisBMP, SaveFileDialog1.FileName, ImgFormat)
                         End Using
                         Exit For
                     End If

@@ -79,6 +79,7 @@ Public Class Panel7375Tests
         UI.Answer("Yes")
         Clic(f, "ToolStripButton2")
         Assert.Equal(0, lv.Items.Count)
+        UI.RefusesForeignTypes(Sub() Clic(f, "DeschideToolStripMenuItem"))
         UI.ChooseFile(fisier)
         Clic(f, "DeschideToolStripMenuItem")
         UI.ChooseFile(fisier)
@@ -99,6 +100,18 @@ Public Class Panel7375Tests
                                   Assert.Equal("2007,2008", String.Join(",", tc.TabPages.Cast(Of TabPage).Select(Function(p) p.Text)))
                                   UI.Open(Of frmOptiuni)(Sub() Clic(s, "ToolStripButton5"), Sub(o) Assert.Equal(If(histograma, 2, 3), o.TabControl1.SelectedIndex))
                                   UI.Open(Of frmStatTip)(Sub() Clic(s, "ToolStripButton2"), Sub(p) pagini = UI.Pages(p.PrintDocument1).Length)
+                                  If histograma Then
+                                      ' the chart is exported as PNG; EMF has no encoder and is refused, not written as PNG
+                                      Dim png = UI.TempFile("png"), emf = UI.TempFile("emf")
+                                      UI.ChooseFile(png)
+                                      Clic(s, "ToolStripButton1")
+                                      Assert.Equal(&H89, File.ReadAllBytes(png)(0))
+                                      Dim r = UI.Answer("OK")
+                                      UI.ChooseFile(emf)
+                                      Clic(s, "ToolStripButton1")
+                                      Assert.Contains("EMF", r.Mesaj)
+                                      Assert.False(File.Exists(emf))
+                                  End If
                               End Sub)
             Assert.Equal(histograma, bGraphType)
             Assert.Equal(1, pagini)
