@@ -236,7 +236,7 @@ Public Class frmAEM
             Try
                 ListView1.Items.Clear()
                 Dim aFormatter As New BinaryFormatter()
-                aFormatter.Binder = New RanduriBinder()
+                aFormatter.Binder = New frmRegRNC.RegistruBinder()
                 Using sr As New FileStream(OpenFileDialog1.FileName, FileMode.Open)
                     ListView1.Items.AddRange(CType(CType(aFormatter.Deserialize(sr), ArrayList).ToArray(GetType(ListViewItem)), ListViewItem()))
                 End Using
@@ -259,7 +259,7 @@ Public Class frmAEM
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
                 Dim aFormatter As New BinaryFormatter()
-                aFormatter.Binder = New RanduriBinder()
+                aFormatter.Binder = New frmRegRNC.RegistruBinder()
                 Using sr As New FileStream(OpenFileDialog1.FileName, FileMode.Open)
                     ListView1.Items.AddRange(CType(CType(aFormatter.Deserialize(sr), ArrayList).ToArray(GetType(ListViewItem)), ListViewItem()))
                 End Using

@@ -240,7 +240,7 @@ Public Class frmCPro
             Try
                 ListView1.Items.Clear()
                 Dim formatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-                formatter.Binder = New RanduriBinder()
+                formatter.Binder = New frmRegRNC.RegistruBinder()
                 Using stream As New IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open)
                     ListView1.Items.AddRange(formatter.Deserialize(stream).ToArray(GetType(ListViewItem)))
                 End Using
@@ -265,7 +265,7 @@ Public Class frmCPro
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
                 Dim formatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-                formatter.Binder = New RanduriBinder()
+                formatter.Binder = New frmRegRNC.RegistruBinder()
                 Using stream As New IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open)
                     ListView1.Items.AddRange(formatter.Deserialize(stream).ToArray(GetType(ListViewItem)))
                 End Using

@@ -195,7 +195,7 @@ Public Class frmLstCS
                     Dim binForm As BinaryFormatter
                     Me.ListView1.Items.Clear()
                     binForm = New BinaryFormatter()
-                    binForm.Binder = New RanduriBinder()
+                    binForm.Binder = New frmRegRNC.RegistruBinder()
                     binStr = New FileStream(.FileName, FileMode.Open)
                     Try
                         Me.ListView1.Items.AddRange(binForm.Deserialize(binStr).ToArray(GetType(ListViewItem)))
@@ -220,7 +220,7 @@ Public Class frmLstCS
                 Try
                     Dim binForm As New BinaryFormatter
                     'Creates an instance of BinaryFormatter.
-                    binForm.Binder = New RanduriBinder()
+                    binForm.Binder = New frmRegRNC.RegistruBinder()
                     Dim binStr As Object = New FileStream(.FileName, FileMode.Open)
                     'Opens a FileStream object on the selected file.
                     Try

@@ -229,7 +229,7 @@ Public Class frmProp
             Try
                 ListView1.Items.Clear()
                 Dim bf As New BinaryFormatter
-                bf.Binder = New RanduriBinder()
+                bf.Binder = New frmRegRNC.RegistruBinder()
                 Using fs As New FileStream(OpenFileDialog1.FileName, FileMode.Open)
                     ListView1.Items.AddRange(bf.Deserialize(fs).ToArray(GetType(ListViewItem)))
                 End Using
@@ -253,7 +253,7 @@ Public Class frmProp
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
                 Dim bf As New BinaryFormatter
-                bf.Binder = New RanduriBinder()
+                bf.Binder = New frmRegRNC.RegistruBinder()
                 Using fs As New FileStream(OpenFileDialog1.FileName, FileMode.Open)
                     ListView1.Items.AddRange(bf.Deserialize(fs).ToArray(GetType(ListViewItem)))
                 End Using

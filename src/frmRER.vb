@@ -207,7 +207,7 @@ Public Class frmRER
                 ListView1.Items.Clear()
                 Dim myStream As Object
                 Dim fmt As New BinaryFormatter
-                fmt.Binder = New RanduriBinder()
+                fmt.Binder = New frmRegRNC.RegistruBinder()
                 myStream = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
                 Try
                     ListView1.Items.AddRange(fmt.Deserialize(myStream).ToArray(GetType(ListViewItem)))
@@ -233,7 +233,7 @@ Public Class frmRER
             Try
                 Dim myStream As Object
                 Dim fmt As New BinaryFormatter
-                fmt.Binder = New RanduriBinder()
+                fmt.Binder = New frmRegRNC.RegistruBinder()
                 myStream = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
                 Try
                     ListView1.Items.AddRange(fmt.Deserialize(myStream).ToArray(GetType(ListViewItem)))

@@ -188,7 +188,7 @@ Public Class frmRegAp
             Try
                 ListView1.Items.Clear()
                 Dim bSerializer As New BinaryFormatter
-                bSerializer.Binder = New RanduriBinder()
+                bSerializer.Binder = New frmRegRNC.RegistruBinder()
                 Using loadStream As New FileStream(OpenFileDialog1.FileName, FileMode.Open)
                     Me.ListView1.Items.AddRange(bSerializer.Deserialize(loadStream).toarray(GetType(ListViewItem)))
                 End Using
@@ -208,7 +208,7 @@ Public Class frmRegAp
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
             Try
                 Dim bSerializer As New BinaryFormatter
-                bSerializer.Binder = New RanduriBinder()
+                bSerializer.Binder = New frmRegRNC.RegistruBinder()
                 Using loadStream As New FileStream(OpenFileDialog1.FileName, FileMode.Open)
                     Me.ListView1.Items.AddRange(bSerializer.Deserialize(loadStream).toarray(GetType(ListViewItem)))
                 End Using

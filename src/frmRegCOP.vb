@@ -197,7 +197,7 @@ Public Class frmRegCOP
             Try
                 ListView1.Items.Clear()
                 Dim serializer As New BinaryFormatter
-                serializer.Binder = New RanduriBinder()
+                serializer.Binder = New frmRegRNC.RegistruBinder()
                 Using fs2 = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
                     ListView1.Items.AddRange(serializer.Deserialize(fs2).ToArray(GetType(ListViewItem)))
                 End Using
@@ -218,7 +218,7 @@ Public Class frmRegCOP
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
                 Dim serializer As New BinaryFormatter
-                serializer.Binder = New RanduriBinder()
+                serializer.Binder = New frmRegRNC.RegistruBinder()
                 Using fs2 = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
                     ListView1.Items.AddRange(serializer.Deserialize(fs2).ToArray(GetType(ListViewItem)))
                 End Using

@@ -235,7 +235,7 @@ Public Class frmRegCon
 
                 ' Deschide fisierul si adauga in ListView itemii din fisier
                 Dim objReader As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-                objReader.Binder = New RanduriBinder()
+                objReader.Binder = New frmRegRNC.RegistruBinder()
                 Using sReader As New System.IO.FileStream(OpenFileDialog1.FileName, System.IO.FileMode.Open)
 
                     ListView1.Items.AddRange(objReader.Deserialize(sReader).ToArray(GetType(ListViewItem)))
@@ -393,7 +393,7 @@ Public Class frmRegCon
             Try
                 ' Adauga in ListView itemii din fisier
                 Dim objFile As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-                objFile.Binder = New RanduriBinder()
+                objFile.Binder = New frmRegRNC.RegistruBinder()
                 Using oFile As New System.IO.FileStream(OpenFileDialog1.FileName, System.IO.FileMode.Open)
 
                     ListView1.Items.AddRange(objFile.Deserialize(oFile).ToArray(GetType(ListViewItem)))

@@ -231,7 +231,7 @@ Public Class frmRegDC
             Try
                 Me.ListView1.Items.Clear()
                 Dim reader As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-                reader.Binder = New RanduriBinder()
+                reader.Binder = New frmRegRNC.RegistruBinder()
                 Using fs = New IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open)
                     Me.ListView1.Items.AddRange(reader.Deserialize(fs).ToArray(GetType(ListViewItem)))
                 End Using
@@ -251,7 +251,7 @@ Public Class frmRegDC
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
             Try
                 Dim reader As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-                reader.Binder = New RanduriBinder()
+                reader.Binder = New frmRegRNC.RegistruBinder()
                 Using fs = New IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open)
                     Me.ListView1.Items.AddRange(reader.Deserialize(fs).ToArray(GetType(ListViewItem)))
                 End Using

@@ -269,7 +269,7 @@ Public Class frmRegOT
                 ListView1.Items.Clear()
 
                 Dim binaryReader As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-                binaryReader.Binder = New RanduriBinder()
+                binaryReader.Binder = New frmRegRNC.RegistruBinder()
                 Using Infile = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
                     ListView1.Items.AddRange(binaryReader.Deserialize(Infile).ToArray(GetType(ListViewItem)))
                 End Using
@@ -291,7 +291,7 @@ Public Class frmRegOT
         If OpenFileDialog1.ShowDialog = DialogResult.OK Then
             Try
                 Dim binaryReader As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-                binaryReader.Binder = New RanduriBinder()
+                binaryReader.Binder = New frmRegRNC.RegistruBinder()
                 Using Infile = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
                     ListView1.Items.AddRange(binaryReader.Deserialize(Infile).ToArray(GetType(ListViewItem)))
                 End Using

@@ -468,7 +468,7 @@ Public Class frmRegRNC
     ''' tipuriPermise and come from the assembly that defines Object, ListViewItem or Color.
     ''' Anything else throws, and the Open and Add handlers turn that into their error message.
     ''' </summary>
-    Private NotInheritable Class RegistruBinder
+    Friend NotInheritable Class RegistruBinder
         Inherits System.Runtime.Serialization.SerializationBinder
 
         ''' <summary>

@@ -231,7 +231,7 @@ Public Class frmRegistru
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
                 Dim objReader As New BinaryFormatter
-                objReader.Binder = New RanduriBinder()
+                objReader.Binder = New frmRegRNC.RegistruBinder()
                 Dim randuri As ArrayList
                 Using sReader As New System.IO.FileStream(OpenFileDialog1.FileName, System.IO.FileMode.Open)
                     randuri = CType(objReader.Deserialize(sReader), ArrayList)
